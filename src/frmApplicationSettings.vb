@@ -616,7 +616,7 @@ Public Class frmApplicationSettings
         If browse.ShowDialog = Windows.Forms.DialogResult.OK Then txtBackupPath.Text = browse.SelectedPath
     End Sub
 
-    Private Sub chkAutoBackup_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkAutoBackup_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAutoBackup.CheckedChanged
         If IO.Directory.Exists("C:\TSDATA\RALVOVAN\Backup") = False Then IO.Directory.CreateDirectory("C:\TSDATA\RALVOVAN\Backup")
     End Sub
 

@@ -434,7 +434,7 @@ Public Class frmCompany
         If tabMain.SelectedIndex = 2 Then
             LoadComapanyList()
         End If
-        If tabMain.SelectedIndex = 3 Then
+        If tabMain.SelectedTab Is tabLock Then
             LoadCompanyListLock()
         End If
 

@@ -236,6 +236,8 @@ Public Class frmEOY
 
             'Batch Table
             dbc = New clsdbConnect("")
+            ' New ids are numbered on from the rows already in the new database.
+            Dim dbd As New clsdbConnect(DestDB.Replace("]]", "]"))
             ' BarCode selects whether opening stock is carried per batch code or per item;
             ' tblBatch is copied only in batch mode.
             If BarCode Then
@@ -255,7 +257,7 @@ Public Class frmEOY
                     For Each dr1 As DataRow In DS1.Tables(0).Rows
                         If Not IsDBNull(dr1("Balance")) Then
                             If Val(dr1("Balance")) <> 0 Then
-                                LastId = dbc.GetMaxID("[StockHisId]", "[tblStockHistory]")
+                                LastId = dbd.GetMaxID("[StockHisId]", "[tblStockHistory]")
                                 ' RefId and ItemID both take the item id, and VchDate is the day
                                 ' after FyEndDate, e.g. 31-Mar gives 01-Apr.
                                 Query = "INSERT INTO [" & DestDB & "].[dbo].[tblStockHistory]  ([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[QtyIN],[PRate],[SRate],[CRate],[MRP]) VALUES(" & LastId & ",'" & "Opening" & "','" & FyEndDate.Date.AddDays(1) & "'," & dr.Item("ItemID") & "," & dr.Item("ItemID") & "," & dr.Item("BatchId") & ",'" & dr.Item("BatchType").ToString.Replace("'", "''") & "','" & dr.Item("BatchCode").ToString.Replace("'", "''") & "'," & Val(dr1("Balance")) & "," & Val(dr.Item("PRate")) & "," & Val(dr.Item("SRate")) & "," & Val(dr.Item("CRate")) & "," & Val(dr.Item("MRP")) & ")"
@@ -274,7 +276,7 @@ Public Class frmEOY
                     For Each dr1 As DataRow In DS1.Tables(0).Rows
                         If Not IsDBNull(dr1("Balance")) Then
                             If Val(dr1("Balance")) <> 0 Then
-                                LastId = dbc.GetMaxID("[StockHisId]", "[tblStockHistory]")
+                                LastId = dbd.GetMaxID("[StockHisId]", "[tblStockHistory]")
                                 Query = "INSERT INTO [" & DestDB & "].[dbo].[tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[QtyIN],[PRate],[SRate],[CRate],[MRP]) VALUES(" & LastId & ",'" & "Opening" & "','" & FyEndDate.Date.AddDays(1) & "'," & dr.Item("ItemID") & "," & dr.Item("ItemID") & "," & Val(dr1("Balance")) & "," & Val(dr.Item("PRate")) & "," & Val(dr.Item("SRate")) & "," & Val(dr.Item("CRate")) & "," & Val(dr.Item("MRP")) & ")"
                                 ObjServerConnection.ExecuteQuery(Query)
                             End If
@@ -317,7 +319,7 @@ Public Class frmEOY
                                 Dim DrCrCrId, DrCrDrId As Integer
                                 DrCrCrId = DrLId
                                 DrCrDrId = CrLId
-                                LastId = dbc.GetMaxID("[AccountID]", "[tblAccounts]")
+                                LastId = dbd.GetMaxID("[AccountID]", "[tblAccounts]")
                                 ' Each balance is posted as a pair: a Dr row on the ledger with
                                 ' AmountD and a Cr row on the opening ledger with AmountC. For a
                                 ' balance of 1500 both rows carry 1500, so the pair nets to zero.
@@ -325,7 +327,7 @@ Public Class frmEOY
                                 ' VchId holds the ledger id.
                                 Query = "INSERT INTO [" & DestDB & "].[dbo].[tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[AmountD],[VchId],[Set],[SalesManID],[Narration]) VALUES(" & LastId & ",''," & "'OpeningBalance" & "','" & FyEndDate.Date.AddDays(1) & "'," & DrCrCrId & ",'" & "Dr" & "'," & DrCrDrId & ",'" & "Opening Balance" & "'," & Val(dr1("Balance")) & "," & DrLId & "," & 0 & "," & 0 & ",''" & ")"
                                 ObjServerConnection.ExecuteQuery(Query)
-                                LastId = dbc.GetMaxID("[AccountID]", "[tblAccounts]")
+                                LastId = dbd.GetMaxID("[AccountID]", "[tblAccounts]")
                                 Query = "INSERT INTO [" & DestDB & "].[dbo].[tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[AmountC],[VchId],[Set],[SalesManID],[Narration]) VALUES(" & LastId & ",''," & "'OpeningBalance" & "','" & FyEndDate.Date.AddDays(1) & "'," & DrCrDrId & ",'" & "Cr" & "'," & DrCrCrId & ",'" & "Opening Balance" & "'," & Val(dr1("Balance")) & "," & DrLId & "," & 0 & "," & 0 & ",''" & ")"
                                 ObjServerConnection.ExecuteQuery(Query)
                             End If

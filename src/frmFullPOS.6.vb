@@ -98,7 +98,7 @@ Partial Public Class frmFullPOS
                     strKSql &= sSql & vbNewLine
                 Next
                 blnReturn = obj.SQLBulkQuery(strKSql)
-                If blnReturn = False Then Me.Cursor = Cursors.Default : Savings = False : Exit Sub
+                If blnReturn = False Then Me.Cursor = Cursors.Default : Savings = False : strKSql = "" : Exit Sub
                 If EditMode = True Then
                     obj.Log("EDIT", "KOT VchNo : " & txtInvNoK.Text & ",Date :" & dtpDateK.Text & " Amount : " & lblTotal.Text, False)
                 Else
@@ -367,7 +367,7 @@ Partial Public Class frmFullPOS
 
 
                 blnReturn = obj.SQLBulkQuery(strSql)
-                If blnReturn = False Then Me.Cursor = Cursors.Default : Savings = False : Exit Sub
+                If blnReturn = False Then Me.Cursor = Cursors.Default : Savings = False : strSql = "" : Exit Sub
                 If EditMode = True Then
                     obj.Log("EDIT", "POS VchNo : " & txtInvNo.Text & ",Date :" & dtpDate.Text & " Amount : " & lblTotal.Text, False)
                 Else

@@ -187,7 +187,7 @@ Partial Public Class frmFullPOS
             Dim NAmt As Double
             NAmt = (Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text))
             If cboMOP.Text = "Mixed" Then
-                NAmt = Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) - Val(lblCardAmount.Text) - OAmt
+                NAmt = Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) - OAmt
             End If
 
             strSql &= "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) " &

@@ -85,11 +85,11 @@ Partial Public Class frmFullPOS
     Public Const KCId As Integer = 9
 
     ''' <summary>
-    ''' Until they are assigned, reference fields such as obj, bs, dt, dtKOT and Ctrl are Nothing,
+    ''' Until they are assigned, reference fields such as bs, dt, dtKOT and Ctrl are Nothing,
     ''' Integer fields are 0, Boolean flags are False, and String fields such as strSql, TaxType and
     ''' PartyGSTIN are Nothing. Code that runs before they are set must allow for these defaults.
     ''' </summary>
-    Dim obj As clsdbConnect
+    Dim obj As New clsdbConnect("")
     Dim RowCount As Integer
     Dim strSql As String
     Dim strKSql As String

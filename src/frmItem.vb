@@ -44,7 +44,7 @@ Public Class frmItem
             If EditMode = True Then
 
                 ' If no row matches RefId, the fields keep the values set by NewEntry.
-                Dim str As String = " SELECT [ItemCode],[ItemName],[CategoryID],[Category],[Description],[MRP],[SRate],[PRate],[HSNCode],[IGST],[CGST],[SGST],[Cess],[CCess],[ItemType],[Unit],[Rack],[RawMaterial],[Expiry],[ROL],[MnfID],[Mnf],[BarcodeType],[BatchCode],[SIncl],[PIncl],[BestByDate],[Active]" & _
+                Dim str As String = " SELECT [ItemCode],[ItemName],[CategoryID],[Category],[Description],[MRP],[SRate],[PRate],[HSNCode],[IGST],[CGST],[SGST],[Cess],[CCess],[ItemType],[Unit],[Rack],[RawMaterial],[Expiry],[ROL],[MnfID],[Mnf],[BarcodeType],[BatchCode],[PLUNo],[SIncl],[PIncl],[BestByDate],[Active]" & _
                                     " FROM [tblItemMaster] WHERE [ItemID] =" & RefId
                 Dim dt As DataTable = obj.GetDataTable(str)
                 For Each r As Object In dt.Rows
@@ -74,6 +74,7 @@ Public Class frmItem
                     chkExpiry.Checked = r.Item("Expiry").ToString
                     cboBarcodeType.Text = r.Item("BarcodeType").ToString
                     txtBatchCode.Text = r.Item("BatchCode").ToString
+                    txtPLUNo.Text = r.Item("PLUNo").ToString
                     chkStatus.Checked = r.Item("Active").ToString
                     If IsDBNull(r("BestByDate")) = False Then
                         txtBestByDate.Text = r.Item("BestByDate").ToString

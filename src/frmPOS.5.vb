@@ -14,9 +14,9 @@ Partial Public Class frmPOS
 
     Private Sub Save(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click, SaveToolStripButton.Click
         If EditMode Then
-            If CheckPermission(VchType, Permissions.EditVch, True) = False Then Exit Sub
+            If CheckPermission(VchType, PermissionAction.Edit, True) = False Then Exit Sub
         Else
-            If CheckPermission(VchType, Permissions.AddVch, True) = False Then Exit Sub
+            If CheckPermission(VchType, PermissionAction.Create, True) = False Then Exit Sub
         End If
         Dim VchID As Integer
         Dim TransName As String

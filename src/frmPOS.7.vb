@@ -70,7 +70,7 @@ Partial Public Class frmPOS
         End If
     End Sub
 
-    Private Sub cboTaxType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboTaxType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTaxType.SelectedIndexChanged
         ' Rows-2 counts the item rows, leaving out the header and the blank entry row.
         Dim RowCount As Integer = grd.Rows - 2
         For i As Integer = 1 To RowCount
@@ -456,8 +456,7 @@ Partial Public Class frmPOS
             "[tblOrderDetails].[Qty],[tblOrderDetails].[Rate],[tblOrderDetails].[Amount] " & _
             " FROM [tblOrder],[tblOrderDetails] WHERE [tblOrder].[OrderId]=[tblOrderDetails].[OrderId] AND [tblOrder].[Processed]='False'" & _
             " AND [tblOrder].[OrderId]=" & OrderId
-        ' This replaces the table that btnPrev and btnNext walk through.
-        dt = obj.GetDataTable(sql)
+        Dim dt As DataTable = obj.GetDataTable(sql)
         For Each ro As DataRow In dt.Rows
             Me.grd.Cell(grd.Rows - 1, KOT).Text = OrderId
             Me.grd.Cell(grd.Rows - 1, Qty).Text = ro("Qty").ToString

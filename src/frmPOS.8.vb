@@ -10,7 +10,7 @@ Partial Public Class frmPOS
     Public Sub OrderLoadDetail(ByVal ItemId As Integer)
         Dim SQl As String = "SELECT [ItemCode],[ItemName],[HSNCode],[MRP],[SRate],[SIncl],[PRate],[CRate],[CGST],[SGST],[IGST],[Cess],[CCess] FROM [tblItemMaster] WHERE [ItemID]=" & ItemId
 
-        dt = obj.GetDataTable(SQl)
+        Dim dt As DataTable = obj.GetDataTable(SQl)
 
         For Each dr As DataRow In dt.Rows
             grd.Cell(grd.Rows - 1, 3).Text = ItemId.ToString
@@ -29,8 +29,10 @@ Partial Public Class frmPOS
             grd.Cell(grd.Rows - 1, CPer).Text = 0
             grd.Cell(grd.Rows - 1, SPer).Text = 0
             grd.Cell(grd.Rows - 1, FCPer).Text = 0
+            grd.Cell(grd.Rows - 1, TPer).Text = 0
 
             If cboTaxType.Text = "GST" Then
+                grd.Cell(grd.Rows - 1, TPer).Text = dr("IGST").ToString
                 ' A sale within the company's own state splits tax into CGST and SGST, with IGST
                 ' 0.
                 If cboState.Text = mdlMain.GCompanyState Then
@@ -38,6 +40,7 @@ Partial Public Class frmPOS
                     grd.Cell(grd.Rows - 1, CPer).Text = dr("CGST").ToString
                     grd.Cell(grd.Rows - 1, SPer).Text = dr("SGST").ToString
                 ElseIf cboState.Text = "Kerala - 32" Then
+                    grd.Cell(grd.Rows - 1, IPer).Text = dr("IGST").ToString
                     If cboBillType.Text = "NONE" Or cboBillType.Text = "GSTR1 B2CS" Then
                         Dim tempTaxableAmt As Double = Val(dr("IGST"))
                         If tempTaxableAmt > 5.0 Then

@@ -64,7 +64,7 @@ Partial Public Class frmPOS
     ''' Each name in this declaration carries its own As clause, so obj and RowCount have different
     ''' types. RowCount starts at 0.
     ''' </summary>
-    Private obj As clsdbConnect, RowCount As Integer
+    Private obj As New clsdbConnect(""),  RowCount As Integer
     ''' <summary>
     ''' Both fields are Public, so code outside the form can set them. Until then, VchType is
     ''' Nothing and CDNClosing is False.

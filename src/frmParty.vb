@@ -133,9 +133,9 @@ Public Class frmParty
         If EditMode Then
             ' The permission check uses the Party text ("Customer" or the other value) as its
             ' subject.
-            If Not CheckPermission(Party, Permission.Modifly, True) Then Exit Sub
+            If Not CheckPermission(Party, PermissionAction.Edit, True) Then Exit Sub
         Else
-            If Not CheckPermission(Party, Permission.Add, True) Then Exit Sub
+            If Not CheckPermission(Party, PermissionAction.Create, True) Then Exit Sub
         End If
         Dim sql As String
         Dim Type As String
@@ -331,6 +331,7 @@ Public Class frmParty
         sql = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[CrLID],[Particulars],[Particulars1]," & DrCr1 & ",[VchId],[Set]) VALUES(" & accID & ",'','OpeningBalance','" & FyStartDate.Date & "'," & lid & "," & lid1 & ",'" & SqlText(Particulars1) & "','" & SqlText(txtCode.Text) & "'," & Val(txtOpBalance.Text) & "," & ID & ",0)"
         If obj.ExecuteQuery(sql) = 0 Then VoucherInsert = True
 
+        accID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
         sql = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[CrLID],[Particulars],[Particulars1]," & DrCr2 & ",[VchId],[Set]) VALUES(" & accID & ",'','OpeningBalance','" & FyStartDate.Date & "'," & lid1 & "," & lid & ",'" & Particulars & "','" & SqlText(txtCode.Text) & "'," & Val(txtOpBalance.Text) & "," & ID & ",0)"
         If obj.ExecuteQuery(sql) = 0 Then VoucherInsert = True
 

@@ -148,7 +148,7 @@ Partial Public Class frmPurchase
                         pSave = True
                     End If
                 End If
-                pSave = VoucherInsert(mailID)
+                If VoucherInsert(mailID) Then pSave = True
             End If
 
             If BarCode = True Then

@@ -515,7 +515,7 @@ Partial Public Class frmPurchase
         SaveSetting("RALVOVAN", "PurchaseWindow", "Printer", cboPrinter.Text)
     End Sub
 
-    Private Sub chkAutoPrint_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkAutoPrint_CheckedChanged(sender As Object, e As EventArgs) Handles chkAutoPrint.CheckedChanged
         SaveSetting("RALVOVAN", "PurchaseWindow", "AutoPrint", chkAutoPrint.Checked)
     End Sub
 

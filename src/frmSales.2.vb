@@ -27,11 +27,11 @@ Partial Public Class frmSales
     Public WithEvents txtMobileNo As System.Windows.Forms.TextBox
     Public WithEvents lblTokenNo As System.Windows.Forms.Label
 
-    Private Sub frmSales_Activated(sender As Object, e As System.EventArgs)
+    Private Sub frmSales_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
         If BarCode = True Then grd.Cell(grd.Rows - 1, 2).SetFocus()
     End Sub
 
-    Private Sub frmSales_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmSales_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Closing asks for confirmation only when the grid has more than two rows and an existing
         ' bill is not being edited.
         If grd.Rows > 2 And EditMode = False Then
@@ -45,13 +45,13 @@ Partial Public Class frmSales
         Call SaveWindow()
     End Sub
 
-    Private Sub frmSales_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmSales_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Escape goes through FormClosing, so the unsaved-bill prompt still applies.
         If e.KeyCode = Keys.F2 Then Call Save(sender, e)
         If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
-    Private Sub frmSales_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmSales_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cboMOP.SelectedIndex = 0
         cboTaxType.SelectedIndex = 1
         cboSalesOrder.SelectedIndex = 0

@@ -44,7 +44,7 @@ Partial Public Class frmSales
         grd.Cell(e, FCAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) * Val(grd.Cell(e, FCPer).Text) / 100, GCurrencyRound).ToString("0.00")
         ' Math.Round rounds half to even by default, which the other roundings in this method use.
         ' Only the net amount uses AwayFromZero.
-        grd.Cell(e, NetAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) + Val(grd.Cell(e, Ntxbl).Text) + Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString("0.00")
+        grd.Cell(e, NetAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) + Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString("0.00")
         Summation()
     End Sub
 
@@ -96,16 +96,17 @@ Partial Public Class frmSales
         ' non-numeric text counts as 0.
         lblTotal.Text = Val(lblNetAmt.Text) + Val(txtOtherExpense.Text) - Val(txtDiscount.Text)
         If GAutoRoundoff = False Then
+            ' The manual round-off in the box is added and kept.
             lblTotal.Text = Val(lblTotal.Text) + Val(txtRoundOff.Text)
+        Else
+            ' txtRoundOff holds the change made by the rounding below.
+            Dim dAmt As Double
+            dAmt = Val(lblTotal.Text)
+            ' For example, with GBillAmountRound 0 a total of 1234.56 becomes 1235 and txtRoundOff
+            ' becomes 0.44.
+            lblTotal.Text = Math.Round(Val(lblTotal.Text), GBillAmountRound, MidpointRounding.AwayFromZero).ToString
+            txtRoundOff.Text = (Val(lblTotal.Text) - dAmt).ToString("0.00")
         End If
-        ' dAmt is read after any manual round-off has been added. txtRoundOff then holds only the
-        ' change made by the rounding below.
-        Dim dAmt As Double
-        dAmt = Val(lblTotal.Text)
-        ' For example, with GBillAmountRound 0 a total of 1234.56 becomes 1235 and txtRoundOff
-        ' becomes 0.44.
-        lblTotal.Text = Math.Round(Val(lblTotal.Text), GBillAmountRound, MidpointRounding.AwayFromZero).ToString
-        txtRoundOff.Text = (Val(lblTotal.Text) - dAmt).ToString("0.00")
 
         ' These totals are rounded only after the loop, so per-row values are summed at full
         ' precision.

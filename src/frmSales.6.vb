@@ -20,9 +20,9 @@ Partial Public Class frmSales
         Dim blnPrint As Boolean = True
 
         If EditMode = True Then
-            If CheckPermission(VchType, ePermission.EditEnabled, True) = False Then Exit Sub
+            If CheckPermission(VchType, PermissionAction.Edit, True) = False Then Exit Sub
         Else
-            If Not CheckPermission(VchType, ePermission.CreateEnabled, True) = True Then Exit Sub
+            If Not CheckPermission(VchType, PermissionAction.Create, True) = True Then Exit Sub
         End If
 
         Dim blnBarCode As Boolean
@@ -422,10 +422,12 @@ Partial Public Class frmSales
 
 
             ' If the batch fails, nothing after this point runs: no kitchen orders are closed,
-            ' nothing is logged and the form is not cleared, so the entry is still there to retry.
+            ' nothing is logged and the form is not cleared, so the entry is still there to retry;
+            ' the failed statements are dropped so that the retry builds them afresh.
             Dim blnTrn As Boolean = obj.SQLBulkQuery(strSql)
             If blnTrn = False Then
                 Me.Cursor = Cursors.Default
+                strSql = ""
                 Exit Sub
             End If
 

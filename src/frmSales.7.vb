@@ -133,7 +133,7 @@ Partial Public Class frmSales
         End If
     End Sub
 
-    Private Sub frmSales_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmSales_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         ' The form size comes from the screen bounds, with a different margin on screens over 1024
         ' pixels wide.
@@ -361,7 +361,6 @@ Partial Public Class frmSales
                 strSql += strTmp1 & vbNewLine
                 tLID += 1
 
-                tLID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 strTmp1 = "INSERT INTO [tblAccounts] " & _
                     "([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set]) " & _
                     "VALUES(" & tLID & ",'" & InvNo & "','" & VchType & "','" & dtpDate.Value.Date & "'," & _

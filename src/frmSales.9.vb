@@ -92,7 +92,7 @@ Partial Public Class frmSales
     End Sub
     Public Sub OrderLoad(ByVal OrderId As Integer)
         Dim strSQL As String = "SELECT [OrderNo],[Table],[Party],[Narration],[Waiter] FROM [tblOrder] WHERE [OrderId]=" & OrderId
-        dt = obj.GetDataTable(strSQL)
+        Dim dt As DataTable = obj.GetDataTable(strSQL)
         For Each dr As DataRow In dt.Rows
             ' A failure on one header field skips the rest of that order's header. The item lines
             ' below still load.
@@ -131,7 +131,7 @@ Partial Public Class frmSales
     End Sub
     Public Sub OrderLoadDetail(ByVal ItemId As Integer)
         Dim strSQL As String = "SELECT [ItemCode],[ItemName],[HSNCode],[MRP],[SRate],[SIncl],[PRate],[CRate],[CGST],[SGST],[IGST],[Cess],[CCess],[BarCodeType],[BatchCode] FROM [tblItemMaster] WHERE [ItemID]=" & ItemId
-        dt = obj.GetDataTable(strSQL)
+        Dim dt As DataTable = obj.GetDataTable(strSQL)
         For Each dr As DataRow In dt.Rows
             grd.Cell(grd.Rows - 1, 3).Text = ItemId.ToString
             grd.Cell(grd.Rows - 1, 4).Text = dr("ItemCode").ToString

@@ -99,7 +99,7 @@ Partial Public Class frmSales
     ''' A class-level Dim is Private, so obj, RowCount and dt are visible only inside frmSales. Each
     ''' starts as Nothing or 0 until it is assigned.
     ''' </summary>
-    Dim obj As clsdbConnect
+    Dim obj As New clsdbConnect("")
     Dim RowCount As Integer
 
     ''' <summary>

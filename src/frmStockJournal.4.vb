@@ -4,15 +4,15 @@ Partial Public Class frmStockJournal
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Saving checks the permission for the current mode (Modify when editing, Add otherwise). It
+    ''' Saving checks the permission for the current mode (Edit when editing, Create otherwise). It
     ''' then validates the grid and writes the header, item lines, stock history and, for returns,
     ''' account entries inside one transaction.
     ''' </summary>
     Private Sub Save(sender As Object, e As EventArgs) Handles SaveToolStripButton.Click
         If EditMode = True Then
-            If CheckPermission(VchType, PermissionType.Modify, True) = False Then Exit Sub
+            If CheckPermission(VchType, PermissionAction.Edit, True) = False Then Exit Sub
         Else
-            If CheckPermission(VchType, PermissionType.Add, True) = False Then Exit Sub
+            If CheckPermission(VchType, PermissionAction.Create, True) = False Then Exit Sub
         End If
         Dim c As String
         Dim IsFail As Boolean
@@ -134,7 +134,7 @@ Partial Public Class frmStockJournal
                     & ",[Discount] =" & Val(txtDiscount.Text) _
                     & ",[TaxableAmt] =" & Val(lblTaxableAmt.Text) & "" _
                     & ",[NonTaxableAmt]=" & Val(lblNonTaxAmt.Text) _
-                    & ",[ItemDiscount]=" & lblItemDiscount.Text _
+                    & ",[ItemDiscount]=" & Val(lblItemDiscount.Text) _
                     & ",[NetAmt]=" & Val(lblNetAmt.Text) _
                     & ",[RoundOff] =" & Val(txtRoundOff.Text) _
                     & ",[BillAmount] =" & Val(lblTotal.Text) _
@@ -209,7 +209,7 @@ Partial Public Class frmStockJournal
                     c = "DELETE FROM [tblAccounts] WHERE [TrType]='" & VchType & "' AND [VchID]=" & RefID
                     If obj.ExecuteQuery(c) = 0 Then IsFail = True
                 End If
-                IsFail = VoucherInsert(lngMID)
+                If VoucherInsert(lngMID) Then IsFail = True
             End If
             ' The log entry is written before the commit decision, so it is recorded even when the
             ' save rolls back.

@@ -5,13 +5,6 @@ Partial Public Class frmStockJournal
     Inherits System.Windows.Forms.Form
 
     Public Const SRP As Integer = 12
-    Public Const MRP As Integer = 15
-    Public Const DisAmt As Integer = 18
-    Public Const Amt As Integer = 20
-    Public Const Ntxbl As Integer = 22
-    Public Const CPer As Integer = 23
-    Public Const SPer As Integer = 25
-    Public Const CSAmt As Integer = 30
 
     Private Sub cboParty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboParty.KeyDown
         If e.KeyCode = Keys.F3 Then
@@ -301,7 +294,10 @@ Partial Public Class frmStockJournal
     End Sub
 
     Private Sub NewToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click
+        ' A new voucher is saved as new even after a saved one was shown, as after a save.
+        EditMode = False
         NewEntry()
+        Bind()
     End Sub
 
     Private Sub grd_CellChange(ByVal Sender As Object, ByVal e As FlexCell.Grid.CellChangeEventArgs) Handles grd.CellChange

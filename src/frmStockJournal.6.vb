@@ -7,24 +7,7 @@ Partial Public Class frmStockJournal
     ''' Column indexes into grd. Row 0 is the header row and the last row is kept blank for the next
     ''' entry.
     ''' </summary>
-    Public Const PRate As Integer = 10
-    Public Const CRat As Integer = 11
-    Public Const SRate As Integer = 13
     Public Const MEP As Integer = 14
-    Public Const CAmt As Integer = 24
-    Public Const SAmt As Integer = 26
-    Public Const IPer As Integer = 27
-    Public Const IAmt As Integer = 28
-    Public Const CSPer As Integer = 29
-    Public Const FCPer As Integer = 31
-    Public Const FCAmt As Integer = 32
-    Public Const PInc As Integer = 35
-    Public Const SInc As Integer = 36
-    Public Const BCT As Integer = 37
-    Public Const HSN As Integer = 38
-    Public Const CCPer As Integer = 39
-    Public Const Exp As Integer = 41
-    Public Const TPer As Integer = 42
     ''' <summary>
     ''' Fills the active grid row from the batch and its item. With WMFlag set, the quantity comes
     ''' from Wt and the scanned batch code is written to column 2.

@@ -33,19 +33,7 @@ Partial Public Class frmStockJournal
     Public Const ICo = 4
     Public Const INa = 5
     Public Const QtyIn = 6
-    Public Const QtyOut = 7
-    Public Const FreeIn = 8
-    Public Const FreeOut = 9
     Public Const GroAmt = 16
-    Public Const DisPer = 17
-    Public Const EXD = 19
-    Public Const txbl = 21
-    Public Const Ntxbl = 22
-    Public Const CSAmt = 30
-    Public Const TaxAmt = 33
-    Public Const NetAmt = 34
-    Public Const HSN = 38
-    Public Const CCAmt = 40
 
 
     ''' <summary>

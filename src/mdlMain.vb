@@ -48,8 +48,8 @@ Module mdlMain
     Public GQRPrefix As String = "$$"
 
     Public DataSource As String
-    Public Trans As SqlTransaction
-    Public cn As SqlConnection
+    Public Trans As MySqlTransaction
+    Public cn As MySqlConnection
 
     Public BillWise As Boolean
 

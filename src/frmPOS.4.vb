@@ -122,6 +122,7 @@ Partial Public Class frmPOS
                             grd.Cell(grd.Rows - 1, CPer).Text = row.Item("CGST").ToString()
                             grd.Cell(grd.Rows - 1, SPer).Text = row.Item("SGST").ToString()
                         ElseIf cboState.Text = "Kerala - 32" Then
+                            grd.Cell(grd.Rows - 1, IPer).Text = row.Item("IGST").ToString()
                             ' Flood cess is added only for bills typed NONE or GSTR1 B2CS and only
                             ' when the IGST rate is above 5.
                             If cboBillType.Text = "NONE" Or cboBillType.Text = "GSTR1 B2CS" Then
