@@ -81,6 +81,8 @@ Namespace FlexCell
         Public Sub New()
             SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or
                      ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
+            ' Not a focus container: otherwise Focus() on the grid hands the focus back to the
+            ' hidden editor (Mono) and the grid never gets it back after an edit.
             SetStyle(ControlStyles.ContainerControl, False)
             BackColor = SystemColors.Window
             For Each ed As Control In New Control() {txt, dtp}
@@ -361,7 +363,7 @@ Namespace FlexCell
             EnsureVisible()
             SetEditorText(text)
             editor.Font = DefaultFont
-            editor.Bounds = CellRect(r, c)
+            PlaceEditor()
             editor.Visible = True
             editor.BringToFront()
             editor.Focus()
@@ -675,8 +677,16 @@ Namespace FlexCell
             hsb.LargeChange = pageCols
             hsb.Value = leftIdx
             syncing = False
-            If editor IsNot Nothing Then editor.Bounds = CellRect(editRow, editCol)
+            PlaceEditor()
             Invalidate()
+        End Sub
+
+        ' Over the edited cell; the single-line TextBox keeps its own height, so it is centred.
+        Private Sub PlaceEditor()
+            If editor Is Nothing Then Return
+            Dim rc = CellRect(editRow, editCol)
+            If editor Is txt Then rc = New Rectangle(rc.X + 2, rc.Y + (rc.Height - txt.Height) \ 2, rc.Width - 4, txt.Height)
+            editor.Bounds = rc
         End Sub
 
         Protected Overrides Sub OnResize(e As EventArgs)

@@ -1,0 +1,108 @@
+Imports System.Reflection
+
+''' <summary>
+''' The program's start as MyApplication_Startup runs it (server file, StartUp with its restore,
+''' login to DEMO as admin, LoadGlobals, UpdateDB), on the tests' own fresh stand-in server
+''' (127.0.0.1:3317, started by tests/run.sh). Every test class shares it.
+''' </summary>
+Public Class ProgramFixture
+    Public Shared ReadOnly Res As String = Path.Combine(Application.StartupPath, "Resources")
+
+    Public Sub New()
+        Ui.Start()
+        Directory.CreateDirectory(Res)
+        File.WriteAllLines(Path.Combine(Res, "ServerName.ini"), {"127.0.0.1,3317", "SERVER"})
+        File.Delete(Path.Combine(Res, "dbLog.txt"))
+        StartUp()
+        Dim login As frmLogin = Ui.Login("DEMO", "admin", "admin")
+        LoadGlobals(login.User)
+        UpdateDB(False, "", True)
+        Ui.Main.Show()
+    End Sub
+End Class
+
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramFixture)
+End Class
+
+''' <summary>
+''' Answers the program's modal windows while a test runs: message boxes (their texts are kept in
+''' Messages) get Answer, input boxes their default, other dialogs the test's OnDialog.
+''' </summary>
+Public Module Ui
+    Public Messages As New List(Of String)
+    Public Answer As DialogResult = DialogResult.Yes
+    Public OnDialog As Action(Of Form)
+    Private WithEvents Tick As Timer
+
+    Public Sub Start()
+        If Tick IsNot Nothing Then Exit Sub
+        Tick = New Timer With {.Interval = 50}
+        Tick.Start()
+    End Sub
+
+    Private Sub Tick_Tick(sender As Object, e As EventArgs) Handles Tick.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse Not f.Visible Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.DialogResult = Answer
+            ElseIf f.GetType() Is GetType(Form) Then
+                f.DialogResult = DialogResult.OK
+            ElseIf OnDialog IsNot Nothing Then
+                Dim a As Action(Of Form) = OnDialog
+                OnDialog = Nothing
+                a(f)
+            End If
+            Exit For
+        Next
+    End Sub
+
+    ''' <summary>The program's own instance of a form, as its code names it (frmMain, frmBatchSearch...).</summary>
+    Public ReadOnly Property Forms As Object
+        Get
+            Return Trader.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public ReadOnly Property Main As frmMain
+        Get
+            Return Trader.My.MyProject.Forms.frmMain
+        End Get
+    End Property
+
+    ''' <summary>Lets the window's queued events run, as the user's pause would.</summary>
+    Public Sub Pump()
+        For i As Integer = 1 To 5
+            Application.DoEvents()
+        Next
+    End Sub
+
+    ''' <summary>The login dialog, filled in and confirmed as the user does.</summary>
+    Public Function Login(company As String, user As String, password As String) As frmLogin
+        Dim f As New frmLogin
+        f.Show()
+        f.cboCompany.SelectedIndex = f.cboCompany.FindString("(" & company & ")")
+        f.txtUserName.Text = user
+        f.txtPassword.Text = password
+        f.btnOK.PerformClick()
+        Pump()
+        Return f
+    End Function
+
+    ''' <summary>A private member of a form, read as the form's own code reads it.</summary>
+    Public Function Field(Of T)(o As Object, name As String) As T
+        Return CType(o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(o), T)
+    End Function
+
+    ''' <summary>Runs a private handler of a form, as its control's event would.</summary>
+    Public Sub Raise(o As Object, handler As String, ParamArray args() As Object)
+        o.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(o, args)
+    End Sub
+
+    ''' <summary>One value from the current company's database.</summary>
+    Public Function Value(sql As String) As String
+        Return New clsdbConnect("").GetValue(sql)
+    End Function
+End Module
