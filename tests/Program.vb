@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>
 ''' The program's start as MyApplication_Startup runs it (server file, StartUp with its restore,
 ''' login to DEMO as admin, LoadGlobals, UpdateDB), on the tests' own fresh stand-in server
-''' (127.0.0.1:3317, started by tests/run.sh). Every test class shares it.
+''' (127.0.0.1, port TRADER_DB_PORT or 3317, started by tests/run.sh). Every test class shares it.
 ''' </summary>
 Public Class ProgramFixture
     Public Shared ReadOnly Res As String = Path.Combine(Application.StartupPath, "Resources")
@@ -11,7 +11,7 @@ Public Class ProgramFixture
     Public Sub New()
         Ui.Start()
         Directory.CreateDirectory(Res)
-        File.WriteAllLines(Path.Combine(Res, "ServerName.ini"), {"127.0.0.1,3317", "SERVER"})
+        File.WriteAllLines(Path.Combine(Res, "ServerName.ini"), {"127.0.0.1," & If(Environment.GetEnvironmentVariable("TRADER_DB_PORT"), "3317"), "SERVER"})
         File.Delete(Path.Combine(Res, "dbLog.txt"))
         StartUp()
         Dim login As frmLogin = Ui.Login("DEMO", "admin", "admin")
