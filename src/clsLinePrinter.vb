@@ -1,15 +1,15 @@
-' Sends raw output (bill text, barcode label text, printer escape codes) to a printer by name.
-' It goes through the CUPS spooler (`lp -d <printer> -o raw <file>`), since Windows' spooler DLL
-' is not to be had here.
+' Sends bill and label text, and printer escape codes, to a printer by name through the CUPS
+' spooler (`lp -d <printer> <file>`), since Windows' spooler DLL is not to be had here. Text goes
+' through the queue's own text filter (a raw queue takes it as it is); escape codes go raw.
 Public Class clsLinePrinter
 
     ''' <summary>
-    ''' Prints the text file FilePath as it is (no driver formatting). True when lp accepted it.
+    ''' Prints the text file FilePath. True when lp accepted it.
     ''' </summary>
     Public Function BillPrint(ByVal Printer As String, ByVal FilePath As String) As Boolean
         Try
             ' The file is read here, so its path goes through the same mapping as the writer's.
-            Return SendRaw(Printer, System.IO.File.ReadAllBytes(FilePath))
+            Return Send(Printer, System.IO.File.ReadAllBytes(FilePath), False)
         Catch ex As Exception
             Return False
         End Try
@@ -23,15 +23,15 @@ Public Class clsLinePrinter
         For i As Integer = 0 To Data.Length - 1
             Bytes(i) = CByte(AscW(Data(i)) And &HFF)
         Next
-        Return SendRaw(Printer, Bytes)
+        Return Send(Printer, Bytes, True)
     End Function
 
-    Private Function SendRaw(ByVal Printer As String, ByVal Bytes As Byte()) As Boolean
+    Private Function Send(ByVal Printer As String, ByVal Bytes As Byte(), ByVal Raw As Boolean) As Boolean
         Dim TempFile As String = System.IO.Path.GetTempFileName()
         Try
             System.IO.File.WriteAllBytes(TempFile, Bytes)
             Dim psi As New ProcessStartInfo("lp")
-            psi.Arguments = "-d """ & Printer.Replace("""", "") & """ -o raw """ & TempFile & """"
+            psi.Arguments = "-d """ & Printer.Replace("""", "") & """ " & If(Raw, "-o raw ", "") & """" & TempFile & """"
             psi.UseShellExecute = False
             psi.CreateNoWindow = True
             psi.RedirectStandardOutput = True
