@@ -40,22 +40,29 @@ Public Class clsdbConnect
         If c IsNot cn Then c.Dispose()
     End Sub
 
+    ' cn serves one command at a time: the forms' background workers use it too.
+    Private Shared ReadOnly CnLock As New Object
+
     Private Function Run(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Dim c As MySqlConnection = Open()
-        Try
-            Return SqlServer.Exec(sql, c, If(c Is cn AndAlso InTrans(), Trans, Nothing), values)
-        Finally
-            Done(c)
-        End Try
+        SyncLock CnLock
+            Dim c As MySqlConnection = Open()
+            Try
+                Return SqlServer.Exec(sql, c, If(c Is cn AndAlso InTrans(), Trans, Nothing), values)
+            Finally
+                Done(c)
+            End Try
+        End SyncLock
     End Function
 
     Private Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Dim c As MySqlConnection = Open()
-        Try
-            Return SqlServer.Query(sql, c, If(c Is cn AndAlso InTrans(), Trans, Nothing), values)
-        Finally
-            Done(c)
-        End Try
+        SyncLock CnLock
+            Dim c As MySqlConnection = Open()
+            Try
+                Return SqlServer.Query(sql, c, If(c Is cn AndAlso InTrans(), Trans, Nothing), values)
+            Finally
+                Done(c)
+            End Try
+        End SyncLock
     End Function
 
     ' The first column of the first row; Nothing when there is no row.
@@ -176,9 +183,10 @@ Public Class clsdbConnect
         End Try
     End Function
 
-    Public Function isExist(ByVal sql As String) As Boolean
+    ''' <summary>True when the query gives a row. values are bound as @p0, @p1, ...</summary>
+    Public Function isExist(ByVal sql As String, ByVal ParamArray values() As Object) As Boolean
         Try
-            Return Rows(sql).Rows.Count > 0
+            Return Rows(sql, values).Rows.Count > 0
         Catch ex As Exception
             SqlServer.Report(ex, sql)
             Return False
@@ -229,6 +237,12 @@ Public Class clsdbConnect
     ''' is open). True when all of them ran and were committed.
     ''' </summary>
     Public Function SQLBulkQuery(ByVal sql As String) As Boolean
+        SyncLock CnLock
+            Return Bulk(sql)
+        End SyncLock
+    End Function
+
+    Private Function Bulk(ByVal sql As String) As Boolean
         Dim c As MySqlConnection = Nothing
         Dim t As MySqlTransaction = Nothing
         Dim joined As Boolean
