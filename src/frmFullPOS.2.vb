@@ -51,8 +51,7 @@ Partial Public Class frmFullPOS
         cboCopy.SelectedIndex = 0
         cboKOTCopy.SelectedIndex = 0
 
-        ' When GST is True, TaxType is not set here.
-        If GST = False Then TaxType = "<NONE>"
+        If GST = False Then TaxType = "<NONE>" Else TaxType = "GST"
 
         ' The worker starts here and runs alongside the rest of Load.
         bw.RunWorkerAsync()

@@ -218,7 +218,7 @@ Partial Public Class frmFullPOS
                     End If
                     III = IPer
                     strSql &= "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) " &
-                                   "VALUES(" & AccId & ",'" & txtInvNo.Text.Replace("'", "''") & "','POS','" & dtpDate.Value.Date & "'," & IID & ",'Cr'," & III & ",'" & Particulars & "','" & Narration1.Replace("'", "''") & "'," & Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "'," & ID & "," & Int & ")" & vbCrLf
+                                   "VALUES(" & AccId & ",'" & txtInvNo.Text.Replace("'", "''") & "','POS','" & dtpDate.Value.Date & "'," & IID & ",'Dr'," & III & ",'" & Particulars & "','" & Narration1.Replace("'", "''") & "'," & Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "'," & ID & "," & Int & ")" & vbCrLf
                     AccId += 1
                     strSql &= "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set]) " &
                                    "VALUES(" & AccId & ",'" & txtInvNo.Text.Replace("'", "''") & "','POS','" & dtpDate.Value.Date & "'," & III & ",'Cr'," & IID & ",'" & Particulars & "','" & Narration & "'," & Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "'," & ID & ",1)" & vbCrLf

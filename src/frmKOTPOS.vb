@@ -483,7 +483,7 @@ Public Class frmKOTPOS
     Private Sub cboParty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboParty.KeyDown
         If e.KeyCode = Keys.F3 Then
             Dim f As New frmParty
-            f.LoadWindow("Customer", False, 0, True, "", Me)
+            f.LoadWindow("Customer", False, 0, True, "KOTPOS", Me)
             f.ShowDialog()
         End If
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Tab Then

@@ -28,7 +28,8 @@ End Class
 
 ''' <summary>
 ''' Answers the program's modal windows while a test runs: message boxes (their texts are kept in
-''' Messages) get Answer, input boxes their default, other dialogs the test's OnDialog.
+''' Messages) get Answer, input boxes their default, other dialogs the test's OnDialog; the newest
+''' modal window first.
 ''' </summary>
 Public Module Ui
     Public Messages As New List(Of String)
@@ -43,7 +44,7 @@ Public Module Ui
     End Sub
 
     Private Sub Tick_Tick(sender As Object, e As EventArgs) Handles Tick.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
             If Not f.Modal OrElse Not f.Visible Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))

@@ -17,7 +17,7 @@ dotnet build tests/Trader.Tests.vbproj -nologo -v q || exit 1
 cp -n "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* tests/bin/
 export MONO_IOMAP=all
 out=$(mktemp)
-xvfb-run -a mono tests/bin/xunit.console.exe tests/bin/Trader.Tests.dll -parallel none -noshadow "$@" 2>&1 | tee "$out"
+timeout 1800 xvfb-run -a mono tests/bin/xunit.console.exe tests/bin/Trader.Tests.dll -parallel none -noshadow "$@" 2>&1 | tee "$out"
 total=$(grep -o 'Total: [0-9]*' "$out" | tail -1 | grep -o '[0-9]*')
 failed=$(grep -o 'Failed: [0-9]*' "$out" | tail -1 | grep -o '[0-9]*')
 errors=$(grep -o 'Errors: [0-9]*' "$out" | tail -1 | grep -o '[0-9]*')
