@@ -11,6 +11,7 @@ Public Class frmParty
     Dim frmSJ As frmStockJournal
     Dim frmPO As frmPOS
     Dim frmFPO As frmFullPOS
+    Dim frmKP As frmKOTPOS
 
     ''' <summary>
     ''' KeyPreview is on, so F2 and Esc reach the form whichever control has focus.
@@ -117,6 +118,8 @@ Public Class frmParty
             frmS = _frm
         ElseIf _Window = "Purchase" Then
             frmP = _frm
+        ElseIf _Window = "KOTPOS" Then
+            frmKP = _frm
         Else
             frmSJ = _frm
         End If
@@ -223,6 +226,8 @@ Public Class frmParty
                             AddItemData(frmS.cboParty, pTblID, txtCode.Text)
                         ElseIf Window = "Purchase" Then
                             AddItemData(frmP.cboParty, pTblID, txtCode.Text)
+                        ElseIf Window = "KOTPOS" Then
+                            AddItemData(frmKP.cboParty, pTblID, txtCode.Text)
                         Else
                             AddItemData(frmSJ.cboParty, pTblID, txtCode.Text)
                         End If

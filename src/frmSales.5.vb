@@ -23,7 +23,7 @@ Partial Public Class frmSales
             ' is 118*18/118 = 18.00 and txbl is 100.00.
             grd.Cell(e, TaxAmt).Text = Math.Round(Val(grd.Cell(e, Amt).Text) * rt2 / (100 + rt2), GCurrencyRound).ToString("0.00")
             grd.Cell(e, txbl).Text = Math.Round(Val(grd.Cell(e, Amt).Text) - Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound).ToString("0.00")
-            grd.Cell(e, Ntxbl).Text = Math.Round(Val(grd.Cell(e, DisAmt).Text), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, Ntxbl).Text = If(rt2 = 0, Math.Round(Val(grd.Cell(e, txbl).Text), GCurrencyRound).ToString("0.00"), "0")
         End If
 
         If grd.Cell(e, taxInc).Text = "False" Then
@@ -32,7 +32,7 @@ Partial Public Class frmSales
             grd.Cell(e, Amt).Text = Math.Round(Val(grd.Cell(e, groAmt).Text) - Val(grd.Cell(e, DisAmt).Text), GCurrencyRound).ToString("0.00")
             grd.Cell(e, TaxAmt).Text = Math.Round(Val(grd.Cell(e, Amt).Text) * rt2 / 100, GCurrencyRound).ToString("0.00")
             grd.Cell(e, txbl).Text = Math.Round(Val(grd.Cell(e, Amt).Text), GCurrencyRound).ToString("0.00")
-            grd.Cell(e, Ntxbl).Text = Math.Round(Val(grd.Cell(e, DisAmt).Text), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, Ntxbl).Text = If(rt2 = 0, Math.Round(Val(grd.Cell(e, txbl).Text), GCurrencyRound).ToString("0.00"), "0")
         End If
         ' Each levy is rounded on its own from txbl, so their sum can differ from the rounded
         ' TaxAmt by a paisa or so.

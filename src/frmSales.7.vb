@@ -321,7 +321,7 @@ Partial Public Class frmSales
                     strTmp1 = "INSERT INTO [tblAccounts] " & _
                         "([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) " & _
                         "VALUES(" & tLID & ",'" & InvNo & "','" & VchType & "','" & dtpDate.Value.Date & "'," & _
-                        DrLID & ",'Cr'," & CrLID & ",'" & LName1 & "','" & Part & "'," & _
+                        DrLID & ",'Dr'," & CrLID & ",'" & LName1 & "','" & Part & "'," & _
                         Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Narration & "'," & _
                         ID & "," & Set1 & ")"
 

@@ -517,7 +517,9 @@ Partial Public Class frmSales
     End Sub
 
     Private Sub bw_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bw.DoWork
-        AccessControl()
+        ' Posted to the window's thread: under Mono InvokeRequired stays False until Load has
+        ' returned, so AccessControl's own check would let it run here, beside the window's queries.
+        BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf AccessControl))
     End Sub
 
 End Class
