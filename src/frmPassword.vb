@@ -4,11 +4,12 @@ Public Class frmPassword
 
     ''' <summary>
     ''' Called before ShowDialog. A correct password sets Caller.Authenticate = True; any other
-    ''' ending leaves it as it was.
+    ''' ending leaves it False, whatever an earlier dialog set.
     ''' </summary>
     Public Sub LoadWindow(ByVal _Caller As Object, ByVal _Level As Integer)
         Caller = _Caller
         Level = _Level
+        Caller.Authenticate = False
     End Sub
 
     Private Sub frmPassword_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -45,6 +45,9 @@ Public Class frmReceiptPaymentReport
         FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", True)
         ' Inserted after FillItemData so "<ALL>" stays first in the list.
         cboSalesMan.Items.Insert(0, "<ALL>")
+        ' Mono leaves the selection on the inserted "<ALL>" while the box still shows the first
+        ' salesman; the item shown is selected again, as Windows keeps it.
+        cboSalesMan.SelectedIndex = cboSalesMan.FindStringExact(cboSalesMan.Text)
         cboVchType.SelectedIndex = 0
         trvMain.ExpandAll()
         ' Values are set while the default wide range applies; narrowing the range afterwards

@@ -591,6 +591,7 @@ Module mdlMain
             dt = cs.GetDataTable("SELECT [InvId],[InvNo],[InvDate],[Qty],[Party],[BillAmt] FROM [" & DataBaseName & "].[dbo].[tblSales] WHERE ([VchType]='Sales' OR [VchType]='POS') AND [Sync]='False' ORDER BY [InvId]")
             For Each r As DataRow In dt.Rows
                 cl.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSales] WHERE [UserId]=" & Uid & " AND [InvId]=" & r("InvID"))
+                cl.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSalesItem] WHERE [UserId]=" & Uid & " AND [InvId]=" & r("InvID"))
 
                 cl.ExecuteQuery("INSERT INTO [RSTLive].[dbo].[tblSales] ([InvId],[InvNo],[InvDate],[Party],[Qty],[BillAmt],[UserID]) VALUES (" & r("InvID") & ",'" & Replace(r("InvNo").ToString, "'", "''") & "','" & r("InvDate").ToString & "','" & Replace(r("Party").ToString, "'", "''") & "'," & Val(r("Qty")) & "," & Val(r("BillAmt")) & "," & Uid & ")")
                 Dim dts As DataTable

@@ -36,6 +36,9 @@ Public Module Ui
     Public Answer As DialogResult = DialogResult.Yes
     Public OnDialog As Action(Of Form)
     Private WithEvents Tick As Timer
+    ' Every window the program opened stays referenced until the run ends: under Mono the finalizer
+    ' of an undisposed form can fail and end the test process.
+    Private ReadOnly Opened As New HashSet(Of Form)
 
     Public Sub Start()
         If Tick IsNot Nothing Then Exit Sub
@@ -44,6 +47,7 @@ Public Module Ui
     End Sub
 
     Private Sub Tick_Tick(sender As Object, e As EventArgs) Handles Tick.Tick
+        Opened.UnionWith(Application.OpenForms.Cast(Of Form))
         For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
             If Not f.Modal OrElse Not f.Visible Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
