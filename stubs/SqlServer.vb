@@ -10,7 +10,8 @@
 '   - SELECT DB_NAME(database_id) ... FROM sys.databases lists the databases;
 '   - statement batches separated by line breaks (SQLBulkQuery);
 '   - RESTORE DATABASE ... FROM DISK, RESTORE FILELISTONLY, BACKUP DATABASE ... TO DISK;
-'   - ALTER DATABASE ... MODIFY FILE / SET OFFLINE / SET ONLINE (nothing to do) and MODIFY NAME.
+'   - ALTER DATABASE ... MODIFY FILE (the database's file list follows), SET OFFLINE / SET ONLINE
+'     (nothing to do) and MODIFY NAME; DROP DATABASE deletes the database's files too.
 '
 ' A backup is a SQL script: the first lines are "-- LogicalData: NAME" and "-- LogicalLog: NAME_log",
 ' then plain statements (no CREATE DATABASE or USE), each ending with ";" at the end of a line.
@@ -26,6 +27,8 @@ Friend Module SqlServer
     ' A quoted literal ('' inside it is a quote), a database name ([x] or x).
     Private Const QuotedPattern As String = "'(?:[^']|'')*'"
     Private Const NamePattern As String = "(\[(?:[^\]]|\]\])+\]|[^\s\[\]]+)"
+    ' A logical file name in MODIFY FILE: 'x', N'x' or x.
+    Private Const FileNamePattern As String = "(N?'(?:[^']|'')*'|[^\s,\)]+)"
 
     ''' <summary>
     ''' The one place connection strings are made: the server named in Resources\ServerName.ini
@@ -193,7 +196,17 @@ Friend Module SqlServer
             Rename(Unbracket(m.Groups(1).Value), Unbracket(m.Groups(2).Value))
             Return New DataTable()
         End If
-        ' MariaDB keeps no data or log files to rename or release.
+        m = Regex.Match(s, "^ALTER\s+DATABASE\s+" & NamePattern & "\s+MODIFY\s+FILE\s*\(\s*NAME\s*=\s*" & FileNamePattern & "\s*,\s*(NEWNAME|FILENAME)\s*=\s*" & FileNamePattern & "\s*\)\s*;?$", opt)
+        If m.Success Then
+            ModifyFile(Unbracket(m.Groups(1).Value), Unname(m.Groups(2).Value), m.Groups(3).Value, Unname(m.Groups(4).Value))
+            Return New DataTable()
+        End If
+        m = Regex.Match(s, "^DROP\s+DATABASE\s+" & NamePattern & "\s*;?$", opt)
+        If m.Success Then
+            Drop(Unbracket(m.Groups(1).Value))
+            Return New DataTable()
+        End If
+        ' MariaDB keeps no data or log files to release.
         If Regex.IsMatch(s, "^ALTER\s+DATABASE\s+" & NamePattern & "\s+(MODIFY\s+FILE\b|SET\s+(OFFLINE|ONLINE)\b)", opt) Then Return New DataTable()
         Return Nothing
     End Function
@@ -221,14 +234,19 @@ Friend Module SqlServer
                 Run(c, "DROP DATABASE IF EXISTS " & Ident(db))
             End If
             Run(c, "CREATE DATABASE " & Ident(db))
+            Dim list As New List(Of String())()
+            For Each mv As Match In Regex.Matches(options, "\bMOVE\s+N?(" & QuotedPattern & ")\s+TO\s+N?(" & QuotedPattern & ")", RegexOptions.IgnoreCase)
+                list.Add({Unquote(mv.Groups(1).Value), Unquote(mv.Groups(2).Value)})
+            Next
+            SetFiles(c, db, list)
         End Using
         Using c As MySqlConnection = Connect(db)
             For Each st As String In Script(text)
                 Run(c, st)
             Next
         End Using
-        For Each mv As Match In Regex.Matches(options, "\bMOVE\s+N?" & QuotedPattern & "\s+TO\s+N?(" & QuotedPattern & ")", RegexOptions.IgnoreCase)
-            MakeFile(Unquote(mv.Groups(1).Value))
+        For Each f As String() In Files(db)
+            MakeFile(f(1))
         Next
     End Sub
 
@@ -282,11 +300,56 @@ Friend Module SqlServer
         Using c As MySqlConnection = Connect("")
             Dim list As List(Of String) = Tables(c, a)
             Run(c, "CREATE DATABASE " & Ident(b))
+            SetFiles(c, b, Files(a))
             For Each t As String In list
                 Run(c, "RENAME TABLE " & Ident(a) & ".`" & t.Replace("`", "``") & "` TO " & Ident(b) & ".`" & t.Replace("`", "``") & "`")
             Next
             Run(c, "DROP DATABASE " & Ident(a))
         End Using
+    End Sub
+
+    ' SQL Server keeps each database's files (logical name and file, as RESTORE ... MOVE and MODIFY
+    ' FILE set them) and deletes them when the database is dropped. Here the list is the database's
+    ' comment, one "logical|file" a line.
+    Private Function Files(ByVal db As String) As List(Of String())
+        Dim list As New List(Of String())()
+        Using c As MySqlConnection = Connect(""), cmd As New MySqlCommand("SELECT SCHEMA_COMMENT FROM information_schema.SCHEMATA WHERE LOWER(SCHEMA_NAME)=LOWER(@db)", c)
+            cmd.Parameters.AddWithValue("@db", db)
+            For Each line As String In Convert.ToString(cmd.ExecuteScalar()).Split(ChrW(10))
+                Dim i As Integer = line.IndexOf("|"c)
+                If i > 0 Then list.Add({line.Substring(0, i), line.Substring(i + 1)})
+            Next
+        End Using
+        Return list
+    End Function
+
+    Private Sub SetFiles(ByVal c As MySqlConnection, ByVal db As String, ByVal list As List(Of String()))
+        Dim text As String = String.Join(ChrW(10), list.Select(Function(f) f(0) & "|" & f(1)))
+        Run(c, "ALTER DATABASE " & Ident(db) & " COMMENT = '" & text.Replace("'", "''") & "'")
+    End Sub
+
+    ' ALTER DATABASE db MODIFY FILE (NAME = a, FILENAME = 'f' or NEWNAME = b): the file list follows.
+    Private Sub ModifyFile(ByVal db As String, ByVal logical As String, ByVal what As String, ByVal value As String)
+        Dim list As List(Of String()) = Files(db)
+        For Each f As String() In list
+            If String.Compare(f(0), logical, True) <> 0 Then Continue For
+            If what.ToUpperInvariant() = "NEWNAME" Then f(0) = value Else f(1) = value
+        Next
+        Using c As MySqlConnection = Connect("")
+            SetFiles(c, db, list)
+        End Using
+    End Sub
+
+    ' DROP DATABASE db: the database and its files.
+    Private Sub Drop(ByVal db As String)
+        Dim list As List(Of String()) = Files(db)
+        Using c As MySqlConnection = Connect("")
+            Run(c, "DROP DATABASE " & Ident(db))
+        End Using
+        For Each f As String() In list
+            Dim p As String = DiskPath(f(1))
+            If IO.File.Exists(p) Then IO.File.Delete(p)
+        Next
     End Sub
 
     Private Function Tables(ByVal c As MySqlConnection, ByVal db As String) As List(Of String)
@@ -342,6 +405,12 @@ Friend Module SqlServer
 
     Private Function Unquote(ByVal q As String) As String
         Return q.Substring(1, q.Length - 2).Replace("''", "'")
+    End Function
+
+    Private Function Unname(ByVal name As String) As String
+        If name.StartsWith("N'", StringComparison.OrdinalIgnoreCase) Then name = name.Substring(1)
+        If name.StartsWith("'") Then Return Unquote(name)
+        Return name
     End Function
 
     Private Function Unbracket(ByVal name As String) As String
