@@ -27,7 +27,7 @@ Public Class frmArea
         Try
             NewEntry()
             If EditMode = True Then
-                Dim dt As DataTable = obj.GetDataTable("SELECT [Area],[Description],[Active] FROM [tblArea] WHERE [AreaID]=" & RefId)
+                Dim dt As DataTable = obj.GetDataTable("SELECT [Area],[Description],[Active] FROM [tblArea] WHERE [AreaID]=@p0", RefId)
                 For Each r As DataRow In dt.Rows
                     txtArea.Text = r("Area").ToString
                     txtDescription.Text = r("Description").ToString
@@ -56,22 +56,23 @@ Public Class frmArea
             Dim Area As String = txtArea.Text.Trim
 
             ' The name must be unique; an edit may keep its own name.
-            If obj.isExist("SELECT [Area] FROM [tblArea] WHERE [Area]='" & SqlText(Area) & "' AND [AreaID]<>" & RefId) Then
+            If obj.isExist("SELECT [Area] FROM [tblArea] WHERE [Area]=@p0 AND [AreaID]<>@p1", Area, RefId) Then
                 MsgBox("Area already Exist", MsgBoxStyle.Information)
                 txtArea.Focus()
                 Exit Sub
             End If
 
+            ' Both statements take the values in the same order: ID, Area, Description, Active.
             Dim Query As String
             Dim ID As Integer
             If EditMode = True Then
                 ID = RefId
-                Query = "UPDATE [tblArea] SET [Area]='" & SqlText(Area) & "',[Description]='" & SqlText(txtDescription.Text) & "',[Active]='" & chkActive.Checked & "' WHERE [AreaID]=" & RefId
+                Query = "UPDATE [tblArea] SET [Area]=@p1,[Description]=@p2,[Active]=@p3 WHERE [AreaID]=@p0"
             Else
                 ID = obj.GetMaxID("[AreaID]", "[tblArea]")
-                Query = "INSERT INTO [tblArea] ([AreaID],[Area],[Description],[Active]) VALUES(" & ID & ",'" & SqlText(Area) & "','" & SqlText(txtDescription.Text) & "','" & chkActive.Checked & "')"
+                Query = "INSERT INTO [tblArea] ([AreaID],[Area],[Description],[Active]) VALUES(@p0,@p1,@p2,@p3)"
             End If
-            If obj.ExecuteQuery(Query) = 0 Then
+            If obj.ExecuteQuery(Query, ID, Area, txtDescription.Text, chkActive.Checked.ToString) = 0 Then
                 MsgBox("Area not saved", MsgBoxStyle.Information)
                 Exit Sub
             End If
@@ -98,12 +99,4 @@ Public Class frmArea
     Private Sub SF_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtArea.KeyDown, txtDescription.KeyDown, chkActive.KeyDown
         SetFocus(e)
     End Sub
-
-    ''' <summary>
-    ''' Doubles single quotes so the text stays one SQL literal.
-    ''' </summary>
-    Private Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
 End Class

@@ -33,7 +33,7 @@ Public Class frmCategory
             Next
             NewEntry()
             If EditMode = True Then
-                Dim dt As DataTable = obj.GetDataTable("SELECT [Category],[Description],[Printer],[SalesItem],[Active] FROM [tblCategories] WHERE [CategoryID]=" & RefId)
+                Dim dt As DataTable = obj.GetDataTable("SELECT [Category],[Description],[Printer],[SalesItem],[Active] FROM [tblCategories] WHERE [CategoryID]=@p0", RefId)
                 For Each r As DataRow In dt.Rows
                     txtCategory.Text = r("Category").ToString
                     txtDescription.Text = r("Description").ToString
@@ -68,22 +68,23 @@ Public Class frmCategory
             If Printer = "" Then Printer = "NONE"
 
             ' The name must be unique; an edit may keep its own name.
-            If obj.isExist("SELECT [Category] FROM [tblCategories] WHERE [Category]='" & SqlText(Category) & "' AND [CategoryID]<>" & RefId) Then
+            If obj.isExist("SELECT [Category] FROM [tblCategories] WHERE [Category]=@p0 AND [CategoryID]<>@p1", Category, RefId) Then
                 MsgBox("Category already Exist", MsgBoxStyle.Information)
                 txtCategory.Focus()
                 Exit Sub
             End If
 
+            ' Both statements take the values in the same order: ID, Category, Description, Printer, SalesItem, Active.
             Dim Query As String
             Dim ID As Integer
             If EditMode = True Then
                 ID = RefId
-                Query = "UPDATE [tblCategories] SET [Category]='" & SqlText(Category) & "',[Description]='" & SqlText(txtDescription.Text) & "',[Printer]='" & SqlText(Printer) & "',[SalesItem]='" & chkSalesItem.Checked & "',[Active]='" & chkActive.Checked & "' WHERE [CategoryID]=" & RefId
+                Query = "UPDATE [tblCategories] SET [Category]=@p1,[Description]=@p2,[Printer]=@p3,[SalesItem]=@p4,[Active]=@p5 WHERE [CategoryID]=@p0"
             Else
                 ID = obj.GetMaxID("[CategoryID]", "[tblCategories]")
-                Query = "INSERT INTO [tblCategories] ([CategoryID],[Category],[Description],[Printer],[SalesItem],[Active]) VALUES(" & ID & ",'" & SqlText(Category) & "','" & SqlText(txtDescription.Text) & "','" & SqlText(Printer) & "','" & chkSalesItem.Checked & "','" & chkActive.Checked & "')"
+                Query = "INSERT INTO [tblCategories] ([CategoryID],[Category],[Description],[Printer],[SalesItem],[Active]) VALUES(@p0,@p1,@p2,@p3,@p4,@p5)"
             End If
-            If obj.ExecuteQuery(Query) = 0 Then
+            If obj.ExecuteQuery(Query, ID, Category, txtDescription.Text, Printer, chkSalesItem.Checked.ToString, chkActive.Checked.ToString) = 0 Then
                 MsgBox("Category not saved", MsgBoxStyle.Information)
                 Exit Sub
             End If
@@ -110,12 +111,4 @@ Public Class frmCategory
     Private Sub SF_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCategory.KeyDown, txtDescription.KeyDown, cboPrinter.KeyDown, chkSalesItem.KeyDown, chkActive.KeyDown
         SetFocus(e)
     End Sub
-
-    ''' <summary>
-    ''' Doubles single quotes so the text stays one SQL literal.
-    ''' </summary>
-    Private Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
 End Class

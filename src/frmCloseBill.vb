@@ -50,7 +50,7 @@ Public Class frmCloseBill
         Dim InvId As Integer = Val(grd.CurrentRow.Cells("InvId").Value.ToString)
         Dim bl As Boolean
         Try
-            Dim dt As DataTable = obj.GetDataTable("SELECT [InvId],[InvNo],[InvDate],[VchType],[MOP],[TaxType],[LedgerId],[Party],[TaxAmt],[BillAmt],[OtherExpense],[CardAmount],[UPIAmount],[PayMethod],[BankLedgerId],[BankLedger],[SalesManId],[Narration],[Processed] FROM [tblSales] WHERE [InvId]=" & InvId)
+            Dim dt As DataTable = obj.GetDataTable("SELECT [InvId],[InvNo],[InvDate],[VchType],[MOP],[TaxType],[LedgerId],[Party],[TaxAmt],[BillAmt],[OtherExpense],[CardAmount],[UPIAmount],[PayMethod],[BankLedgerId],[BankLedger],[SalesManId],[Narration],[Processed] FROM [tblSales] WHERE [InvId]=@p0", InvId)
             If dt.Rows.Count = 0 Then Exit Sub
             Dim r As DataRow = dt.Rows(0)
             If r("Processed").ToString = "True" Then
@@ -60,9 +60,9 @@ Public Class frmCloseBill
             If MsgBox("Close Bill No " & r("InvNo").ToString & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
 
             Trans = cn.BeginTransaction
-            If obj.ExecuteQuery("UPDATE [tblSales] SET [Processed]='True' WHERE [InvId]=" & InvId) = 0 Then bl = True
+            If obj.ExecuteQuery("UPDATE [tblSales] SET [Processed]='True' WHERE [InvId]=@p0", InvId) = 0 Then bl = True
             ' Rows an earlier edit of the bill may have posted are replaced, as an edit does.
-            obj.ExecuteQuery("DELETE FROM [tblAccounts] WHERE [TrType]='" & SqlText(r("VchType").ToString) & "' AND [VchId]=" & InvId)
+            obj.ExecuteQuery("DELETE FROM [tblAccounts] WHERE [TrType]=@p0 AND [VchId]=@p1", r("VchType").ToString, InvId)
             If VoucherInsert(r) Then bl = True
             If bl Then
                 Trans.Rollback()
@@ -90,11 +90,11 @@ Public Class frmCloseBill
     Private Function VoucherInsert(ByVal r As DataRow) As Boolean
         Dim hasError As Boolean = False
         Dim ID As Integer = r("InvId")
-        Dim VchType As String = SqlText(r("VchType").ToString)
-        Dim InvNo As String = SqlText(r("InvNo").ToString)
+        Dim VchType As String = r("VchType").ToString
+        Dim InvNo As String = r("InvNo").ToString
         Dim TrDate As Date = CDate(r("InvDate")).Date
         Dim MOP As String = r("MOP").ToString
-        Dim Narration As String = SqlText(r("Narration").ToString)
+        Dim Narration As String = r("Narration").ToString
         Dim SalesManId As Integer = Val(r("SalesManId").ToString)
         Dim BillAmt As Double = Val(r("BillAmt").ToString)
         Dim TaxAmt As Double = Val(r("TaxAmt").ToString)
@@ -117,11 +117,11 @@ Public Class frmCloseBill
 
         Dim SalesAmount As Double = BillAmt - TaxAmt - OtherExpense
         If MOP = "Mixed" Then SalesAmount = SalesAmount - BankAmt
-        If CashMOP Then Particular1 = "Sales" Else Particular1 = SqlText(r("Party").ToString)
+        If CashMOP Then Particular1 = "Sales" Else Particular1 = r("Party").ToString
         If Not AccountPair(ID, InvNo, VchType, TrDate, Party, LI.Sales, "To Sales", Particular1, "Sales", SalesAmount, SalesManId, Narration, SetDr) Then hasError = True
 
         If MOP = "Mixed" And BankAmt > 0 Then
-            Dim BankLedger As String = SqlText(r("BankLedger").ToString)
+            Dim BankLedger As String = r("BankLedger").ToString
             If Not AccountPair(ID, InvNo, VchType, TrDate, Val(r("BankLedgerId").ToString), LI.Sales, "To Sales", BankLedger, BankLedger, BankAmt, SalesManId, Narration, 0) Then hasError = True
         End If
 
@@ -139,27 +139,19 @@ Public Class frmCloseBill
 
     ''' <summary>
     ''' One Dr row (AmountD, Set SetDr) and its mirror Cr row (AmountC, Set 1), each with its own
-    ''' AccountID. Text arguments come already quoted for SQL. True when both rows were written.
+    ''' AccountID. True when both rows were written.
     ''' </summary>
     Private Function AccountPair(ByVal ID As Integer, ByVal InvNo As String, ByVal VchType As String, ByVal TrDate As Date, ByVal DrLID As Integer, ByVal CrLID As Integer, ByVal Particulars As String, ByVal DrParticulars1 As String, ByVal CrParticulars1 As String, ByVal Amount As Double, ByVal SalesManId As Integer, ByVal Narration As String, ByVal SetDr As Integer) As Boolean
         Dim MaxID As Integer = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-        Dim sql As String = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxID & ",'" & InvNo & "','" & VchType & "','" & TrDate & "'," & DrLID & ",'Dr'," & CrLID & ",'" & Particulars & "','" & DrParticulars1 & "'," & Amount & "," & SalesManId & ",'" & Narration & "'," & ID & "," & SetDr & ")"
-        If obj.ExecuteQuery(sql) = 0 Then Return False
+        Dim sql As String = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(@p0,@p1,@p2,@p3,@p4,'Dr',@p5,@p6,@p7,@p8,@p9,@p10,@p11,@p12)"
+        If obj.ExecuteQuery(sql, MaxID, InvNo, VchType, TrDate, DrLID, CrLID, Particulars, DrParticulars1, Amount, SalesManId, Narration, ID, SetDr) = 0 Then Return False
         MaxID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-        sql = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxID & ",'" & InvNo & "','" & VchType & "','" & TrDate & "'," & CrLID & ",'Cr'," & DrLID & ",'" & Particulars & "','" & CrParticulars1 & "'," & Amount & "," & SalesManId & ",'" & Narration & "'," & ID & ",1)"
-        If obj.ExecuteQuery(sql) = 0 Then Return False
+        sql = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set]) VALUES(@p0,@p1,@p2,@p3,@p4,'Cr',@p5,@p6,@p7,@p8,@p9,@p10,@p11,1)"
+        If obj.ExecuteQuery(sql, MaxID, InvNo, VchType, TrDate, CrLID, DrLID, Particulars, CrParticulars1, Amount, SalesManId, Narration, ID) = 0 Then Return False
         Return True
     End Function
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
-
-    ''' <summary>
-    ''' Doubles single quotes so the text stays one SQL literal.
-    ''' </summary>
-    Private Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
 End Class

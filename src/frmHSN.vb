@@ -27,7 +27,7 @@ Public Class frmHSN
         Try
             NewEntry()
             If EditMode = True Then
-                Dim dt As DataTable = obj.GetDataTable("SELECT [HSNCode],[IGSTPer],[SGSTPer],[CGSTPer],[CessPer],[CCessPer],[Active] FROM [tblHSN] WHERE [HSNID]=" & RefId)
+                Dim dt As DataTable = obj.GetDataTable("SELECT [HSNCode],[IGSTPer],[SGSTPer],[CGSTPer],[CessPer],[CCessPer],[Active] FROM [tblHSN] WHERE [HSNID]=@p0", RefId)
                 For Each r As DataRow In dt.Rows
                     txtHSNCode.Text = r("HSNCode").ToString
                     txtIGST.Text = Val(r("IGSTPer").ToString)
@@ -74,23 +74,24 @@ Public Class frmHSN
             Dim HSNCode As String = txtHSNCode.Text.Trim
 
             ' The code must be unique; an edit may keep its own code.
-            If obj.isExist("SELECT [HSNCode] FROM [tblHSN] WHERE [HSNCode]='" & SqlText(HSNCode) & "' AND [HSNID]<>" & RefId) Then
+            If obj.isExist("SELECT [HSNCode] FROM [tblHSN] WHERE [HSNCode]=@p0 AND [HSNID]<>@p1", HSNCode, RefId) Then
                 MsgBox("HSN Code already Exist", MsgBoxStyle.Information)
                 txtHSNCode.Focus()
                 Exit Sub
             End If
 
             ' GSTPer holds the IGST rate, as UpdateDB fills it ([GSTPer]=[IGSTPer]).
+            ' Both statements take the values in the same order: ID, HSNCode, IGST, SGST, CGST, Cess, CCess, Active.
             Dim Query As String
             Dim ID As Integer
             If EditMode = True Then
                 ID = RefId
-                Query = "UPDATE [tblHSN] SET [HSNCode]='" & SqlText(HSNCode) & "',[IGSTPer]=" & Val(txtIGST.Text) & ",[SGSTPer]=" & Val(txtSGST.Text) & ",[CGSTPer]=" & Val(txtCGST.Text) & ",[CessPer]=" & Val(txtCess.Text) & ",[CCessPer]=" & Val(txtCCess.Text) & ",[GSTPer]=" & Val(txtIGST.Text) & ",[Active]='" & chkActive.Checked & "' WHERE [HSNID]=" & RefId
+                Query = "UPDATE [tblHSN] SET [HSNCode]=@p1,[IGSTPer]=@p2,[SGSTPer]=@p3,[CGSTPer]=@p4,[CessPer]=@p5,[CCessPer]=@p6,[GSTPer]=@p2,[Active]=@p7 WHERE [HSNID]=@p0"
             Else
                 ID = obj.GetMaxID("[HSNID]", "[tblHSN]")
-                Query = "INSERT INTO [tblHSN] ([HSNID],[HSNCode],[IGSTPer],[SGSTPer],[CGSTPer],[CessPer],[CCessPer],[GSTPer],[Active]) VALUES(" & ID & ",'" & SqlText(HSNCode) & "'," & Val(txtIGST.Text) & "," & Val(txtSGST.Text) & "," & Val(txtCGST.Text) & "," & Val(txtCess.Text) & "," & Val(txtCCess.Text) & "," & Val(txtIGST.Text) & ",'" & chkActive.Checked & "')"
+                Query = "INSERT INTO [tblHSN] ([HSNID],[HSNCode],[IGSTPer],[SGSTPer],[CGSTPer],[CessPer],[CCessPer],[GSTPer],[Active]) VALUES(@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p2,@p7)"
             End If
-            If obj.ExecuteQuery(Query) = 0 Then
+            If obj.ExecuteQuery(Query, ID, HSNCode, Val(txtIGST.Text), Val(txtSGST.Text), Val(txtCGST.Text), Val(txtCess.Text), Val(txtCCess.Text), chkActive.Checked.ToString) = 0 Then
                 MsgBox("HSN not saved", MsgBoxStyle.Information)
                 Exit Sub
             End If
@@ -129,12 +130,4 @@ Public Class frmHSN
             e.Handled = True
         End If
     End Sub
-
-    ''' <summary>
-    ''' Doubles single quotes so the text stays one SQL literal.
-    ''' </summary>
-    Private Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
 End Class
