@@ -5,18 +5,6 @@
 <Collection("Program")>
 Public Class MasterTests
 
-    ''' <summary>The child window of type T that the action opens.</summary>
-    Private Shared Function Opened(Of T As Form)(action As Action) As T
-        Dim before = Ui.Main.MdiChildren.ToList()
-        action()
-        Ui.Pump()
-        Return Ui.Main.MdiChildren.OfType(Of T)().First(Function(f) Not before.Contains(f))
-    End Function
-
-    Private Shared Function Unique(prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 1000000000).ToString()
-    End Function
-
     Private Shared Function Row(sql As String, ParamArray values() As Object) As DataRow
         Dim dt As DataTable = New clsdbConnect("").GetDataTable(sql, values)
         Assert.Equal(1, dt.Rows.Count)

@@ -3,24 +3,8 @@
 ''' when asked, a batch), tables, and the windows the main window opens.
 ''' </summary>
 Friend Module PosFixture
-    Public Function Unique(prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 1000000000).ToString()
-    End Function
-
-    Public Function Rows(sql As String, ParamArray values() As Object) As DataRow()
-        Return New clsdbConnect("").GetDataTable(sql, values).Rows.Cast(Of DataRow).ToArray()
-    End Function
-
     Public Function Amount(r As DataRow, col As String) As Double
         Return Val(r(col).ToString)
-    End Function
-
-    ''' <summary>The child window of type T that the action opens.</summary>
-    Public Function Opened(Of T As Form)(action As Action) As T
-        Dim before = Ui.Main.MdiChildren.ToList()
-        action()
-        Ui.Pump()
-        Return Ui.Main.MdiChildren.OfType(Of T)().First(Function(f) Not before.Contains(f))
     End Function
 
     ''' <summary>A sales category: the POS windows show it as a button.</summary>

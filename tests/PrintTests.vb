@@ -8,17 +8,6 @@
 Public Class PrintTests
     Const PdfDir As String = "/var/spool/cups-pdf/PDF"
 
-    Private Shared Function Opened(Of T As Form)(action As Action) As T
-        Dim before = Ui.Main.MdiChildren.ToList()
-        action()
-        Ui.Pump()
-        Return Ui.Main.MdiChildren.OfType(Of T)().First(Function(f) Not before.Contains(f))
-    End Function
-
-    Private Shared Function Unique(prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 1000000000).ToString()
-    End Function
-
     ''' <summary>An item written straight into the item master: category &lt;NONE&gt;, no tax.</summary>
     Private Shared Sub NewItem(code As String, rate As Double)
         Dim obj As New clsdbConnect("")

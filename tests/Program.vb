@@ -38,7 +38,7 @@ Public Module Ui
     Private WithEvents Tick As Timer
     ' Every window the program opened stays referenced until the run ends: under Mono the finalizer
     ' of an undisposed form can fail and end the test process.
-    Private ReadOnly Opened As New HashSet(Of Form)
+    Private ReadOnly Windows As New HashSet(Of Form)
 
     Public Sub Start()
         If Tick IsNot Nothing Then Exit Sub
@@ -47,7 +47,7 @@ Public Module Ui
     End Sub
 
     Private Sub Tick_Tick(sender As Object, e As EventArgs) Handles Tick.Tick
-        Opened.UnionWith(Application.OpenForms.Cast(Of Form))
+        Windows.UnionWith(Application.OpenForms.Cast(Of Form))
         For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
             If Not f.Modal OrElse Not f.Visible Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
@@ -77,6 +77,19 @@ Public Module Ui
         End Get
     End Property
 
+    ''' <summary>The child window of type T that the action opens.</summary>
+    Public Function Opened(Of T As Form)(action As Action) As T
+        Dim before = Main.MdiChildren.ToList()
+        action()
+        Pump()
+        Return Main.MdiChildren.OfType(Of T)().First(Function(f) Not before.Contains(f))
+    End Function
+
+    ''' <summary>A name no other test uses.</summary>
+    Public Function Unique(prefix As String) As String
+        Return prefix & (DateTime.Now.Ticks Mod 1000000000).ToString()
+    End Function
+
     ''' <summary>Lets the window's queued events run, as the user's pause would.</summary>
     Public Sub Pump()
         For i As Integer = 1 To 5
@@ -105,6 +118,11 @@ Public Module Ui
     Public Sub Raise(o As Object, handler As String, ParamArray args() As Object)
         o.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(o, args)
     End Sub
+
+    ''' <summary>The rows of a query on the current company's database.</summary>
+    Public Function Rows(sql As String, ParamArray values() As Object) As DataRow()
+        Return New clsdbConnect("").GetDataTable(sql, values).Rows.Cast(Of DataRow).ToArray()
+    End Function
 
     ''' <summary>One value from the current company's database.</summary>
     Public Function Value(sql As String) As String

@@ -5,22 +5,6 @@
 <Collection("Program")>
 Public Class SalesTests
 
-    ''' <summary>The child window of type T that the action opens.</summary>
-    Private Shared Function Opened(Of T As Form)(action As Action) As T
-        Dim before = Ui.Main.MdiChildren.ToList()
-        action()
-        Ui.Pump()
-        Return Ui.Main.MdiChildren.OfType(Of T)().First(Function(f) Not before.Contains(f))
-    End Function
-
-    Private Shared Function Unique(prefix As String) As String
-        Return prefix & (DateTime.Now.Ticks Mod 1000000000).ToString()
-    End Function
-
-    Private Shared Function Rows(sql As String, ParamArray values() As Object) As DataRow()
-        Return New clsdbConnect("").GetDataTable(sql, values).Rows.Cast(Of DataRow).ToArray()
-    End Function
-
     ''' <summary>An HSN code with its GST rate, made in the HSN master.</summary>
     Private Shared Sub NewHSN(code As String, gst As Integer)
         Dim h = Opened(Of frmHSN)(Sub() Ui.Main.HSNToolStripMenuItem.PerformClick())

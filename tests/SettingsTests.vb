@@ -5,14 +5,6 @@
 <Collection("Program")>
 Public Class SettingsTests
 
-    ''' <summary>The child window of type T that the action opens.</summary>
-    Private Shared Function Opened(Of T As Form)(action As Action) As T
-        Dim before = Ui.Main.MdiChildren.ToList()
-        action()
-        Ui.Pump()
-        Return Ui.Main.MdiChildren.OfType(Of T)().First(Function(f) Not before.Contains(f))
-    End Function
-
     Private Shared Function OpenSettings() As frmApplicationSettings
         Return Opened(Of frmApplicationSettings)(Sub() Ui.Main.SettingsToolStripMenuItem.PerformClick())
     End Function
