@@ -59,6 +59,7 @@ Partial Class frmMain
         Me.PurchaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PurchaseOrderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LocalPurchaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ServiceReceiptToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DeliveryReceiptToolStripSep = New System.Windows.Forms.ToolStripSeparator()
         Me.DeliveryNoteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReceiptNoteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -254,6 +255,12 @@ Partial Class frmMain
         Me.LocalPurchaseToolStripMenuItem.Tag = "LocalPurchase"
         Me.LocalPurchaseToolStripMenuItem.Text = "Local Purchase"
         '
+        'ServiceReceiptToolStripMenuItem
+        '
+        Me.ServiceReceiptToolStripMenuItem.Name = "ServiceReceiptToolStripMenuItem"
+        Me.ServiceReceiptToolStripMenuItem.Tag = "Service"
+        Me.ServiceReceiptToolStripMenuItem.Text = "Service Receipt"
+        '
         'DeliveryReceiptToolStripSep
         '
         Me.DeliveryReceiptToolStripSep.Name = "DeliveryReceiptToolStripSep"
@@ -288,7 +295,7 @@ Partial Class frmMain
         '
         'TransactionsToolStripMenuItem
         '
-        Me.TransactionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.POSToolStripMenuItem, Me.PettyPOSToolStripMenuItem, Me.KOTToolStripMenuItem, Me.KitchenDisplayToolStripMenuItem, Me.TransactionsSep1, Me.SalesToolStripMenuItem, Me.PettySalesToolStripMenuItem, Me.QuotationToolStripMenuItem, Me.SalesOrderToolStripMenuItem, Me.ServiceToolStripMenuItem, Me.TransactionsSep2, Me.PurchaseToolStripMenuItem, Me.PurchaseOrderToolStripMenuItem, Me.LocalPurchaseToolStripMenuItem, Me.DeliveryReceiptToolStripSep, Me.DeliveryNoteToolStripMenuItem, Me.ReceiptNoteToolStripMenuItem, Me.TransactionsSep3, Me.SalesReturnToolStripMenuItem, Me.PurchaseReturnToolStripMenuItem})
+        Me.TransactionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.POSToolStripMenuItem, Me.PettyPOSToolStripMenuItem, Me.KOTToolStripMenuItem, Me.KitchenDisplayToolStripMenuItem, Me.TransactionsSep1, Me.SalesToolStripMenuItem, Me.PettySalesToolStripMenuItem, Me.QuotationToolStripMenuItem, Me.SalesOrderToolStripMenuItem, Me.ServiceToolStripMenuItem, Me.TransactionsSep2, Me.PurchaseToolStripMenuItem, Me.PurchaseOrderToolStripMenuItem, Me.LocalPurchaseToolStripMenuItem, Me.ServiceReceiptToolStripMenuItem, Me.DeliveryReceiptToolStripSep, Me.DeliveryNoteToolStripMenuItem, Me.ReceiptNoteToolStripMenuItem, Me.TransactionsSep3, Me.SalesReturnToolStripMenuItem, Me.PurchaseReturnToolStripMenuItem})
         Me.TransactionsToolStripMenuItem.Name = "TransactionsToolStripMenuItem"
         Me.TransactionsToolStripMenuItem.Text = "&Transactions"
         '
@@ -485,6 +492,7 @@ Partial Class frmMain
     Friend WithEvents PurchaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PurchaseOrderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LocalPurchaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ServiceReceiptToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DeliveryReceiptToolStripSep As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents DeliveryNoteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReceiptNoteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

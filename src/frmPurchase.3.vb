@@ -285,7 +285,7 @@ Partial Public Class frmPurchase
                 ItemLoad(ItemID)
             End If
             If Me.grd.ActiveCell.Col = 5 Then
-                Dim BatchCode As String = Me.grd.ComboBox(5).GetItemText(Me.grd.ComboBox(5).SelectedIndex)
+                Dim BatchCode As String = Me.grd.ComboBox(5).GetItemText(Me.grd.ComboBox(5).SelectedItem)
                 BatchLoad(BatchCode)
             End If
         Catch ex As Exception

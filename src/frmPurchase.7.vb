@@ -89,9 +89,10 @@ Partial Public Class frmPurchase
         Dim EndPos As Integer = 0
         Dim Counter As Integer = 0
         Dim strDataAvilable As String = ""
-        If Not Directory.Exists("C:\TSDATA\Data") Then
-            Directory.CreateDirectory("C:\TSDATA\Data")
-        End If
+        ' The folder the writer below opens (made when missing). Under Mono's MONO_IOMAP the file's
+        ' backslashes are folders ("C:/TSDATA/Data"), a folder Directory.Exists/CreateDirectory of
+        ' "C:\TSDATA\Data" would not see or make.
+        Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath("C:\TSDATA\Data\BarcodePrint.txt")))
         ' The StreamWriter truncates any previous BarcodePrint.txt.
         Dim SWrite As New StreamWriter("C:\TSDATA\Data\BarcodePrint.txt")
 

@@ -80,12 +80,13 @@ Partial Public Class frmStockJournal
                 grd.Cell(grd.ActiveCell.Row, CCPer).Text = dRow.Item("CCess").ToString
 
             End If
-            ' Amounts are recalculated only after every rate for the row is set.
-            Call Calculation(grd.ActiveCell.Row)
             ' Keeps one blank row at the bottom for the next entry.
             If grd.ActiveCell.Row = grd.Rows - 1 Then
                 grd.Rows = grd.Rows + 1
             End If
+            ' Amounts are recalculated only after every rate for the row is set, and after the
+            ' blank row is added, so that the totals (rows 1 to Rows - 2) count this line.
+            Call Calculation(grd.ActiveCell.Row)
             grd.Cell(grd.Rows - 1, 0).SetFocus()
         Next
     End Sub
