@@ -5,7 +5,7 @@
 set -uo pipefail
 cd "$(dirname "$0")/.."
 need=""
-for p in mono-complete xvfb xauth mariadb-server cups printer-driver-cups-pdf poppler-utils; do
+for p in mono-complete xvfb xauth mariadb-server cups printer-driver-cups-pdf; do
     dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then
