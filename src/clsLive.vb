@@ -15,10 +15,11 @@ Public Class clsLive
         End Try
     End Function
 
-    Public Function ExecuteQuery(ByVal sql As String) As Integer
+    ''' <summary>Rows affected, 0 on failure; values are bound as @p0, @p1, ...</summary>
+    Public Function ExecuteQuery(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
         Try
             Using c As MySqlConnection = SqlServer.Connect("RSTLive")
-                Return SqlServer.Exec(sql, c, Nothing)
+                Return SqlServer.Exec(sql, c, Nothing, values)
             End Using
         Catch ex As Exception
             SqlServer.Report(ex, sql)

@@ -39,6 +39,7 @@ Public Class frmTSLive
         For Each dr As DataRow In dt.Rows
             If IsDBNull(dr("VchID")) = False Then
                 tse.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSales] WHERE [UserId]=" & UserId & " AND [InvId]=" & dr("VchID"))
+                tse.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSalesItem] WHERE [UserId]=@p0 AND [InvId]=@p1", UserId, dr("VchID"))
                 server.Execute("UPDATE [" & DataBaseName & "].[dbo].[tblDeleteTransHistory] SET [Sync] ='True' WHERE ([VchType]='Sales' OR [VchType]='POS') AND [VchId] =" & dr("VchID"), True)
             End If
         Next
@@ -47,7 +48,7 @@ Public Class frmTSLive
         dt = server.GetDataTable("SELECT [InvId],[InvNo],[InvDate],[Qty],[Party],[BillAmt] FROM [" & DataBaseName & "].[dbo].[tblSales] WHERE ([VchType]='Sales' OR [VchType]='POS') AND [Sync]='False' ORDER BY [InvId]")
         For Each dr As DataRow In dt.Rows
             tse.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSales] WHERE [UserId]=" & UserId & " AND [InvId]=" & dr("InvID"))
-            tse.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSalesItem] WHERE [UserId]=" & UserId & " AND [InvId]=" & dr("InvID"))
+            tse.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSalesItem] WHERE [UserId]=@p0 AND [InvId]=@p1", UserId, dr("InvID"))
 
             tse.ExecuteQuery("INSERT INTO [RSTLive].[dbo].[tblSales] " & _
                              "([InvId],[InvNo],[InvDate],[Party],[Qty],[BillAmt],[UserID]) VALUES " & _

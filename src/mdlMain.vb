@@ -584,6 +584,7 @@ Module mdlMain
             For Each r As DataRow In dt.Rows
                 If IsDBNull(r("VchID")) <> True Then
                     cl.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSales] WHERE [UserId]=" & Uid & " AND [InvId]=" & r("VchID"))
+                    cl.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSalesItem] WHERE [UserId]=@p0 AND [InvId]=@p1", Uid, r("VchID"))
                     cs.Execute("UPDATE [" & DataBaseName & "].[dbo].[tblDeleteTransHistory] SET [Sync] ='True' WHERE ([VchType]='Sales' OR [VchType]='POS') AND [VchId] =" & r("VchID"), True)
                 End If
             Next
@@ -591,7 +592,7 @@ Module mdlMain
             dt = cs.GetDataTable("SELECT [InvId],[InvNo],[InvDate],[Qty],[Party],[BillAmt] FROM [" & DataBaseName & "].[dbo].[tblSales] WHERE ([VchType]='Sales' OR [VchType]='POS') AND [Sync]='False' ORDER BY [InvId]")
             For Each r As DataRow In dt.Rows
                 cl.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSales] WHERE [UserId]=" & Uid & " AND [InvId]=" & r("InvID"))
-                cl.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSalesItem] WHERE [UserId]=" & Uid & " AND [InvId]=" & r("InvID"))
+                cl.ExecuteQuery("DELETE FROM [RSTLive].[dbo].[tblSalesItem] WHERE [UserId]=@p0 AND [InvId]=@p1", Uid, r("InvID"))
 
                 cl.ExecuteQuery("INSERT INTO [RSTLive].[dbo].[tblSales] ([InvId],[InvNo],[InvDate],[Party],[Qty],[BillAmt],[UserID]) VALUES (" & r("InvID") & ",'" & Replace(r("InvNo").ToString, "'", "''") & "','" & r("InvDate").ToString & "','" & Replace(r("Party").ToString, "'", "''") & "'," & Val(r("Qty")) & "," & Val(r("BillAmt")) & "," & Uid & ")")
                 Dim dts As DataTable

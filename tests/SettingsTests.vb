@@ -210,6 +210,7 @@ Public Class SettingsTests
             db.ExecuteQuery("INSERT INTO [tblDeleteTransHistory]([VchID],[VchType],[Sync]) VALUES(@p0,'Sales','False')", inv + 1)
             f.btnSync.PerformClick()
             Assert.Equal(0, live("", inv + 1))
+            Assert.Equal(0, live("Item", inv + 1))
             Assert.Equal("True", Ui.Value("SELECT [Sync] FROM [tblDeleteTransHistory] WHERE [VchID]=" & (inv + 1)))
         Finally
             f.Close()
