@@ -4,7 +4,6 @@
 ''' </summary>
 <Collection("Program")>
 Public Class FullPOSTests
-    Private Const PdfDir As String = "/var/spool/cups-pdf/PDF"
 
     Private Shared Function OpenFullPOS() As frmFullPOS
         Assert.True(GFullPOS)
@@ -35,15 +34,6 @@ Public Class FullPOSTests
         Ui.Pump()
     End Sub
 
-    ''' <summary>Waits for a printout that was not in the printer's folder before.</summary>
-    Private Shared Function Printed(before As String()) As Boolean
-        Dim until As Date = Now.AddSeconds(8)
-        Do While Directory.GetFiles(PdfDir).Except(before).Count() = 0 AndAlso Now < until
-            Threading.Thread.Sleep(200)
-        Loop
-        Return Directory.GetFiles(PdfDir).Except(before).Any()
-    End Function
-
     <Fact>
     Public Sub AKitchenOrderIsBilledAtItsTableInCashThenMixedAndReopenedFromTheBillList()
         Ui.Messages.Clear()
@@ -69,7 +59,7 @@ Public Class FullPOSTests
         Dim before As String() = Directory.GetFiles(PdfDir)
         Save(f)
         Assert.Empty(Ui.Messages)
-        Assert.True(Printed(before))
+        Assert.NotNull(NewPdf(before))
         Dim kot = Rows("SELECT [OrderId],[VchType],[TableId],[Table],[Qty],[Total],[Processed],[Cancelled] FROM [tblOrder] WHERE [Narration]=@p0", u).Single()
         Dim orderId As Integer = kot("OrderId")
         Assert.Equal("KOT", kot("VchType").ToString)

@@ -4,7 +4,6 @@
 ''' </summary>
 <Collection("Program")>
 Public Class KOTTests
-    Private Const PdfDir As String = "/var/spool/cups-pdf/PDF"
 
     Private Shared Function OpenKOT() As frmKOTPOS
         Dim k = Opened(Of frmKOTPOS)(Sub() Ui.Raise(Ui.Main, "KOTToolStripMenuItem_Click", Ui.Main.KOTToolStripMenuItem, EventArgs.Empty))
@@ -52,11 +51,7 @@ Public Class KOTTests
         Dim before As String() = Directory.GetFiles(PdfDir)
         Dim id As Integer = TakeOrder(k, "T" & u, "CAT " & u, u, "NAME KA" & u, "NAME KB" & u, "NAME KB" & u)
         Assert.Empty(Ui.Messages)
-        Dim until As Date = Now.AddSeconds(8)
-        Do While Directory.GetFiles(PdfDir).Except(before).Count() = 0 AndAlso Now < until
-            Threading.Thread.Sleep(200)
-        Loop
-        Assert.NotEmpty(Directory.GetFiles(PdfDir).Except(before))
+        Assert.NotNull(NewPdf(before))
         Dim o = Rows("SELECT [VchType],[OrderNo],[TableId],[WaiterId],[Qty],[Total],[Ready],[Processed],[Cancelled] FROM [tblOrder] WHERE [OrderId]=@p0", id).Single()
         Assert.Equal("KOT", o("VchType").ToString)
         Assert.Equal(table, CInt(o("TableId")))

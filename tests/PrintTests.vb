@@ -6,7 +6,6 @@
 ''' </summary>
 <Collection("Program")>
 Public Class PrintTests
-    Const PdfDir As String = "/var/spool/cups-pdf/PDF"
 
     ''' <summary>An item written straight into the item master: category &lt;NONE&gt;, no tax.</summary>
     Private Shared Sub NewItem(code As String, rate As Double)
@@ -39,19 +38,11 @@ Public Class PrintTests
         Return String.Join(vbLf, PrintBuild(caller, designer.Text, kot, Nothing))
     End Function
 
-    ''' <summary>The PDF the queue writes for what the action prints (waits for it up to 20 s).</summary>
+    ''' <summary>The PDF the queue writes for what the action prints.</summary>
     Private Shared Function NewPdf(action As Action) As String
         Dim before = Directory.GetFiles(PdfDir)
         action()
-        Dim until As Date = Now.AddSeconds(20)
-        Do While Now < until
-            For Each f As String In Directory.GetFiles(PdfDir).Except(before)
-                If File.ReadAllText(f).TrimEnd().EndsWith("%%EOF") Then Return f
-            Next
-            Ui.Pump()
-            Threading.Thread.Sleep(200)
-        Loop
-        Return Nothing
+        Return Ui.NewPdf(before)
     End Function
 
     ''' <summary>The PDF's page width in points (1/72 inch).</summary>

@@ -124,6 +124,22 @@ Public Module Ui
         Return New clsdbConnect("").GetDataTable(sql, values).Rows.Cast(Of DataRow).ToArray()
     End Function
 
+    ''' <summary>The folder where the printer stand-in (the cups-pdf queue "PDF") writes each printout.</summary>
+    Public Const PdfDir As String = "/var/spool/cups-pdf/PDF"
+
+    ''' <summary>The first whole PDF printed since the folder held the files before; Nothing after 20 s.</summary>
+    Public Function NewPdf(before As String()) As String
+        Dim until As Date = Now.AddSeconds(20)
+        Do While Now < until
+            For Each f As String In Directory.GetFiles(PdfDir).Except(before)
+                If File.ReadAllText(f).TrimEnd().EndsWith("%%EOF") Then Return f
+            Next
+            Pump()
+            Threading.Thread.Sleep(200)
+        Loop
+        Return Nothing
+    End Function
+
     ''' <summary>One value from the current company's database.</summary>
     Public Function Value(sql As String) As String
         Return New clsdbConnect("").GetValue(sql)

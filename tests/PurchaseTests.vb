@@ -2,7 +2,6 @@ Imports System.Reflection
 
 <Collection("Program")>
 Public Class PurchaseTests
-    Private Const PdfDir As String = "/var/spool/cups-pdf/PDF"
 
     ''' <summary>A new active stock item with a unique code; GST igst %, half CGST and half SGST.</summary>
     Friend Shared Function NewItem(igst As Double, prate As Double, srate As Double, mrp As Double) As String
@@ -242,11 +241,7 @@ Public Class PurchaseTests
             Assert.Contains("MRP  : 200 ", label)
             Assert.Contains("PKD  : " & LoginDate.ToString("dd-MMM-yyyy") & " ", label)
             Assert.Contains("Qty  : 3", label)
-            Dim until As Date = Now.AddSeconds(8)
-            Do While Directory.GetFiles(PdfDir).Except(before).Count() = 0 AndAlso Now < until
-                Threading.Thread.Sleep(200)
-            Loop
-            Assert.NotEmpty(Directory.GetFiles(PdfDir).Except(before))
+            Assert.NotNull(NewPdf(before))
         Finally
             ' The choice is kept for the next purchase window: leave it off for the other tests.
             f.chkAutoPrint.Checked = False
