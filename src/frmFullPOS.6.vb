@@ -15,7 +15,7 @@ Partial Public Class frmFullPOS
 
             If txtInvNoK.Text = "" Then MsgBox("Please enter a valid Invoice No", MsgBoxStyle.Information) : Savings = False : Exit Sub
             'CHECK FOT INVOICENUMBER VALIDITY
-            If isTable = True Then If cboTable.Text = "'<NONE>'" Then MsgBox("You should select a Table", MsgBoxStyle.Information) : Savings = False : Exit Sub
+            If isTable = True Then If cboTable.Text = "<NONE>" Then MsgBox("You should select a Table", MsgBoxStyle.Information) : Savings = False : Exit Sub
 
             If grdKOT.Rows < 3 Then MsgBox("Please Enter Items to Save", 64) : Savings = False : Exit Sub
 
@@ -165,7 +165,7 @@ Partial Public Class frmFullPOS
             If EditMode = False Then If CheckPermission("POS", 1, True) = False Then Savings = False : Exit Sub
             If txtInvNo.Text = "" Then MsgBox("Please enter a valid Invoice No", MsgBoxStyle.Information) : Savings = False : Exit Sub
             'CHECK FOT INVOICENUMBER VALIDITY
-            If isTable = True Then If cboTable.Text = "'<NONE>'" Then MsgBox("You should select a Table", MsgBoxStyle.Information) : Savings = False : Exit Sub
+            If isTable = True Then If cboTable.Text = "<NONE>" Then MsgBox("You should select a Table", MsgBoxStyle.Information) : Savings = False : Exit Sub
             If cboMOP.Text = "Credit" And cboParty.Text = "" Then MsgBox("You must select a Party for Credit Sales", MsgBoxStyle.Information) : Savings = False : Exit Sub
             If grd.Rows < 3 Then MsgBox("Please Enter Items to Save", 64) : Savings = False : Exit Sub
 

@@ -170,15 +170,22 @@ Public Class FullPOSTests
     End Sub
 
     <Fact>
-    Public Sub ABillOrAKitchenOrderWithNoItemIsRefused()
+    Public Sub ABillOrAKitchenOrderWithNoItemOrNoTableIsRefused()
         Ui.Messages.Clear()
+        ' With tables set up, a bill or a kitchen order must name one.
+        Dim t As String = Unique("N")
+        NewTable(t)
         Dim f = OpenFullPOS()
         Dim bills As String = Ui.Value("SELECT COUNT(*) FROM [tblSales]")
         Dim orders As String = Ui.Value("SELECT COUNT(*) FROM [tblOrder]")
-        Save(f)
-        f.btnKOT.PerformClick()
-        Save(f)
-        Assert.Equal({"Please Enter Items to Save", "Please Enter Items to Save"}, Ui.Messages)
+        For Each kot As Boolean In {False, True}
+            If kot Then f.btnKOT.PerformClick()
+            f.cboTable.Text = "<NONE>"
+            Save(f)
+            f.cboTable.Text = t
+            Save(f)
+        Next
+        Assert.Equal({"You should select a Table", "Please Enter Items to Save", "You should select a Table", "Please Enter Items to Save"}, Ui.Messages)
         Assert.Equal(bills, Ui.Value("SELECT COUNT(*) FROM [tblSales]"))
         Assert.Equal(orders, Ui.Value("SELECT COUNT(*) FROM [tblOrder]"))
         f.Close()
