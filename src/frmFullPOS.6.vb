@@ -311,11 +311,9 @@ Partial Public Class frmFullPOS
                     sSql = "DELETE FROM [tblStockHistory] WHERE [VchType]='POS' AND [RefId]=" & RefId
                     strSql &= sSql & vbNewLine
                     '''''''''''''''''Account registion delete
-                    If chkClosedBill.Checked = True Then
-                        sSql = "DELETE FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & RefId
-                        strSql &= sSql & vbNewLine
-
-                    End If
+                    ' An edit posts the accounts again below, whether the bill is closed or not.
+                    sSql = "DELETE FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & RefId
+                    strSql &= sSql & vbNewLine
                 End If
 
                 For I As Integer = 1 To grd.Rows - 2

@@ -115,8 +115,9 @@ Public Class FullPOSTests
         Assert.Equal({"3 Dr 5 50 0", "5 Cr 3 0 50", "4 Dr 5 50 0", "5 Cr 4 0 50", "3 Dr 22 5 0", "22 Cr 3 0 5"}, Postings("POS", CInt(mixed("InvId"))))
 
         ' The bill list brings the cash bill back for editing: one more of A.
+        Dim no As String = inv("InvNo").ToString
         f.btnBillList.PerformClick()
-        Click(f.flp, inv("InvNo").ToString)
+        Click(f.flp, no)
         Assert.Equal(4, f.grd.Rows)
         Assert.Equal("205.00", f.lblTotal.Text)
         f.grd.Cell(1, frmFullPOS.Qty).SetFocus()
@@ -128,6 +129,15 @@ Public Class FullPOSTests
         Assert.Equal(id, CInt(inv("InvId")))
         Assert.Equal(310.0, Amount(inv, "BillAmt"))
         Assert.Equal({7.0, 8.0}, {Stock(a), Stock(b)})
+        Assert.Equal({"3 Dr 5 300 0", "5 Cr 3 0 300", "3 Dr 22 10 0", "22 Cr 3 0 10"}, Postings("POS", id))
+        ' Edited again with bills kept open, its postings are replaced, not added to.
+        f.chkClosedBill.Checked = False
+        f.btnBillList.PerformClick()
+        If Not f.flp.Visible Then f.btnBillList.PerformClick()
+        Click(f.flp, no)
+        Save(f)
+        f.chkClosedBill.Checked = True
+        Assert.Empty(Ui.Messages)
         Assert.Equal({"3 Dr 5 300 0", "5 Cr 3 0 300", "3 Dr 22 10 0", "22 Cr 3 0 10"}, Postings("POS", id))
         f.chkKOTAutoPrint.Checked = False
         f.Close()
