@@ -36,9 +36,6 @@ Public Module Ui
     Public Answer As DialogResult = DialogResult.Yes
     Public OnDialog As Action(Of Form)
     Private WithEvents Tick As Timer
-    ' Every window the program opened stays referenced until the run ends: under Mono the finalizer
-    ' of an undisposed form can fail and end the test process.
-    Private ReadOnly Windows As New HashSet(Of Form)
 
     Public Sub Start()
         If Tick IsNot Nothing Then Exit Sub
@@ -47,7 +44,6 @@ Public Module Ui
     End Sub
 
     Private Sub Tick_Tick(sender As Object, e As EventArgs) Handles Tick.Tick
-        Windows.UnionWith(Application.OpenForms.Cast(Of Form))
         For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
             If Not f.Modal OrElse Not f.Visible Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
@@ -94,6 +90,27 @@ Public Module Ui
     Public Sub Pump()
         For i As Integer = 1 To 5
             Application.DoEvents()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Characters typed by the user: each goes to the focused control as the window's message loop
+    ''' hands it on, first to PreProcessControlMessage (where a form takes its menu mnemonics), then,
+    ''' unless that took it, to the control itself.
+    ''' </summary>
+    Public Sub Type(text As String)
+        For Each c As Char In text
+            Dim target As Control = Main
+            Do
+                Dim child = target.Controls.Cast(Of Control).FirstOrDefault(Function(x) x.ContainsFocus)
+                If child Is Nothing Then Exit Do
+                target = child
+            Loop
+            Dim m = Message.Create(target.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)
+            If target.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then
+                target.GetType().GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {m})
+            End If
+            Pump()
         Next
     End Sub
 

@@ -32,7 +32,7 @@ Public Class SalesTests
     ''' <summary>A key typed in the item column opens the item search; the item is chosen there.</summary>
     Private Shared Sub PickItem(s As frmSales, row As Integer, code As String)
         s.grd.Cell(row, frmSales.ICo).SetFocus()
-        Ui.Raise(s, "grd_KeyPress", s.grd, New KeyPressEventArgs(code(0)))
+        Ui.Type(code(0))
         Dim search As frmItemSearch = Ui.Forms.frmItemSearch
         Assert.True(search.Visible)
         search.txtItem.Text = code

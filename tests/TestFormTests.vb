@@ -17,4 +17,18 @@ Public Class TestFormTests
         Assert.Equal(New Date(2026, 5, 17).ToShortDateString(), f.grd.Cell(1, 3).Text)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub LettersTypedIntoTheGridGoToTheCellNotTheMainMenu()
+        Ui.Main.TestToolStripMenuItem.PerformClick()
+        Ui.Pump()
+        Dim f As Test = Ui.Main.MdiChildren.OfType(Of Test).Single()
+        f.grd.Cell(1, 1).SetFocus()
+        ' "t" is the mnemonic of the Transactions and Tools menus.
+        Ui.Type("tea")
+        Assert.False(Ui.Main.TransactionsToolStripMenuItem.DropDown.Visible OrElse Ui.Main.ToolsToolStripMenuItem.DropDown.Visible)
+        f.grd.Cell(1, 2).SetFocus()
+        Assert.Equal("tea", f.grd.Cell(1, 1).Text)
+        f.Close()
+    End Sub
 End Class

@@ -110,6 +110,11 @@ Namespace FlexCell
             Return IsGridKey(keyData) OrElse MyBase.IsInputKey(keyData)
         End Function
 
+        ' Every typed character is the grid's, not a menu mnemonic of the form.
+        Protected Overrides Function IsInputChar(charCode As Char) As Boolean
+            Return True
+        End Function
+
         ' The editor's key and mouse events are raised as the grid's own.
         Private Sub HookEditor(ed As Control)
             ed.Visible = False
