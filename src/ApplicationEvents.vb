@@ -8,18 +8,19 @@ Namespace My
 
         Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             mdlStartUp.StartUp()
-            Dim Login As New frmLogin
-            If Login.ShowDialog() <> DialogResult.OK Then
-                e.Cancel = True
-                Exit Sub
-            End If
-            Try
-                LoadGlobals(Login.User)
-                UpdateDB(False, "", True)
-            Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
-                e.Cancel = True
-            End Try
+            Using Login As New frmLogin
+                If Login.ShowDialog() <> DialogResult.OK Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
+                Try
+                    LoadGlobals(Login.User)
+                    UpdateDB(False, "", True)
+                Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                    e.Cancel = True
+                End Try
+            End Using
         End Sub
 
         ''' <summary>

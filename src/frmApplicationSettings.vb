@@ -513,6 +513,7 @@ Public Class frmApplicationSettings
         Dim Password As New frmPassword
         Password.LoadWindow(Me, 2)
         Password.ShowDialog()
+        Password.Dispose()
         ' The operation goes ahead only if Authenticate is True once the password dialog has
         ' closed.
         If Authenticate = False Then Exit Sub
@@ -551,6 +552,7 @@ Public Class frmApplicationSettings
         Dim Password As New frmPassword
         Password.LoadWindow(Me, 1)
         Password.ShowDialog()
+        Password.Dispose()
         If Authenticate = False Then Exit Sub
 
         If MsgBox("This Operation will Clear All the Data.Please Backup your Data before perform this Operation", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation) = MsgBoxResult.No Then Exit Sub
@@ -633,6 +635,7 @@ Public Class frmApplicationSettings
         Dim Password As New frmPassword
         Password.LoadWindow(Me, 2)
         Password.ShowDialog()
+        Password.Dispose()
         If Authenticate = False Then Exit Sub
 
         Try
@@ -808,6 +811,7 @@ Public Class frmApplicationSettings
         Dim Password As New frmPassword
         Password.LoadWindow(Me, 2)
         Password.ShowDialog()
+        Password.Dispose()
         If Authenticate = False Then Exit Sub
 
         Try
@@ -831,6 +835,7 @@ Public Class frmApplicationSettings
         Dim Password As New frmPassword
         Password.LoadWindow(Me, 2)
         Password.ShowDialog()
+        Password.Dispose()
         If Authenticate = False Then Exit Sub
 
         Try
@@ -855,6 +860,7 @@ Public Class frmApplicationSettings
         Dim Password As New frmPassword
         Password.LoadWindow(Me, 2)
         Password.ShowDialog()
+        Password.Dispose()
         If Authenticate = False Then Exit Sub
 
         Try

@@ -444,6 +444,7 @@ Public Class frmCompany
         Dim objfrmPassword As New frmPassword()
         objfrmPassword.LoadWindow(Me, 2)
         objfrmPassword.ShowDialog()
+        objfrmPassword.Dispose()
         ' Authenticate is public so the password dialog can set it. Nothing here resets it, so one
         ' success stays in effect for this form instance.
         If Not Authenticate Then Exit Sub

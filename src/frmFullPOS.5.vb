@@ -300,6 +300,7 @@ Partial Public Class frmFullPOS
             Dim frm As New frmParty
             frm.LoadWindow("Customer", False, 0, True, "FullPOS", Me)
             frm.ShowDialog()
+            frm.Dispose()
         End If
     End Sub
 End Class

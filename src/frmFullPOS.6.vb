@@ -220,6 +220,7 @@ Partial Public Class frmFullPOS
                         Dim frmM As New frmCashDesk
                         frmM.LoadWindow(Val(lblTotal.Text), EditMode, "Card", Me, Val(lblCash.Text), Val(lblCardAmount.Text), Val(lblBalance.Text), Val(lblUPIAmount.Text), lblPayMethod.Text, True)
                         frmM.ShowDialog()
+                        frmM.Dispose()
 
                     End If
 
@@ -227,6 +228,7 @@ Partial Public Class frmFullPOS
                         Dim frmC As New frmCashDesk
                         frmC.LoadWindow(Val(lblTotal.Text), EditMode, "Cash", Me, Val(lblCash.Text), 0, Val(lblBalance.Text), 0, "Cash", True)
                         frmC.ShowDialog()
+                        frmC.Dispose()
                     End If
 
                     If (GCashDesk = True And cboMOP.Text = "Cash") Or cboMOP.Text = "Mixed" Then

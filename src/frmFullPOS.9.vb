@@ -395,6 +395,7 @@ Partial Public Class frmFullPOS
     Private Sub btnPendingBill_Click(sender As System.Object, e As System.EventArgs) Handles btnPendingBill.Click
         Dim frm As New frmCloseBill
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
     Private Sub btnKOTPrintDesign_Click(sender As System.Object, e As System.EventArgs) Handles btnKOTPrintDesign.Click
         ' The chosen scheme is saved before its design window opens.
@@ -557,6 +558,7 @@ Partial Public Class frmFullPOS
         Dim frm As New frmParty
         frm.LoadWindow("Customer", False, 0, True, "FullPOS", Me)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub txtServiceCharge_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtServiceCharge.TextChanged

@@ -485,6 +485,7 @@ Public Class frmKOTPOS
             Dim f As New frmParty
             f.LoadWindow("Customer", False, 0, True, "KOTPOS", Me)
             f.ShowDialog()
+            f.Dispose()
         End If
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Tab Then
         End If

@@ -405,6 +405,7 @@ Partial Public Class frmPOS
             Dim frmParty As New frmParty
             frmParty.LoadWindow("Customer", False, 0, True, "POS", Me)
             frmParty.ShowDialog()
+            frmParty.Dispose()
         End If
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Tab Then
             ' Enter or Tab moves to the barcode column when barcode entry is on, otherwise to the

@@ -170,6 +170,7 @@ Partial Public Class frmPOS
                         Dim frmCash As New frmCashDesk
                         frmCash.LoadWindow(Val(lblTotal.Text), EditMode, True, Me, 0, 0, 0, 0, "Cash", False)
                         frmCash.ShowDialog()
+                        frmCash.Dispose()
                         If CDNClosing Then
                             Trans.Commit()
 
@@ -225,6 +226,7 @@ Partial Public Class frmPOS
                                 Dim frmCash As New frmCashDesk
                                 frmCash.LoadWindow(Val(lblTotal.Text), EditMode, False, Me, 0, 0, 0, 0, "Cash", False)
                                 frmCash.ShowDialog()
+                                frmCash.Dispose()
                             End If
 
                         End If

@@ -132,6 +132,7 @@ Partial Public Class frmPOS
     Private Sub btnPendingBill_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPendingBill.Click
         Dim frmCloseBill1 As frmCloseBill = New frmCloseBill
         frmCloseBill1.ShowDialog()
+        frmCloseBill1.Dispose()
     End Sub
 
     Private Sub frmPOS_MenuStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MenuStart

@@ -10,6 +10,7 @@ Partial Public Class frmPurchase
             Dim f As New frmParty
             f.LoadWindow("Supplier", False, 0, True, "Purchase", Me)
             f.ShowDialog()
+            f.Dispose()
         End If
 
         ' F3 and Enter/Tab are tested separately. Focus goes to column 2 of the last grid row.

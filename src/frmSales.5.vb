@@ -243,6 +243,7 @@ Partial Public Class frmSales
             frmPart.LoadWindow("Customer", False, 0, True, "Sales", Me)
             ' The customer lookup opens as a modal dialog, so this handler waits until it closes.
             frmPart.ShowDialog()
+            frmPart.Dispose()
         End If
         ' Enter or Tab moves on to the grid's entry row, using the same column choice as the
         ' barcode setting above.

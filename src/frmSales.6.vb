@@ -148,12 +148,14 @@ Partial Public Class frmSales
                     objfrm = New frmCashDesk
                     objfrm.LoadWindow(Val(lblTotal.Text), EditMode, "Card", Me, Val(lblCash.Text), Val(lblCardAmount.Text), Val(lblBalance.Text), Val(lblUPIAmount.Text), lblPayMethod.Text, False)
                     objfrm.ShowDialog()
+                    objfrm.Dispose()
                 End If
 
                 If GCashDesk And cboMOP.Text = "Cash" Then
                     objfrmCash = New frmCashDesk
                     objfrmCash.LoadWindow(Val(lblTotal.Text), EditMode, "Cash", Me, Val(lblCash.Text), 0, Val(lblBalance.Text), 0, "Cash", False)
                     objfrmCash.ShowDialog()
+                    objfrmCash.Dispose()
                 End If
 
                 If cboMOP.Text = "Cash" And Not GCashDesk Then

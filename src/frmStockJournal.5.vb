@@ -12,10 +12,12 @@ Partial Public Class frmStockJournal
                 Dim frm As New frmParty
                 frm.LoadWindow("Customer", False, 0, True, "StockJournal", Me)
                 frm.ShowDialog()
+                frm.Dispose()
             Else
                 Dim frm As New frmParty
                 frm.LoadWindow("Supplier", False, 0, True, "StockJournal", Me)
                 frm.ShowDialog()
+                frm.Dispose()
             End If
         End If
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Tab Then

@@ -36,8 +36,8 @@ Public Class SettingsTests
     End Sub
 
     ''' <summary>
-    ''' The password dialogs shown, disposed at the end of the test: the callers never dispose
-    ''' them, and Mono's finalizer fails on a dialog whose owner is gone.
+    ''' The password dialogs shown. The program must dispose each one: under Mono the finalizer of
+    ''' a dropped dialog that owned a message box lays it out on the finalizer thread and ends the program.
     ''' </summary>
     Private Shared ReadOnly Shown As New List(Of Form)
 
@@ -124,11 +124,14 @@ Public Class SettingsTests
             Assert.Equal(0, left())
             Assert.Equal(0, Count("SELECT [InvId] FROM [tblSales] WHERE [VchType]='PettySales'"))
             Assert.Equal(1, Count("SELECT [InvId] FROM [tblSales] WHERE [InvId]=@p0", petty + 1))
+            Assert.All(Shown, Sub(d) Assert.True(d.IsDisposed))
+            Shown.Clear()
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
         Finally
             Ui.Answer = DialogResult.Yes
             f.Close()
             SaveVouchers(False, True)
-            Shown.ForEach(Sub(d) d.Dispose())
             Shown.Clear()
         End Try
     End Sub
