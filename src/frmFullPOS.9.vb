@@ -148,6 +148,8 @@ Partial Public Class frmFullPOS
         ' checked. Otherwise only orders already in the grid show as checked.
         If GSingleTableKOT = True Then
             Reset()
+            txtOrderList.Text = "" : txtTableList.Text = ""
+            If GSecondDisplay = True Then frmSecondDisplay.grd.Rows = 1 : frmSecondDisplay.grd.Rows = 2
         End If
         ' Lists only orders that are neither processed nor cancelled for the selected table, in
         ' OrderId order.
@@ -218,6 +220,8 @@ Partial Public Class frmFullPOS
             ' Opens a fresh blank entry row, so the next detail line, or the user, writes below
             ' this one.
             grd.Rows = grd.Rows + 1
+            ' As the item path does: the totals with this line, then the line on the customer display.
+            If GSecondDisplay = True Then Summation() : SecondDisplayAdd(grd.Rows - 2)
         Next
 
     End Sub

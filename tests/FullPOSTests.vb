@@ -180,6 +180,64 @@ Public Class FullPOSTests
     End Sub
 
     <Fact>
+    Public Sub ATablesKitchenOrderLoadsOntoTheSecondDisplayAndAnotherTableStartsTheBillAgain()
+        Ui.Messages.Clear()
+        Dim u As String = Unique("S")
+        Dim cat As Integer = NewCategory("CAT " & u)
+        Dim a As Integer = NewItem("SA" & u, cat, 100, 5)
+        Dim b As Integer = NewItem("SB" & u, cat, 50, 0)
+        Dim t1 As Integer = NewTable("S1" & u), t2 As Integer = NewTable("S2" & u)
+        Dim old As Boolean = GSecondDisplay, oneTable As Boolean = GSingleTableKOT
+        GSecondDisplay = True
+        GSingleTableKOT = True
+        Dim f As frmFullPOS = Nothing
+        Try
+            f = OpenFullPOS()
+            Dim d As frmSecondDisplay = Ui.Forms.frmSecondDisplay
+            ' Kitchen orders: two lines for the second table, one for the first.
+            f.btnKOT.PerformClick()
+            For Each order In {({"S2", "NAME SA", "NAME SB"}), ({"S1", "NAME SA"})}
+                Click(f.flpTable, order(0) & u)
+                Click(f.flpCategory, "CAT " & u)
+                For Each item In order.Skip(1)
+                    Click(f.flpItem, item & u)
+                Next
+                Save(f)
+            Next
+            f.btnKOT.PerformClick()
+            Dim orderOf = Function(t As Integer) Rows("SELECT [OrderNo],[Processed] FROM [tblOrder] WHERE [TableId]=@p0", t).Single()
+
+            ' The second table's order, then the first table's: the display follows the bill.
+            Click(f.flpTable, "S2" & u)
+            Assert.Equal(4, d.grd.Rows)
+            Assert.Equal({"NAME SA" & u, "NAME SB" & u, "155.00"}, {d.grd.Cell(1, 1).Text, d.grd.Cell(2, 1).Text, d.lblTotal.Text})
+            Click(f.flpTable, "S1" & u)
+            Assert.Equal(3, d.grd.Rows)
+            Assert.Equal({"NAME SA" & u, "105.00"}, {d.grd.Cell(1, 1).Text, d.lblTotal.Text})
+            f.rdoCash.Checked = True
+            Save(f)
+            Dim inv = Rows("SELECT [OrderList],[BillAmt] FROM [tblSales] WHERE [VchType]='POS' AND [TableList]=@p0", "S1" & u).Single()
+            Assert.Equal(orderOf(t1)("OrderNo").ToString, inv("OrderList").ToString)
+            Assert.Equal(105.0, Amount(inv, "BillAmt"))
+            Assert.Equal({"True", "False"}, {orderOf(t1)("Processed").ToString, orderOf(t2)("Processed").ToString})
+
+            ' The second table's order billed in its turn, with both lines.
+            Click(f.flpTable, "S2" & u)
+            Assert.Equal(4, d.grd.Rows)
+            Save(f)
+            Assert.Empty(Ui.Messages)
+            Dim id = Rows("SELECT [InvId] FROM [tblSales] WHERE [VchType]='POS' AND [TableList]=@p0", "S2" & u).Single()("InvId")
+            Assert.Equal({a & " 1", b & " 1"}, Rows("SELECT [ItemId],[Qty] FROM [tblSalesDetails] WHERE [InvId]=@p0 ORDER BY [SlNo]", id).Select(Function(r) r("ItemId").ToString & " " & Amount(r, "Qty")).ToArray())
+            Assert.Equal("True", orderOf(t2)("Processed").ToString)
+        Finally
+            If f IsNot Nothing Then f.Close()
+            Ui.Forms.frmSecondDisplay.Close()
+            GSecondDisplay = old
+            GSingleTableKOT = oneTable
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ABillOrAKitchenOrderWithNoItemOrNoTableIsRefused()
         Ui.Messages.Clear()
         ' With tables set up, a bill or a kitchen order must name one.
