@@ -120,9 +120,9 @@ Public Class clsdbConnect
         End Try
     End Function
 
-    Public Function ExcuteSelectQuery(ByVal sql As String) As DataSet
+    Public Function ExcuteSelectQuery(ByVal sql As String, ByVal ParamArray values() As Object) As DataSet
         Dim ds As New DataSet()
-        ds.Tables.Add(GetDataTable(sql))
+        ds.Tables.Add(GetDataTable(sql, values))
         Return ds
     End Function
 

@@ -238,6 +238,11 @@ Public Class frmEOY
             dbc = New clsdbConnect("")
             ' New ids are numbered on from the rows already in the new database.
             Dim dbd As New clsdbConnect(DestDB.Replace("]]", "]"))
+            ' With Split Data the openings are the balances before the split date, since SplitData
+            ' copies the rows from that date on.
+            Dim SplitDate As Date = dtpSplitDate.Value.Date
+            Dim StockBefore As String = If(chkSplitData.Checked, " AND [VchDate]<@p0", "")
+            Dim AccountsBefore As String = If(chkSplitData.Checked, " AND [TrDate]<@p0", "")
             ' BarCode selects whether opening stock is carried per batch code or per item;
             ' tblBatch is copied only in batch mode.
             If BarCode Then
@@ -248,12 +253,12 @@ Public Class frmEOY
                 Query = "SELECT [BatchId],[BatchType],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[PLUNo],[Active] FROM [" & SourceDB & "].[dbo].[tblBatch]"
                 DS = dbc.ExcuteSelectQuery(Query)
                 For Each dr In DS.Tables(0).Rows
-                    ' Balance is all QtyIN minus all QtyOut for the batch code, e.g. 50 in and 30
+                    ' Balance is QtyIN minus QtyOut for the batch code, e.g. 50 in and 30
                     ' out gives an opening QtyIN of 20. SUM over no rows is NULL, so batches
                     ' without history are skipped, as are zero balances; a negative balance is
                     ' written as a negative QtyIN.
-                    Query = "SELECT (SUM(QtyIN)-SUM(QtyOut)) AS Balance  FROM [" & SourceDB & "].[dbo].[tblStockHistory] WHERE [BatchCode]='" & dr.Item("BatchCode").ToString.Replace("'", "''") & "'"
-                    Dim DS1 As DataSet = dbc.ExcuteSelectQuery(Query)
+                    Query = "SELECT (SUM(QtyIN)-SUM(QtyOut)) AS Balance  FROM [" & SourceDB & "].[dbo].[tblStockHistory] WHERE [BatchCode]='" & dr.Item("BatchCode").ToString.Replace("'", "''") & "'" & StockBefore
+                    Dim DS1 As DataSet = dbc.ExcuteSelectQuery(Query, SplitDate)
                     For Each dr1 As DataRow In DS1.Tables(0).Rows
                         If Not IsDBNull(dr1("Balance")) Then
                             If Val(dr1("Balance")) <> 0 Then
@@ -271,8 +276,8 @@ Public Class frmEOY
                 DS = dbc.ExcuteSelectQuery(Query)
                 For Each dr In DS.Tables(0).Rows
                     ' ItemID goes into the SQL unquoted, so it is treated as a number.
-                    Query = "SELECT (SUM(QtyIN)-SUM(QtyOut)) AS Balance  FROM [" & SourceDB & "].[dbo].[tblStockHistory] WHERE [ItemID]=" & dr.Item("ItemID").ToString
-                    Dim DS1 As DataSet = dbc.ExcuteSelectQuery(Query)
+                    Query = "SELECT (SUM(QtyIN)-SUM(QtyOut)) AS Balance  FROM [" & SourceDB & "].[dbo].[tblStockHistory] WHERE [ItemID]=" & dr.Item("ItemID").ToString & StockBefore
+                    Dim DS1 As DataSet = dbc.ExcuteSelectQuery(Query, SplitDate)
                     For Each dr1 As DataRow In DS1.Tables(0).Rows
                         If Not IsDBNull(dr1("Balance")) Then
                             If Val(dr1("Balance")) <> 0 Then
@@ -307,8 +312,8 @@ Public Class frmEOY
                 If Not IsDBNull(dr.Item("Type")) Then
                     ' Balance is debits minus credits posted with this ledger as DrLID. Ledgers
                     ' whose Type is NULL get no opening entry.
-                    Query = "SELECT SUM([AmountD])- SUM([AmountC]) as Balance FROM [" & SourceDB & "].[dbo].[tblAccounts] WHERE [DrLID]=" & dr.Item("LedgerID").ToString
-                    Dim DS1 As DataSet = dbc.ExcuteSelectQuery(Query)
+                    Query = "SELECT SUM([AmountD])- SUM([AmountC]) as Balance FROM [" & SourceDB & "].[dbo].[tblAccounts] WHERE [DrLID]=" & dr.Item("LedgerID").ToString & AccountsBefore
+                    Dim DS1 As DataSet = dbc.ExcuteSelectQuery(Query, SplitDate)
                     For Each dr1 As DataRow In DS1.Tables(0).Rows
                         If Not IsDBNull(dr1("Balance")) Then
                             If Val(dr1("Balance")) <> 0 Then

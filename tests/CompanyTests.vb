@@ -154,31 +154,21 @@ Public Class CompanyTests
     <Fact>
     Public Sub YearEndCarriesTheMastersClosingStockBalancesAndLaterVouchers()
         Ui.Messages.Clear()
-        Dim newCode = "ABC_2027_2028"
+        Dim newCode = "ABC_2027_2028", wholeCode = "ABC_WHOLE"
         Try
             NewCompany("ABC", "ABC TRADERS")
             LoginTo("ABC")
             ' The year's rows: two items (7 left of the first, none of the second), a customer who
-            ' owes 500, and a sale entered already in the new year.
+            ' owes 500, and a sale of 2 of the first for 60 entered already in the new year.
             Dim obj As New clsdbConnect("")
             obj.ExecuteQuery("INSERT INTO [tblItemMaster] ([ItemID],[ItemCode],[ItemName],[PRate],[SRate],[CRate],[MRP],[Active]) VALUES (1,'Y1','YE SOAP',8,10,8,12,'True'),(2,'Y2','YE OIL',50,60,50,65,'True')")
             obj.ExecuteQuery("INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[Type],[AccountGroupID],[Active]) VALUES (200,'YE CUSTOMER','YE CUSTOMER','CUSTOMER','Dr',1,'True')")
-            obj.ExecuteQuery("INSERT INTO [tblStockHistory] ([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[QtyIN],[QtyOut]) VALUES (1,'Purchase','2026-05-01',1,1,10,0),(2,'Sales','2026-06-01',1,1,0,3),(3,'Purchase','2026-05-01',1,2,5,0),(4,'Sales','2026-06-01',2,2,0,5)")
-            obj.ExecuteQuery("INSERT INTO [tblAccounts] ([AccountID],[VchId],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[AmountD],[AmountC]) VALUES (1,1,'Sales','2026-06-01',200,'Dr',5,500,0),(2,1,'Sales','2026-06-01',5,'Cr',200,0,500)")
+            obj.ExecuteQuery("INSERT INTO [tblStockHistory] ([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[QtyIN],[QtyOut]) VALUES (1,'Purchase','2026-05-01',1,1,10,0),(2,'Sales','2026-06-01',1,1,0,3),(3,'Purchase','2026-05-01',1,2,5,0),(4,'Sales','2026-06-01',2,2,0,5),(5,'Sales','2027-04-02',2,1,0,2)")
+            obj.ExecuteQuery("INSERT INTO [tblAccounts] ([AccountID],[VchId],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[AmountD],[AmountC]) VALUES (1,1,'Sales','2026-06-01',200,'Dr',5,500,0),(2,1,'Sales','2026-06-01',5,'Cr',200,0,500),(3,2,'Sales','2027-04-02',200,'Dr',5,60,0),(4,2,'Sales','2027-04-02',5,'Cr',200,0,60)")
             obj.ExecuteQuery("INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchType],[BillAmt],[Processed]) VALUES (1,'1',1,'2026-06-01','Sales',500,'True'),(2,'2',2,'2027-04-02','Sales',60,'True')")
-            obj.ExecuteQuery("INSERT INTO [tblSalesDetails] ([InvId],[SlNo],[ItemId],[ItemName],[Qty],[Rate]) VALUES (1,1,1,'YE SOAP',3,10),(2,1,2,'YE OIL',1,60)")
+            obj.ExecuteQuery("INSERT INTO [tblSalesDetails] ([InvId],[SlNo],[ItemId],[ItemName],[Qty],[Rate]) VALUES (1,1,1,'YE SOAP',3,10),(2,1,1,'YE SOAP',2,30)")
 
-            Ui.Main.YearEndToolStripMenuItem.PerformClick()
-            Ui.Pump()
-            Dim f = Ui.Main.MdiChildren.OfType(Of frmEOY)().Single()
-            Assert.Equal("ABC", f.txtCompanyCode.Text)
-            f.dtpFyStartDate.Value = New Date(2027, 4, 1)
-            f.dtpFyEndDate.Value = New Date(2028, 3, 31)
-            f.txtNewCompanyCode.Text = newCode
-            f.chkSplitData.Checked = True
-            f.dtpSplitDate.Value = New Date(2027, 4, 1)
-            f.btnApply.PerformClick()
-            f.Close()
+            YearEnd(newCode, True)
             Assert.Contains("End of year completed", Ui.Messages)
             Assert.Equal("ABC TRADERS", SetupValue("SELECT [CompanyName] FROM [tblCompany] WHERE [CompanyCode]='" & newCode & "'"))
 
@@ -189,7 +179,7 @@ Public Class CompanyTests
             Assert.Equal(newCode, co("CompanyCode").ToString)
             Assert.Equal(New Date(2027, 4, 1), CDate(co("FyStartDate")).Date)
 
-            ' Opening stock is the closing stock, dated the day after the old year.
+            ' Opening stock is the closing stock before the split date, dated the day after the old year.
             Dim st = db.GetDataTable("SELECT [ItemID],[QtyIN],[VchDate] FROM [tblStockHistory] WHERE [VchType]='Opening'")
             Assert.Equal(1, st.Rows.Count)
             Assert.Equal(1, CInt(st.Rows(0)("ItemID")))
@@ -208,15 +198,40 @@ Public Class CompanyTests
 
             ' Only the vouchers from the split date on come along.
             Assert.Equal("2", db.GetValue("SELECT [InvNo] FROM [tblSales]"))
-            Assert.Equal("YE OIL", db.GetValue("SELECT [ItemName] FROM [tblSalesDetails]"))
+            Assert.Equal("YE SOAP", db.GetValue("SELECT [ItemName] FROM [tblSalesDetails]"))
+            ' With them, the new year holds today's stock and balance.
+            Assert.Equal("5", db.GetValue("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=1"))
+            Assert.Equal("560", db.GetValue("SELECT SUM([AmountD]-[AmountC]) FROM [tblAccounts] WHERE [DrLID]=200"))
+
+            ' Without Split Data the openings are those of the whole history, and no voucher comes along.
+            YearEnd(wholeCode, False)
+            Dim whole As New clsdbConnect("RALVOVAN" & wholeCode)
+            Assert.Equal("5", whole.GetValue("SELECT [QtyIN] FROM [tblStockHistory] WHERE [VchType]='Opening' AND [ItemID]=1"))
+            Assert.Equal("560", whole.GetValue("SELECT [AmountD] FROM [tblAccounts] WHERE [TrType]='OpeningBalance' AND [DrLID]=200 AND [DrCr]='Dr'"))
+            Assert.Equal("0", whole.GetValue("SELECT COUNT(*) FROM [tblSales]"))
 
             ' The new year is logged in to with the old year's users.
             Dim login = Ui.Login(newCode, "admin", "admin")
             Assert.NotNull(login.User)
         Finally
             LoginTo("DEMO")
-            DeleteCompanies("admin", "ABC", newCode)
+            DeleteCompanies("admin", "ABC", newCode, wholeCode)
         End Try
+    End Sub
+
+    ''' <summary>The current company's year end to a new code, with Split Data from 01-Apr-2027 or without.</summary>
+    Private Shared Sub YearEnd(newCode As String, split As Boolean)
+        Ui.Main.YearEndToolStripMenuItem.PerformClick()
+        Ui.Pump()
+        Dim f = Ui.Main.MdiChildren.OfType(Of frmEOY)().Single()
+        Assert.Equal("ABC", f.txtCompanyCode.Text)
+        f.dtpFyStartDate.Value = New Date(2027, 4, 1)
+        f.dtpFyEndDate.Value = New Date(2028, 3, 31)
+        f.txtNewCompanyCode.Text = newCode
+        f.chkSplitData.Checked = split
+        f.dtpSplitDate.Value = New Date(2027, 4, 1)
+        f.btnApply.PerformClick()
+        f.Close()
     End Sub
 
     <Fact>
