@@ -61,7 +61,7 @@ Module mdlStartUp
         cn.Open()
 
         Dim obj As New clsdbConnect("")
-        Dim dt As DataTable = obj.GetDataTable("SELECT [CompanyCode],[CompanyName],[Address],[State],[GSTIN],[FyStartDate],[FyEndDate],[TSStartDate],[TSEndDate],[BatchCode],[MMRP] FROM [tblCompanyMaster]")
+        Dim dt As DataTable = obj.GetDataTable("SELECT * FROM [tblCompanyMaster]")
         Dim dr As DataRow = Nothing
         For Each r As DataRow In dt.Rows
             If dr Is Nothing OrElse r("CompanyCode").ToString = GCompanyCode Then dr = r
@@ -74,10 +74,11 @@ Module mdlStartUp
             If Not IsDBNull(dr("FyStartDate")) Then FyStartDate = CDate(dr("FyStartDate")).Date
             ' The year ends at 23:59:59 of its last day.
             If Not IsDBNull(dr("FyEndDate")) Then FyEndDate = CDate(dr("FyEndDate")).Date.AddDays(1).AddSeconds(-1)
-            If Not IsDBNull(dr("TSStartDate")) Then TSStartDate = CDate(dr("TSStartDate"))
-            If Not IsDBNull(dr("TSEndDate")) Then TSEndDate = CDate(dr("TSEndDate"))
+            ' A database of an older build lacks TSStartDate, TSEndDate and MMRP until UpdateDB adds them.
+            If dt.Columns.Contains("TSStartDate") AndAlso Not IsDBNull(dr("TSStartDate")) Then TSStartDate = CDate(dr("TSStartDate"))
+            If dt.Columns.Contains("TSEndDate") AndAlso Not IsDBNull(dr("TSEndDate")) Then TSEndDate = CDate(dr("TSEndDate"))
             BarCode = (dr("BatchCode").ToString = "True")
-            MultipleBatchRate = (dr("MMRP").ToString = "True")
+            MultipleBatchRate = dt.Columns.Contains("MMRP") AndAlso (dr("MMRP").ToString = "True")
         End If
 
         ' Vouchers and reports start on the login date, which must lie within the financial year.

@@ -9,6 +9,9 @@
 '     date, and a backslash inside quotes is an ordinary character;
 '   - SELECT DB_NAME(database_id) ... FROM sys.databases lists the databases;
 '   - statement batches separated by line breaks (SQLBulkQuery);
+'   - CREATE TABLE / ALTER TABLE with bracketed SQL Server types (as the shipped databases hold them:
+'     bit VARCHAR(5), float DOUBLE, money DECIMAL(19,4), varbinary BLOB), several columns in one
+'     ADD, ALTER COLUMN, and UPDATE alias SET ... FROM joins (UpdateDB);
 '   - RESTORE DATABASE ... FROM DISK, RESTORE FILELISTONLY, BACKUP DATABASE ... TO DISK;
 '   - ALTER DATABASE ... MODIFY FILE (the database's file list follows), SET OFFLINE / SET ONLINE
 '     (nothing to do) and MODIFY NAME; DROP DATABASE deletes the database's files too.
@@ -103,7 +106,8 @@ Friend Module SqlServer
 
     ''' <summary>
     ''' One statement rewritten for MariaDB. Outside quotes: [db].[dbo].[tbl] becomes [db].[tbl],
-    ''' SELECT TOP n ... becomes SELECT ... LIMIT n, GETDATE() becomes NOW(). Inside quotes: a whole
+    ''' SELECT TOP n ... becomes SELECT ... LIMIT n, GETDATE() becomes NOW(), and CREATE TABLE,
+    ''' ALTER TABLE and UPDATE ... FROM take MariaDB's forms. Inside quotes: a whole
     ''' date becomes 'yyyy-MM-dd HH:mm:ss' and a backslash stays a backslash.
     ''' </summary>
     Friend Function Translate(ByVal sql As String) As String
@@ -118,6 +122,7 @@ Friend Module SqlServer
             limit = m.Groups(2).Value
             sql = m.Groups(1).Value & sql.Substring(m.Length)
         End If
+        Dim table As Boolean = Regex.IsMatch(sql, "^\s*(CREATE|ALTER)\s+TABLE\b", RegexOptions.IgnoreCase)
         Dim parts() As String = Regex.Split(sql, "(" & QuotedPattern & ")")
         For i As Integer = 0 To parts.Length - 1
             If i Mod 2 = 1 Then
@@ -125,11 +130,30 @@ Friend Module SqlServer
             Else
                 parts(i) = Regex.Replace(parts(i), "\.\s*(\[dbo\]|dbo)\s*\.", ".", RegexOptions.IgnoreCase)
                 parts(i) = Regex.Replace(parts(i), "\bGETDATE\s*\(\s*\)", "NOW()", RegexOptions.IgnoreCase)
+                If table Then parts(i) = Regex.Replace(parts(i), "\[(int|datetime|n?varchar|float|bit|money|varbinary)\](\s*\(\s*\d+\s*\))?", AddressOf ColumnType, RegexOptions.IgnoreCase)
             End If
         Next
         sql = String.Concat(parts)
+        ' ALTER TABLE t ADD a ..., b ...: the columns in parentheses; ALTER COLUMN is MODIFY.
+        ' UPDATE alias SET alias.x=... FROM t alias JOIN ... [WHERE ...] is UPDATE t alias JOIN ... SET ... [WHERE ...].
+        Const opt As RegexOptions = RegexOptions.IgnoreCase Or RegexOptions.Singleline
+        sql = Regex.Replace(sql, "^(\s*ALTER\s+TABLE\s+\S+\s+ADD\s+)(.+?)\s*;?\s*$", "$1($2)", opt)
+        sql = Regex.Replace(sql, "^(\s*ALTER\s+TABLE\s+\S+\s+)ALTER\s+COLUMN\b", "$1MODIFY", opt)
+        sql = Regex.Replace(sql, "^\s*UPDATE\s+(\w+)\s+SET\s+(\1\..+?)\s+FROM\s+(.+?)(\s+WHERE\s+.+)?$", "UPDATE $3 SET $2$4", opt)
         If limit <> "" Then sql = sql.TrimEnd().TrimEnd(";"c) & " LIMIT " & limit
         Return sql
+    End Function
+
+    ' A SQL Server column type in brackets ([int], [varchar](50), ...) as the shipped databases hold it.
+    Private Function ColumnType(ByVal m As Match) As String
+        Select Case m.Groups(1).Value.ToLowerInvariant()
+            Case "bit" : Return "VARCHAR(5)"
+            Case "float" : Return "DOUBLE"
+            Case "money" : Return "DECIMAL(19,4)"
+            Case "varbinary" : Return "BLOB"
+            Case "nvarchar" : Return "VARCHAR" & m.Groups(2).Value
+            Case Else : Return m.Groups(1).Value & m.Groups(2).Value
+        End Select
     End Function
 
     ' A quoted literal ('...' with its quotes) as SQL Server reads it.

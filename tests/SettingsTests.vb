@@ -137,6 +137,43 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub SystemUpdateAddsWhatADatabaseOfAnOlderBuildLacksAndOnlyOnce()
+        Dim db As New clsdbConnect("")
+        Dim item As Integer = db.GetMaxID("[ItemID]", "[tblItemMaster]")
+        Dim vch As Integer = db.GetMaxID("[VchID]", "[tblPurchaseDetails]")
+        Dim inv As Integer = db.GetMaxID("[InvId]", "[tblSales]")
+        db.ExecuteQuery("INSERT INTO [tblItemMaster]([ItemID],[ItemCode],[ItemName],[Mnf],[BestByDate]) VALUES(@p0,@p1,@p1,'ACME','x')", item, "UP" & item)
+        db.ExecuteQuery("INSERT INTO [tblPurchaseDetails]([VchID],[SlNo],[ItemID]) VALUES(@p0,1,@p1)", vch, item)
+        db.ExecuteQuery("INSERT INTO [tblSales]([InvId],[InvNo],[VchType],[TakeAway]) VALUES(@p0,'UP','POS','True')", inv)
+        For Each statement As String In {"ALTER TABLE [tblItemMaster] DROP COLUMN [BestByDate]", "ALTER TABLE [tblCompanyMaster] DROP COLUMN [TSStartDate], DROP COLUMN [TSEndDate]",
+                         "ALTER TABLE [tblSales] DROP COLUMN [TakeAway]", "ALTER TABLE [tblPurchaseDetails] DROP COLUMN [Mnf]", "DROP TABLE [tblModifier]"}
+            db.ExecuteQuery(statement)
+        Next
+
+        ' A restart on the older database reads the company's year without the columns it lacks.
+        Dim year As Date = FyStartDate
+        FyStartDate = Nothing
+        Dim login = Ui.Login("DEMO", "admin", "admin")
+        LoadGlobals(login.User)
+        login.Close()
+        Assert.Equal(year, FyStartDate)
+
+        Dim f = OpenSettings()
+        f.tabMain.SelectedIndex = 5
+        Ui.Messages.Clear()
+        f.btnUpdate.PerformClick()
+        f.btnUpdate.PerformClick()
+        f.Close()
+        Assert.Equal({"Updated"}, Ui.Messages)
+        Assert.Equal("", Ui.Value("SELECT [BestByDate] FROM [tblItemMaster] WHERE [ItemID]=" & item))
+        Assert.Equal("ACME", Ui.Value("SELECT [Mnf] FROM [tblPurchaseDetails] WHERE [VchID]=" & vch))
+        Assert.Equal("False", Ui.Value("SELECT [TakeAway] FROM [tblSales] WHERE [InvId]=" & inv))
+        Assert.Equal(year, CDate(Ui.Value("SELECT [TSStartDate] FROM [tblCompanyMaster]")))
+        Assert.Equal("0", Ui.Value("SELECT COUNT(*) FROM [tblModifier]"))
+        Assert.Equal("6", Ui.Value("SELECT [Build] FROM [tblVersion]"))
+    End Sub
+
+    <Fact>
     Public Sub TheReceiptPaymentReportListsTheVouchersOfTheDates()
         Dim db As New clsdbConnect("")
         Dim d As Date = FyStartDate.AddDays(20)
