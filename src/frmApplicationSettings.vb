@@ -767,7 +767,7 @@ Public Class frmApplicationSettings
                             "[SGSTPer]=" & Val(TaxRws("SGST")) & "," &
                             "[SGSTAmt]=" & SGSTAmt & "," &
                             "[IGSTPer]=0,[IGSTAmt]=" & IGSTAmt & "," &
-                            "[CessPer]=0,[CessAmt]=" & Val(TaxRws("Cess")) & "," &
+                            "[CessPer]=" & Val(TaxRws("Cess")) & ",[CessAmt]=" & CessAmt & "," &
                             "[CCessPer]=0,[CCessAmt]=0,[NetAmt]=" & NetAmt & "," &
                             "[FloodCessPer]=0,[FloodCessAmt]=0,[TaxPer]=" & IGSTPer &
                             " WHERE [InvID]=" & Rw("InvID").ToString & " AND [SlNo]=" & Rw("SlNo").ToString
