@@ -181,10 +181,12 @@ Partial Public Class frmFullPOS
 
     Private Sub bw_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bw.DoWork
         AccessControl()
-        For Each Pk As String In PrinterSettings.InstalledPrinters
-            cboPrinter.Items.Add(Pk)
-            cboKOTPrinter.Items.Add(Pk)
-        Next
+        Me.Invoke(New MethodInvoker(Sub()
+                                        For Each Pk As String In PrinterSettings.InstalledPrinters
+                                            cboPrinter.Items.Add(Pk)
+                                            cboKOTPrinter.Items.Add(Pk)
+                                        Next
+                                    End Sub))
     End Sub
 
 #Region "Control Methods"
@@ -230,7 +232,7 @@ Partial Public Class frmFullPOS
 
     Private Sub bw_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
-            Dim a As String = e.Error.Message
+            If e.Error IsNot Nothing Then MsgBox(e.Error.Message, vbInformation)
         Catch ex As Exception
         End Try
     End Sub
