@@ -231,6 +231,11 @@ Partial Public Class frmFullPOS
     End Sub
 
     Private Sub btn_Click(sender As Object, e As EventArgs)
+        For i As Integer = flpItem.Controls.Count - 1 To 0 Step -1
+            Dim oldCtl As Control = flpItem.Controls(i)
+            If oldCtl.BackgroundImage IsNot Nothing Then oldCtl.BackgroundImage.Dispose()
+            oldCtl.Dispose()
+        Next
         flpItem.Controls.Clear()
 
         Dim btn As Button = DirectCast(sender, Button)
@@ -309,8 +314,7 @@ Partial Public Class frmFullPOS
         ' Without KOT, each picked table is added to a comma-separated list. The first entry gets
         ' no leading comma.
         If GPOSKOT = False Then
-            txtTableList.Text = txtTableList.Text.Replace(cboTable.Text, "")
-            txtTableList.Text = txtTableList.Text.Replace("," + cboTable.Text, "")
+            txtTableList.Text = RemoveListEntry(txtTableList.Text, cboTable.Text)
 
             If txtTableList.Text.Trim = "" Then
                 txtTableList.Text = txtTableList.Text + cboTable.Text

@@ -104,6 +104,13 @@ Module mdlMain
         End If
     End Sub
 
+    ''' <summary>
+    ''' The comma-separated list without the entry and without empty entries: removing 1 from
+    ''' "10,1,2" gives "10,2".
+    ''' </summary>
+    Public Function RemoveListEntry(ByVal List As String, ByVal Entry As String) As String
+        Return String.Join(",", List.Split(","c).Where(Function(s) s <> "" And s <> Entry).ToArray())
+    End Function
     Public Function GetSystemName() As String
         Return My.Computer.Name
 
