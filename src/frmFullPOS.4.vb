@@ -302,6 +302,7 @@ Partial Public Class frmFullPOS
                                 grd.Cell(grd.Rows - 1, CPer).Text = dr("CGST").ToString
                                 grd.Cell(grd.Rows - 1, SPer).Text = dr("SGST").ToString
                             ElseIf cboState.Text = "Kerala - 32" Then
+                                grd.Cell(grd.Rows - 1, IPer).Text = dr("IGST").ToString '"IGST"
                                 If cboBillType.Text = "NONE" Or cboBillType.Text = "GSTR1 B2CS" Then
                                     rIGST = Val(dr("IGST"))
                                     ' Flood cess applies only above 5 percent. An IGST of 12 adds
@@ -358,6 +359,7 @@ Partial Public Class frmFullPOS
                 Next
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
 
@@ -378,6 +380,7 @@ Partial Public Class frmFullPOS
             ' ItemID stays 0 when no item has this code, and ItemLoad is still called with 0.
             ItemLoad(ItemID)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
 
