@@ -17,6 +17,7 @@ Partial Public Class frmFullPOS
             grd.Cell(grd.ActiveCell.Row, 4).Text = DisplayMember
             ItemLoad(pID)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
     End Sub
@@ -89,7 +90,7 @@ Partial Public Class frmFullPOS
     Sub CalculateRevDis(ByVal e As Integer)
         ' This derives the percentage from an entered discount amount. For example, 10.00 off a
         ' gross of 200.00 gives 5.00. It does not recalculate the line.
-        grd.Cell(e, DisPer).Text = Math.Round(Val(grd.Cell(e, DisAmt).Text) * 100 / Val(grd.Cell(e, groAmt).Text), GCurrencyRound).ToString("0.00")
+        If Val(grd.Cell(e, groAmt).Text) <> 0 Then grd.Cell(e, DisPer).Text = Math.Round(Val(grd.Cell(e, DisAmt).Text) * 100 / Val(grd.Cell(e, groAmt).Text), GCurrencyRound).ToString("0.00")
     End Sub
     Sub BillType()
         ' In a single-line If, every statement after the colons belongs to the condition, so Exit
