@@ -398,19 +398,19 @@ Partial Public Class frmFullPOS
         '==========================================
         If BatchCode.Length = 12 Then
             ' A 12-character code starting with 222 is a scale barcode. The batch code searched is
-            ' the five characters from zero-based position 3, and the weight is positions 7-8 and
-            ' 9-10 joined by a dot. For 222123456789 the code is 12345 and the weight is 56.78.
+            ' the five characters from zero-based position 3, and the weight is positions 8-9 and
+            ' 10-11 joined by a dot. For 222123456789 the code is 12345 and the weight is 67.89.
             If BatchCode.Substring(0, 3) = "222" Then
                 isWeighmentMachine = True
                 ScannedCode = BatchCode.Substring(3, 5)
-                Wt = BatchCode.Substring(7, 2) + "." + BatchCode.Substring(9, 2)
+                Wt = BatchCode.Substring(8, 2) + "." + BatchCode.Substring(10, 2)
             End If
-            ' With the 111 prefix the four characters from position 7 are taken whole as the
-            ' quantity, so 111123456789 gives code 12345 and quantity 5678.
+            ' With the 111 prefix the four characters from position 8 are taken whole as the
+            ' quantity, so 111123456789 gives code 12345 and quantity 6789.
             If BatchCode.Substring(0, 3) = "111" Then
                 isWeighmentMachine = True
                 ScannedCode = BatchCode.Substring(3, 5)
-                Wt = BatchCode.Substring(7, 4)
+                Wt = BatchCode.Substring(8, 4)
             End If
         End If
         ' Only scale codes are shortened before the search; any other text, including 12-character
@@ -477,9 +477,10 @@ Partial Public Class frmFullPOS
                     grd.Cell(grd.Rows - 1, SPer).Text = dr.Item("SGST").ToString
                 ElseIf cboState.Text = "Kerala - 32" Then
                     ' Kerala Flood Cess
+                    grd.Cell(grd.Rows - 1, IPer).Text = dr.Item("IGST").ToString
                     If cboBillType.Text = "NONE" Or cboBillType.Text = "GSTR1 B2CS" Then
-                        ' For a Kerala customer only the flood cess is set, and only on NONE or
-                        ' GSTR1 B2CS bills for items above 5 percent IGST. CGST, SGST and IGST
+                        ' For a Kerala customer IGST is set, and the flood cess only on NONE or
+                        ' GSTR1 B2CS bills for items above 5 percent IGST. CGST and SGST
                         ' stay at zero from the reset.
                         Dim IGSTPer As Double = Val(dr.Item("IGST"))
                         If IGSTPer > 5 Then

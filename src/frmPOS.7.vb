@@ -201,19 +201,19 @@ Partial Public Class frmPOS
         ' A 12-character code starting with "222" or "111" is a weighing-scale code. Any other
         ' length or prefix is looked up whole as a batch code, with quantity 1.
         If barcode.Length = 12 Then
-            ' For "222123456789" the item code is "12345" and the weight is "56.78". Characters 3
-            ' to 7 give the code, then characters 7-8 and 9-10 are joined with a decimal point.
+            ' For "222123456789" the item code is "12345" and the weight is "67.89". Characters 3
+            ' to 7 give the code, then characters 8-9 and 10-11 are joined with a decimal point.
             If barcode.Substring(0, 3) = "222" Then
                 WMBarcode = True
                 BCode = barcode.Substring(3, 5)
-                weight = barcode.Substring(7, 2) & "." & barcode.Substring(9, 2)
+                weight = barcode.Substring(8, 2) & "." & barcode.Substring(10, 2)
             End If
-            ' For "111123456789" the item code is "12345" and the weight is "5678", read from
-            ' characters 7 to 10 with no decimal point.
+            ' For "111123456789" the item code is "12345" and the weight is "6789", read from
+            ' characters 8 to 11 with no decimal point.
             If barcode.Substring(0, 3) = "111" Then
                 WMBarcode = True
                 BCode = barcode.Substring(3, 5)
-                weight = barcode.Substring(7, 4)
+                weight = barcode.Substring(8, 4)
             End If
         End If
         If WMBarcode Then barcode = BCode

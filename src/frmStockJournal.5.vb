@@ -315,12 +315,12 @@ Partial Public Class frmStockJournal
                 If BarCodeStr.Substring(0, 3) = "222" Then
                     BarcodeFlg = True
                     BatCode = BarCodeStr.Substring(3, 5)
-                    bNumStr = BarCodeStr.Substring(7, 2) + "." + BarCodeStr.Substring(9, 2)
+                    bNumStr = BarCodeStr.Substring(8, 2) + "." + BarCodeStr.Substring(10, 2)
                 End If
                 If BarCodeStr.Substring(0, 3) = "111" Then
                     BarcodeFlg = True
                     BatCode = BarCodeStr.Substring(3, 5)
-                    bNumStr = BarCodeStr.Substring(7, 4)
+                    bNumStr = BarCodeStr.Substring(8, 4)
                 End If
             End If
             If BarcodeFlg = True Then BarCodeStr = BatCode
