@@ -127,8 +127,7 @@ Partial Public Class frmFullPOS
                 ' orders that stay checked.
                 If clbKOT.GetItemCheckState(i) <> CheckState.Unchecked Then
                     If Not i = e.Index Then
-                        txtOrderList.Text = txtOrderList.Text.Replace(DirectCast(clbKOT.Items(i), ListItem3).Text, "")
-                        txtOrderList.Text = txtOrderList.Text.Replace("," & DirectCast(clbKOT.Items(i), ListItem3).Text, "")
+                        txtOrderList.Text = RemoveListEntry(txtOrderList.Text, DirectCast(clbKOT.Items(i), ListItem3).Text)
                         If txtOrderList.Text.Trim = "" Then
                             txtOrderList.Text = txtOrderList.Text & DirectCast(clbKOT.Items(i), ListItem3).Text
                         Else
@@ -178,15 +177,13 @@ Partial Public Class frmFullPOS
                 ' The table and order lists are comma-separated. An existing entry is removed
                 ' before the value is appended, so the same table or order number is not listed
                 ' twice.
-                txtTableList.Text = txtTableList.Text.Replace(dr("Table").ToString, "")
-                txtTableList.Text = txtTableList.Text.Replace("," & dr("Table").ToString, "")
+                txtTableList.Text = RemoveListEntry(txtTableList.Text, dr("Table").ToString)
                 If txtTableList.Text.Trim = "" Then
                     txtTableList.Text = txtTableList.Text & dr("Table").ToString
                 Else
                     txtTableList.Text = txtTableList.Text & "," & dr("Table").ToString
                 End If
-                txtOrderList.Text = txtOrderList.Text.Replace(dr("OrderNo").ToString, "")
-                txtOrderList.Text = txtOrderList.Text.Replace("," & dr("OrderNo").ToString, "")
+                txtOrderList.Text = RemoveListEntry(txtOrderList.Text, dr("OrderNo").ToString)
                 If txtOrderList.Text.Trim = "" Then
                     txtOrderList.Text = txtOrderList.Text & dr("OrderNo").ToString
                 Else
@@ -268,9 +265,10 @@ Partial Public Class frmFullPOS
                     grd.Cell(grd.Rows - 1, CPer).Text = dr("CGST").ToString
                     grd.Cell(grd.Rows - 1, SPer).Text = dr("SGST").ToString
                 Else
-                    ' This branch sets only the flood cess, and only for "NONE" or "GSTR1 B2CS"
-                    ' bills with a GST rate above 5. The split rates keep the zeros set above.
+                    ' This branch sets IGST, and the flood cess only for "NONE" or "GSTR1 B2CS"
+                    ' bills with a GST rate above 5. CGST and SGST keep the zeros set above.
                     If cboState.Text = "Kerala - 32" Then
+                        grd.Cell(grd.Rows - 1, IPer).Text = dr("IGST").ToString
 
                         If cboBillType.Text = "NONE" Or cboBillType.Text = "GSTR1 B2CS" Then
                             Dim TotalGSTPer As Double = Val(dr("IGST"))
@@ -512,7 +510,7 @@ Partial Public Class frmFullPOS
             cboKOT.Text = "<NONE>"
             cboKOT.Items.RemoveAt(i)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
