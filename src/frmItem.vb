@@ -239,11 +239,11 @@ Public Class frmItem
 
             If obj.ExecuteQuery(Query) = False Then
                 isSuccess = True
+                Exit Sub
             End If
 
-            ' The item is looked up again by its code. The result is written as both RefId and
-            ' ItemID of the opening stock row.
-            Dim iId As Integer = obj.getItemID(txtItemCode.Text)
+            ' The item's ID is written as both RefId and ItemID of the opening stock row.
+            Dim iId As Integer = RefId
 
             ' On edit, every opening row for the item is removed first. Saving with an opening
             ' stock of 0 therefore clears it, and any other value replaces it.
@@ -256,7 +256,7 @@ Public Class frmItem
             ' current rates.
             If Val(txtOpStock.Text) > 0 Then
                 Dim StockHisId As Integer = obj.GetMaxID("[StockHisId]", "[tblStockHistory]")
-                Query = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[QtyIN],[PRate],[SRate],[CRate],[MRP]) VALUES (" & StockHisId & ",'Opening','" & FyStartDate.Date & "'," & iId & "," & iId & "," & Val(txtOpStock.Text) & "," & Val(txtPRate.Text) & "," & Val(txtSRate.Text) & "," & Val(txtPRate.Text) & "," & Val(txtMRP.Text) & ")"
+                Query = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[QtyIN],[PRate],[SRate],[CRate],[MRP]) VALUES (" & StockHisId & ",'Opening','" & FyStartDate.Date.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & "'," & iId & "," & iId & "," & Val(txtOpStock.Text) & "," & Val(txtPRate.Text) & "," & Val(txtSRate.Text) & "," & Val(txtPRate.Text) & "," & Val(txtMRP.Text) & ")"
                 obj.ExecuteQuery(Query)
             End If
 
@@ -535,7 +535,9 @@ Public Class frmItem
         If ofd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             txtImagePath.Text = ofd.FileName
             ' Image.FromFile keeps the file open until the image is disposed.
+            Dim oldImage As Image = pbItemImage.BackgroundImage
             pbItemImage.BackgroundImage = Image.FromFile(txtImagePath.Text)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
 
     End Sub
