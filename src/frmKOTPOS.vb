@@ -124,6 +124,12 @@ Public Class frmKOTPOS
     ''' resetting the others to white.
     ''' </summary>
     Private Sub btn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        For i As Integer = flpItem.Controls.Count - 1 To 0 Step -1
+            Dim oldBtn As Control = flpItem.Controls(i)
+            Dim oldImg As Image = oldBtn.BackgroundImage
+            oldBtn.Dispose()
+            If oldImg IsNot Nothing Then oldImg.Dispose()
+        Next
         flpItem.Controls.Clear()
         Dim btn As Button
         btn = sender
@@ -662,7 +668,10 @@ Public Class frmKOTPOS
             End If
             Cursor = Cursors.Default
         Catch ex As Exception
+            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then Trans.Rollback()
             MsgBox(ex.Message, MsgBoxStyle.Information)
+        Finally
+            Cursor = Cursors.Default
         End Try
     End Sub
 
