@@ -77,6 +77,12 @@ Public Class frmKitchenDisplay
             ' order.
             Dim dt As DataTable = obj.GetDataTable("SELECT [OrderId],[OrderNo],[OrderDate] AS [Date],[Table],[Qty],[Waiter],[Total] FROM [tblOrder] WHERE [VchType]='KOT' AND [Cancelled]='False' AND [Processed]='False' AND [Ready]='False'  ORDER BY [OrderId]")
             ' Cleared first, or each F5 would add a second set of buttons.
+            For i As Integer = flpItem.Controls.Count - 1 To 0 Step -1
+                Dim oldCtl As Control = flpItem.Controls(i)
+                Dim oldFont As Font = oldCtl.Font
+                oldCtl.Dispose()
+                If oldFont IsNot flpItem.Font Then oldFont.Dispose()
+            Next
             flpItem.Controls.Clear()
             For Each dr As DataRow In dt.Rows
 
