@@ -192,7 +192,7 @@ Partial Public Class frmPOS
             If chkClosedBill.Checked = True Or EditMode Then
                 If EditMode Then
                     TransName = "DELETE FROM [tblAccounts] WHERE [TrType]='" & VchType & "' AND [VchId]=" & RefId
-                    If obj.ExecuteQuery(TransName) = 0 Then bl = True
+                    obj.ExecuteQuery(TransName)
                 End If
                 If VoucherInsert(VchID) Then bl = True
             End If
@@ -203,8 +203,6 @@ Partial Public Class frmPOS
                 If clbKOT.GetItemChecked(i) Then
                     TransName = "UPDATE [tblOrder] SET [Processed]='True' WHERE [OrderId]=" & CType(Me.clbKOT.Items(i), ValueDescriptionPair).Value
                     obj.ExecuteQuery(TransName)
-                    Me.clbKOT.Items.RemoveAt(i)
-                    i = i - 1
                 End If
             Next
             ' The log entry is written before the commit or rollback is decided.
@@ -217,6 +215,9 @@ Partial Public Class frmPOS
                 Trans.Rollback()
             Else
                 Trans.Commit()
+                For i = clbKOT.Items.Count - 1 To 0 Step -1
+                    If clbKOT.GetItemChecked(i) Then Me.clbKOT.Items.RemoveAt(i)
+                Next
                 If EditMode = False Then
                     If chkClosedBill.Checked Then
                         ' For non-Mixed closed bills, the cash desk appears only after the commit,
@@ -251,6 +252,11 @@ Partial Public Class frmPOS
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then
+                Trans.Rollback()
+                Trans.Dispose()
+            End If
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
