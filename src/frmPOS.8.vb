@@ -102,6 +102,7 @@ Partial Public Class frmPOS
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
         ' Runs even after a caught error, so the keypad always closes empty.
