@@ -197,18 +197,17 @@ Public Class frmParty
                     sql = "UPDATE [tblLedger] SET [LedgerName] = '" & SqlText(txtCode.Text) & "',[AliasName] ='" & SqlText(txtName.Text) & "',[AccountGroup] ='" & SqlText(cboAccountGroup.Text) & "',[Type] ='" & Type & "',[OpBalance] = " & Val(txtOpBalance.Text) & ",[Address] = '" & SqlText(txtAddress.Text) & "',[Country]='" & SqlText(cboCountry.Text) & "',[State]='" & SqlText(cboState.Text) & "',[PhoneNo] = '" & SqlText(txtPhoneNo.Text) & "',[CreditLimit] = " & Val(txtCreditLimit.Text) & ",[CreditDays]=" & Val(txtCreditDays.Text) & ",[DiscountPer] =" & Val(txtDisPer.Text) & ",[MobileNo]='" & SqlText(txtMobileNo.Text) & "',[EmailId]='" & SqlText(txtEmailId.Text) & "',[AccountGroupID] = " & DirectCast(cboAccountGroup.SelectedItem, ValueDescriptionPair).Value & ",[GSTIN] ='" & SqlText(cboGSTIN.Text) & "'" & ",[AreaID]=" & DirectCast(cboArea.SelectedItem, ValueDescriptionPair).Value & ",[Area]='" & SqlText(cboArea.Text) & "',[PriceListID]=" & pid & ",[PriceList]='" & SqlText(PriceList) & "' WHERE [LedgerID]=" & RefId
                 End If
                 Dim i As Integer = obj.ExecuteQuery(sql)
-                ' Opening-balance rows are posted only for a balance above zero. CDbl throws on
-                ' text that is not a number, which lands in the Catch below after the ledger row
-                ' has already been written.
-                If CDbl(txtOpBalance.Text) > 0 Then
-                    ' On edit the old rows for this ledger go first. TblID is reset to RefId so
-                    ' the new rows point at the edited ledger, not at the unused max ID computed
-                    ' for the INSERT.
-                    If EditMode Then
-                        sql = "DELETE FROM [tblAccounts] WHERE [TrType]='OpeningBalance' AND [VchId]=" & RefId
-                        obj.ExecuteQuery(sql)
-                        TblID = RefId
-                    End If
+                ' Opening-balance rows are posted only for a balance above zero. Val reads the
+                ' text the same way as the ledger row above.
+                ' On edit the old rows for this ledger go first. TblID is reset to RefId so
+                ' the new rows point at the edited ledger, not at the unused max ID computed
+                ' for the INSERT.
+                If EditMode Then
+                    sql = "DELETE FROM [tblAccounts] WHERE [TrType]='OpeningBalance' AND [VchId]=" & RefId
+                    obj.ExecuteQuery(sql)
+                    TblID = RefId
+                End If
+                If Val(txtOpBalance.Text) > 0 Then
                     VoucherInsert(TblID)
                 End If
                 If i Then
