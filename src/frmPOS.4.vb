@@ -156,6 +156,7 @@ Partial Public Class frmPOS
                 End If
             Next
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -170,6 +171,7 @@ Partial Public Class frmPOS
             grd.Cell(grd.ActiveCell.Row, 4).Text = DisplayMember
             ItemLoad(ItemID)
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
