@@ -311,7 +311,7 @@ Partial Public Class frmPurchase
                 lblSOH.Text = obj.QOH("SELECT SUM([QtyIN]- [QtyOut]) AS Balance FROM [tblStockHistory] WHERE [BatchCode]='" & Replace(BatchCode, "'", "''") & "'")
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
     ''' <summary>
@@ -349,6 +349,7 @@ Partial Public Class frmPurchase
                 Me.grd.Cell(Me.grd.ActiveCell.Row, 21).Text = 0
                 Me.grd.Cell(Me.grd.ActiveCell.Row, 25).Text = 0
                 Me.grd.Cell(Me.grd.ActiveCell.Row, 27).Text = 0
+                Me.grd.Cell(Me.grd.ActiveCell.Row, 35).Text = 0
                 Me.grd.Cell(Me.grd.ActiveCell.Row, 38).Text = 0
                 If Me.cboTaxType.Text = "GST" Then
                     ' TaxPer always takes the full IGST rate, whichever of the intra-state or
@@ -423,7 +424,7 @@ Partial Public Class frmPurchase
                 lblSOH.Text = obj.QOH("SELECT SUM([QtyIN]-[QtyOut]) AS Balance FROM [tblStockHistory] WHERE [ItemId]=" & ItemID)
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
 End Class
