@@ -41,6 +41,7 @@ Partial Public Class frmPurchase
             grd.Cell(grd.ActiveCell.Row, SPer).Text = 0
             grd.Cell(grd.ActiveCell.Row, CSPer).Text = 0
             grd.Cell(grd.ActiveCell.Row, FCPer).Text = 0
+            grd.Cell(grd.ActiveCell.Row, CCPer).Text = 0
             If cboTaxType.Text = "GST" Then
                 If cboState.Text = GCompanyState Then
                     grd.Cell(grd.ActiveCell.Row, IPer).Text = 0
@@ -124,7 +125,7 @@ Partial Public Class frmPurchase
         Calculation(e)
     End Sub
     Public Sub CalculateRevDis(ByVal e As Integer)
-        grd.Cell(e, DisPer).Text = Math.Round((Val(grd.Cell(e, DisAmt).Text) * 100) / Val(grd.Cell(e, GroAmt).Text), GCurrencyRound).ToString("0.00")
+        If Val(grd.Cell(e, GroAmt).Text) <> 0 Then grd.Cell(e, DisPer).Text = Math.Round((Val(grd.Cell(e, DisAmt).Text) * 100) / Val(grd.Cell(e, GroAmt).Text), GCurrencyRound).ToString("0.00")
     End Sub
     Public Sub Calculation(ByVal e As Integer)
         grd.Cell(e, GroAmt).Text = Math.Round(Val(grd.Cell(e, 6).Text) * Val(grd.Cell(e, 8).Text), GCurrencyRound).ToString("0.00")
