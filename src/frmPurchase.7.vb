@@ -95,6 +95,7 @@ Partial Public Class frmPurchase
         Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath("C:\TSDATA\Data\BarcodePrint.txt")))
         ' The StreamWriter truncates any previous BarcodePrint.txt.
         Dim SWrite As New StreamWriter("C:\TSDATA\Data\BarcodePrint.txt")
+        Try
 
         If File.Exists(FileName) Then
             StrReadFromFile = File.ReadAllLines(FileName)
@@ -219,8 +220,10 @@ Partial Public Class frmPurchase
                 Next
             Next
         End If
-        SWrite.Close()
-        SWrite.Dispose()
+        Finally
+            SWrite.Close()
+            SWrite.Dispose()
+        End Try
         Dim print As clsLinePrinter = New clsLinePrinter()
         print.BillPrint(cboPrinter.Text, "C:\TSDATA\Data\BarcodePrint.txt")
     End Sub
@@ -467,6 +470,7 @@ Partial Public Class frmPurchase
                 grd.Cell(row, IPer).Text = 0
                 grd.Cell(row, CSPer).Text = 0
                 grd.Cell(row, FCPer).Text = 0
+                grd.Cell(row, CCPer).Text = 0
                 grd.Cell(row, TPer).Text = 0
             Else
                 Dim ds As New DataSet
