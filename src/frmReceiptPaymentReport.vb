@@ -26,9 +26,9 @@ Public Class frmReceiptPaymentReport
                     If cboVchType.Text = "<ALL>" Then
                         aVchTypeCls = ""
                     Else
-                        aVchTypeCls = " AND [VchType]='" & cboVchType.Text & "'"
+                        aVchTypeCls = " AND [VchType]='" & cboVchType.Text.Replace("'", "''") & "'"
                     End If
-                    aSQL = "SELECT [VchDate],[VchNo],[VchType],[Amount],[SalesMan],[Narration] FROM [tblAccountsVoucher] WHERE [VchDate] BETWEEN '" & aFromDate & "' AND '" & aToDate & "'" & _
+                    aSQL = "SELECT [VchDate],[VchNo],[VchType],[Amount],[SalesMan],[Narration] FROM [tblAccountsVoucher] WHERE [VchDate] BETWEEN '" & aFromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & aToDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" & _
                            aWhereCls & aVchTypeCls & "  ORDER BY  [VchDate],[VchNo]"
                     frmReports.LoadWindow(aSQL, aCaption, "5,6", "")
                 Case Else
