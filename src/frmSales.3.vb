@@ -215,7 +215,7 @@ Partial Public Class frmSales
                 obj.Execute("DELETE FROM [tblAccounts] WHERE [VchId]>" & LastId & " AND ([TrType]='Sales' OR [TrType]='PettySales')", True)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
