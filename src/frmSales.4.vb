@@ -323,6 +323,8 @@ Partial Public Class frmSales
                 grd.Cell(grd.ActiveCell.Row, CPer).Text = 0
                 grd.Cell(grd.ActiveCell.Row, SPer).Text = 0
                 grd.Cell(grd.ActiveCell.Row, FCPer).Text = 0
+                grd.Cell(grd.ActiveCell.Row, CSPer).Text = 0
+                grd.Cell(grd.ActiveCell.Row, CCPer).Text = 0
                 grd.Cell(grd.ActiveCell.Row, TPer).Text = 0
 
                 If cboTaxType.Text = "GST" Then
@@ -416,7 +418,7 @@ Partial Public Class frmSales
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
 
