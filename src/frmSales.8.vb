@@ -291,6 +291,8 @@ Partial Public Class frmSales
             grd.Cell(grd.ActiveCell.Row, frmSales.CPer).Text = 0
             grd.Cell(grd.ActiveCell.Row, frmSales.SPer).Text = 0
             grd.Cell(grd.ActiveCell.Row, FCPer).Text = 0
+            grd.Cell(grd.ActiveCell.Row, CSPer).Text = 0
+            grd.Cell(grd.ActiveCell.Row, CCPer).Text = 0
             grd.Cell(grd.ActiveCell.Row, TPer).Text = 0
             If cboTaxType.Text = "GST" Then
                 ' TPer keeps the full GST rate even when it is split. An intra-state sale uses
@@ -333,9 +335,9 @@ Partial Public Class frmSales
             ' this blank row.
             If grd.ActiveCell.Row = grd.Rows - 1 Then grd.Rows = grd.Rows + 1
             Calculation(grd.ActiveCell.Row)
-            grd.Cell(grd.Rows - 1, 0).SetFocus()
             lblSOH.Text = obj.QOH("SELECT SUM([QtyIN]- [QtyOut]) AS Balance FROM [tblStockHistory] WHERE [BatchCode]='" & Replace(BatchCode, "'", "''") & "'")
         Next
+        If rowid > 0 Then grd.Cell(grd.Rows - 1, 0).SetFocus()
 
         ' When batch rates or expiry are tracked, stock for the code is grouped by rate, MRP and
         ' expiry. More than one group means the same code has several prices or dates, and the
@@ -487,6 +489,7 @@ Partial Public Class frmSales
                 grd.Cell(i, SPer).Text = 0
                 grd.Cell(i, IPer).Text = 0
                 grd.Cell(i, CSPer).Text = 0
+                grd.Cell(i, CCPer).Text = 0
                 grd.Cell(i, TPer).Text = 0
             Else
                 Dim Sql As String = "SELECT [IGST],[SGST],[CGST],[Cess],[CCess] " & _
