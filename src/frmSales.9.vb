@@ -100,11 +100,9 @@ Partial Public Class frmSales
                 cboSalesMan.Text = dr("Waiter").ToString
                 ' Any earlier occurrence is removed before appending, so loading a table or order
                 ' again doesn't list it twice.
-                txtTableList.Text = txtTableList.Text.Replace(dr("Table").ToString, "")
-                txtTableList.Text = txtTableList.Text.Replace("," & dr("Table").ToString, "")
+                txtTableList.Text = RemoveListEntry(txtTableList.Text, dr("Table").ToString)
                 If txtTableList.Text.Trim = "" Then txtTableList.Text = txtTableList.Text & dr("Table").ToString Else txtTableList.Text = txtTableList.Text & "," & dr("Table").ToString
-                txtOrderList.Text = txtOrderList.Text.Replace(dr("OrderNo").ToString, "")
-                txtOrderList.Text = txtOrderList.Text.Replace("," & dr("OrderNo").ToString, "")
+                txtOrderList.Text = RemoveListEntry(txtOrderList.Text, dr("OrderNo").ToString)
                 If txtOrderList.Text.Trim = "" Then txtOrderList.Text = txtOrderList.Text & dr("OrderNo").ToString Else txtOrderList.Text = txtOrderList.Text & "," & dr("OrderNo").ToString
                 cboParty.Text = dr("Party").ToString
                 txtNarration.Text = dr("Narration").ToString
@@ -207,8 +205,7 @@ Partial Public Class frmSales
             For i As Integer = 0 To clbKOT.Items.Count - 1
                 If clbKOT.GetItemCheckState(i) <> CheckState.Unchecked Then
                     If i <> e.Index Then
-                        txtOrderList.Text = txtOrderList.Text.Replace(DirectCast(clbKOT.Items(i), ListItem3).Text, "")
-                        txtOrderList.Text = txtOrderList.Text.Replace("," & DirectCast(clbKOT.Items(i), ListItem3).Text, "")
+                        txtOrderList.Text = RemoveListEntry(txtOrderList.Text, DirectCast(clbKOT.Items(i), ListItem3).Text)
                         If txtOrderList.Text.Trim = "" Then txtOrderList.Text = txtOrderList.Text & DirectCast(clbKOT.Items(i), ListItem3).Text Else txtOrderList.Text = txtOrderList.Text & "," & DirectCast(clbKOT.Items(i), ListItem3).Text
                     End If
                 End If
