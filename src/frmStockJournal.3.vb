@@ -555,6 +555,7 @@ Partial Public Class frmStockJournal
 
                 grd.Cell(grd.ActiveCell.Row, CSPer).Text = 0
                 grd.Cell(grd.ActiveCell.Row, FCPer).Text = 0
+                grd.Cell(grd.ActiveCell.Row, CCPer).Text = 0
                 grd.Cell(grd.ActiveCell.Row, TPer).Text = 0
                 ' TaxPer always gets the full IGST rate, whichever way it is split below.
                 If cboTaxType.Text = "GST" Then

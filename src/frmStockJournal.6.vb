@@ -40,6 +40,7 @@ Partial Public Class frmStockJournal
             grd.Cell(grd.ActiveCell.Row, SPer).Text = 0
             grd.Cell(grd.ActiveCell.Row, CSPer).Text = 0
             grd.Cell(grd.ActiveCell.Row, FCPer).Text = 0
+            grd.Cell(grd.ActiveCell.Row, CCPer).Text = 0
             grd.Cell(grd.ActiveCell.Row, TPer).Text = 0
             grd.Cell(grd.ActiveCell.Row, Qty).Text = 1
             If WMFlag Then
@@ -203,7 +204,7 @@ Partial Public Class frmStockJournal
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -218,6 +219,7 @@ Partial Public Class frmStockJournal
                 grd.Cell(i, IPer).Text = 0
                 grd.Cell(i, CSPer).Text = 0
                 grd.Cell(i, FCPer).Text = 0
+                grd.Cell(i, CCPer).Text = 0
             Else
                 Dim ds As New DataSet
                 Dim sql As String = "SELECT [ItemCode],[ItemName],[MRP],[SRate],[PRate],[CRate],[SIncl],[PIncl],[IGST],[SGST],[CGST],[Cess],[CCess] " _
