@@ -30,7 +30,7 @@ Public Class frmTSLive
         Next
         '-----------------CHECKING USER ACTIVE
         If bUserActive = False Then
-            Exit Sub
+            Throw New Exception("Live user name or password is wrong, or the user is not active")
         End If
         'SALES
         '----------------Delete Sales
@@ -69,9 +69,9 @@ Public Class frmTSLive
                       "," & srItem("ItemID") & _
                       ",'" & Replace(srItem("ItemCode").ToString, "'", "''") & "'" & _
                       ",'" & Replace(srItem("ItemName").ToString, "'", "''") & "'" & _
-                      "," & srItem("Qty") & _
-                      "," & srItem("Rate") & _
-                      "," & srItem("Amount") & _
+                      "," & SqlNum(srItem("Qty")) & _
+                      "," & SqlNum(srItem("Rate")) & _
+                      "," & SqlNum(srItem("Amount")) & _
                       "," & UserId & _
                       ")")
             Next
@@ -80,6 +80,11 @@ Public Class frmTSLive
         Next
         Application.DoEvents()
     End Sub
+
+    Private Function SqlNum(ByVal v As Object) As String
+        If IsDBNull(v) Then Return "NULL"
+        Return Convert.ToString(v, System.Globalization.CultureInfo.InvariantCulture)
+    End Function
 
     Private Sub WebAPI_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         txtUserName.Text = GTSLUserName
