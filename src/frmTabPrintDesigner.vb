@@ -19,6 +19,7 @@ Public Class frmTabPrintDesigner
             ' load.
             tv.SelectedNode = tv.Nodes(0)
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
