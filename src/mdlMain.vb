@@ -96,11 +96,11 @@ Module mdlMain
         ctl.Text = DisplayMember
     End Sub
     Public Sub SetFocus(ByVal e As KeyEventArgs)
-        If e.KeyCode = 13 Then        'enter key
+        If e.KeyCode = 13 And Not e.Shift Then        'enter key
             SendKeys.Send("{TAB}") 'set focus to little send tab 
         End If
-        If e.KeyCode = (Keys.Return Or Keys.Shift) Then        'shift + enter key
-            SendKeys.Send("+{TAB)")
+        If e.KeyCode = Keys.Return And e.Shift Then        'shift + enter key
+            SendKeys.Send("+{TAB}")
         End If
     End Sub
 
@@ -251,9 +251,9 @@ Module mdlMain
         End If
         net = Mid(net, 4)
         '-------- Decimal
-        If Val(Left(net, 9)) > 1 Then
+        If Fix(Val(Format(amt, "FIXED"))) > 1 Then
             num2 = num2 & " " & GRupees & " "
-        ElseIf Val(Left(net, 9)) = 1 Then
+        ElseIf Fix(Val(Format(amt, "FIXED"))) = 1 Then
             num2 = num2 & " " & GRupee & " "
         End If
 
@@ -275,7 +275,7 @@ Module mdlMain
         net = amt
         net = Format(net, "FIXED")  '********  2 decimal
         If Val(net) > 0 Then
-            num2 = num2 & " " & GRupees & " Only"
+            num2 = num2 & " Only"
         Else
             num2 = "Zero"
         End If
@@ -309,13 +309,18 @@ Module mdlMain
     Public Function GetRegValue(ByVal Section As String, ByVal Key As String)
         Dim Value As String
         Dim rMachine As RegistryKey
-        rMachine = Registry.LocalMachine.OpenSubKey("Software", True)
-        rMachine.CreateSubKey("RALVOVAN")
-        rMachine.Close()
-        rMachine = Registry.LocalMachine.OpenSubKey("Software\RALVOVAN", True)
-        rMachine.CreateSubKey(Section)
-        rMachine.Close()
-        rMachine = Registry.LocalMachine.OpenSubKey("Software\RALVOVAN\" & Section, True)
+        Try
+            rMachine = Registry.LocalMachine.OpenSubKey("Software", True)
+            rMachine.CreateSubKey("RALVOVAN")
+            rMachine.Close()
+            rMachine = Registry.LocalMachine.OpenSubKey("Software\RALVOVAN", True)
+            rMachine.CreateSubKey(Section)
+            rMachine.Close()
+        Catch ex As System.Security.SecurityException
+        Catch ex As UnauthorizedAccessException
+        End Try
+        rMachine = Registry.LocalMachine.OpenSubKey("Software\RALVOVAN\" & Section, False)
+        If rMachine Is Nothing Then Return ""
         Value = CType(rMachine.GetValue(Key, ""), String)
         rMachine.Close()
         Return Value
@@ -778,7 +783,7 @@ Build4:
         db.Execute("CREATE TABLE [tblModifier]([ModifierID] [int] NULL,[Modifier] [varchar](50) NULL,[Active] [bit] NULL)", False)
 
         If db.Execute("ALTER TABLE [tblCompanyMaster] ADD [TSStartDate] [DateTime] NULL,[TSEndDate] [DateTime] NULL", False) Then
-            db.Execute("UPDATE [tblCompanyMaster] SET [TSStartDate]='" & FyStartDate & "',[TSEndDate]='" & FyEndDate & "'", False)
+            db.Execute("UPDATE [tblCompanyMaster] SET [TSStartDate]='" & FyStartDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "',[TSEndDate]='" & FyEndDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'", False)
             Flag = True
         End If
 
