@@ -5,8 +5,8 @@
 ' through this module first. It does on MariaDB what SQL Server does with the statements this
 ' program sends, and no more:
 '   - [db].[dbo].[tbl] names, SELECT TOP n and GETDATE();
-'   - a quoted date as VB writes a Date in the current culture (or dd-MMM-yyyy) is read as that
-'     date, and a backslash inside quotes is an ordinary character;
+'   - a quoted date as VB writes a Date in the current culture (or dd-MMM-yyyy, or yyyyMMdd
+'     HH:mm:ss) is read as that date, and a backslash inside quotes is an ordinary character;
 '   - SELECT DB_NAME(database_id) ... FROM sys.databases lists the databases;
 '   - statement batches separated by line breaks (SQLBulkQuery);
 '   - CREATE TABLE / ALTER TABLE with bracketed SQL Server types (as the shipped databases hold them:
@@ -165,12 +165,12 @@ Friend Module SqlServer
     End Function
 
     ' True when the text is a whole date as VB writes a Date in the current culture (its short date,
-    ' with or without its long time) or dd-MMM-yyyy [HH:mm:ss].
+    ' with or without its long time), dd-MMM-yyyy [HH:mm:ss] or yyyyMMdd HH:mm:ss.
     Private Function IsDateText(ByVal text As String, ByRef d As Date) As Boolean
         If text.Length < 6 OrElse text.Length > 40 Then Return False
         Dim c As CultureInfo = CultureInfo.CurrentCulture
         Dim f As DateTimeFormatInfo = c.DateTimeFormat
-        Dim named() As String = {"dd-MMM-yyyy", "dd-MMM-yyyy HH:mm:ss"}
+        Dim named() As String = {"dd-MMM-yyyy", "dd-MMM-yyyy HH:mm:ss", "yyyyMMdd HH:mm:ss"}
         Dim formats() As String = {f.ShortDatePattern & " " & f.LongTimePattern, f.ShortDatePattern, named(0), named(1)}
         Return Date.TryParseExact(text, formats, c, DateTimeStyles.None, d) OrElse
                Date.TryParseExact(text, named, CultureInfo.InvariantCulture, DateTimeStyles.None, d)
