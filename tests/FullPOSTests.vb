@@ -238,6 +238,35 @@ Public Class FullPOSTests
     End Sub
 
     <Fact>
+    Public Sub AKeralaCustomerOfACompanyElsewherePaysIGSTOnAPickedAndAWeighedItem()
+        Ui.Messages.Clear()
+        Dim u As String = Unique("K")
+        Dim cat As Integer = NewCategory("CAT " & u)
+        Dim code As String = (10000 + New clsdbConnect("").GetMaxID("[BatchId]", "[tblBatch]")).ToString
+        NewItem("KA" & u, cat, 100, 12)
+        NewItem("KB" & u, cat, 200, 12, code)
+        Dim state As String = GCompanyState
+        GCompanyState = "Tamil nadu - 33"
+        Dim f As frmFullPOS = Nothing
+        Try
+            f = OpenFullPOS()
+            f.cboState.Text = "Kerala - 32"
+            Click(f.flpCategory, "CAT " & u)
+            Click(f.flpItem, "NAME KA" & u)
+            ' A scale code: 222, the five-character batch code, then the weight 01.25.
+            f.txtBatchCode.Text = "222" & code & "0125"
+            Ui.Pump()
+            Assert.Empty(Ui.Messages)
+            Assert.Equal({"1", "12", "0", "0"}, {f.grd.Cell(1, frmFullPOS.Qty).Text, f.grd.Cell(1, frmFullPOS.IPer).Text, f.grd.Cell(1, frmFullPOS.CPer).Text, f.grd.Cell(1, frmFullPOS.SPer).Text})
+            Assert.Equal({"1.25", "12", "0", "0"}, {f.grd.Cell(2, frmFullPOS.Qty).Text, f.grd.Cell(2, frmFullPOS.IPer).Text, f.grd.Cell(2, frmFullPOS.CPer).Text, f.grd.Cell(2, frmFullPOS.SPer).Text})
+            Assert.Equal("392.00", f.lblTotal.Text)
+        Finally
+            GCompanyState = state
+            If f IsNot Nothing Then f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ABillOrAKitchenOrderWithNoItemOrNoTableIsRefused()
         Ui.Messages.Clear()
         ' With tables set up, a bill or a kitchen order must name one.

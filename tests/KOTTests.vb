@@ -111,10 +111,24 @@ Public Class KOTTests
     Public Sub AnOrderWithNoItemIsRefusedAndF3OnThePartyAddsACustomer()
         Ui.Messages.Clear()
         Dim u As String = Unique("N")
+        Dim cat As Integer = NewCategory("CAT " & u)
+        NewItem("NA" & u, cat, 10, 0)
+        NewTable("T" & u)
         Dim k = OpenKOT()
         Dim count As String = Ui.Value("SELECT COUNT(*) FROM [tblOrder]")
         k.btnSave.PerformClick()
         Assert.Equal({"Please Enter Items to Save"}, Ui.Messages)
+        Assert.Equal(count, Ui.Value("SELECT COUNT(*) FROM [tblOrder]"))
+
+        ' A customer typed that is not one is refused, and the window is ready again.
+        Click(k.flpTable, "T" & u)
+        Click(k.flpCategory, "CAT " & u)
+        Click(k.flpItem, "NAME NA" & u)
+        Ui.Messages.Clear()
+        k.cboParty.Text = "NO CUST " & u
+        k.btnSave.PerformClick()
+        Assert.Equal({"Customer does not exist;Create new customer Press F3"}, Ui.Messages)
+        Assert.Equal(Cursors.Default, k.Cursor)
         Assert.Equal(count, Ui.Value("SELECT COUNT(*) FROM [tblOrder]"))
 
         ' F3 in the party box: a new customer, saved there, comes back chosen in the box.

@@ -250,6 +250,20 @@ Public Class POSTests
         Assert.Equal({a & " 2", b & " 1"}, Rows("SELECT [ItemId],[Qty] FROM [tblSalesDetails] WHERE [InvId]=@p0 ORDER BY [SlNo]", id).Select(Function(r) r("ItemId").ToString & " " & Amount(r, "Qty")).ToArray())
         Assert.Equal({8.0, 9.0}, {Stock(a), Stock(b)})
         Assert.Equal({"3 Dr 5 250 0", "5 Cr 3 0 250", "3 Dr 22 10 0", "22 Cr 3 0 10"}, Postings("POS", id))
+
+        ' A bill saved open has no accounts yet; its edit is saved all the same.
+        p.chkClosedBill.Checked = False
+        Click(p.flpCategory, "CAT " & u)
+        Click(p.flpItem, "NAME EB" & u)
+        p.txtNarration.Text = u & "O"
+        Save(p)
+        p.btnPrev.PerformClick()
+        Ui.Pump()
+        p.grd.Cell(1, frmPOS.Qty).SetFocus()
+        p.btnPLUS.PerformClick()
+        Save(p)
+        Assert.Empty(Ui.Messages)
+        Assert.Equal(100.0, Val(Ui.Value("SELECT [BillAmt] FROM [tblSales] WHERE [Narration]='" & u & "O'")))
         p.Close()
     End Sub
 
