@@ -1,5 +1,5 @@
 Public Class frmSecondDisplay
-    ' Columns of grd that frmFullPOS writes (frmFullPOS.4.vb SecondDisplayAdd/Update): 1 item name,
+    ' Columns of grd that frmFullPOS writes (frmFullPOS.ItemLoad.vb SecondDisplayAdd/Update): 1 item name,
     ' 2 qty, 4 rate, 12 (groAmt) tax amount, 13 (DisPer) net amount. Rows follow the bill grid row
     ' for row: row 0 header, last row blank.
 
