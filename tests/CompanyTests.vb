@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 14: companies (new, profile, copy from a backup, lock, delete), the backup written at
+''' Companies (new, profile, copy from a backup, lock, delete), the backup written at
 ''' shutdown and the year end, as the user does them from the main window.
 ''' </summary>
 <Collection("Program")>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 11: the full POS (frmFullPOS) with its kitchen orders, cash desk, bill list and customer
+''' The full POS (frmFullPOS) with its kitchen orders, cash desk, bill list and customer
 ''' display, opened from the main window's POS item (the full POS is on by default).
 ''' </summary>
 <Collection("Program")>

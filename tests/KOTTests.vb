@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 12: kitchen orders taken at frmKOTPOS (VchType "KOT") and the kitchen display
+''' Kitchen orders taken at frmKOTPOS (VchType "KOT") and the kitchen display
 ''' (frmKitchenDisplay), both opened from the main window.
 ''' </summary>
 <Collection("Program")>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 6: the item and party masters, with their categories, manufacturers, HSN codes and areas
+''' The item and party masters, with their categories, manufacturers, HSN codes and areas
 ''' made through F3, as the user does it from the main window.
 ''' </summary>
 <Collection("Program")>

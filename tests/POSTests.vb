@@ -86,7 +86,7 @@ Friend Module PosFixture
 End Module
 
 ''' <summary>
-''' Issue 10: the touch POS (frmPOS) as "POS" and "PettyPOS", opened from the main window.
+''' The touch POS (frmPOS) as "POS" and "PettyPOS", opened from the main window.
 ''' </summary>
 <Collection("Program")>
 Public Class POSTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 13: a sales bill printed in its three layouts and previewed, a kitchen order's ticket and
+''' A sales bill printed in its three layouts and previewed, a kitchen order's ticket and
 ''' a layout changed in design mode. The printers are the "PDF" queue (cups-pdf): each printout
 ''' lands as a PDF in PdfDir. The text is drawn as outlines, so what the bill says is checked in the
 ''' layout as the print form fills it for its caller.

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 7: sales vouchers (frmSales) with the item search, batch search and cash desk, opened
+''' Sales vouchers (frmSales) with the item search, batch search and cash desk, opened
 ''' from the main window; the rows each kind of voucher writes.
 ''' </summary>
 <Collection("Program")>

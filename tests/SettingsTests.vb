@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 15: the application settings with their Control Panel, the password dialog, the
+''' The application settings with their Control Panel, the password dialog, the
 ''' receipt/payment report, the TS Live sync and the tab print designer, from the main window.
 ''' </summary>
 <Collection("Program")>
