@@ -211,7 +211,7 @@ Partial Class frmFullPOS
         Me.grd.Cols = 38
         Me.grd.ContextMenuStrip = Me.grdMenu
         Me.grd.DefaultFont = New System.Drawing.Font("Tahoma", 9.0!)
-        Me.grd.DefaultRowHeight = CType(SAmt, Short)
+        Me.grd.DefaultRowHeight = CType(21, Short)
         Me.grd.DisplayRowArrow = True
         Me.grd.DisplayRowNumber = True
         Me.grd.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -222,7 +222,7 @@ Partial Class frmFullPOS
         Me.grd.NullText = ""
         Me.grd.Rows = 2
         Me.grd.Size = New System.Drawing.Size(485, 245)
-        Me.grd.TabIndex = groAmt
+        Me.grd.TabIndex = 12
         Me.ToolTip.SetToolTip(Me.grd, "NEW ITEM [F3],ROW DELETE [F8]")
         Me.grd.UncheckedImage = CType(resources.GetObject("grd.UncheckedImage"), System.Drawing.Bitmap)
         '
@@ -230,12 +230,12 @@ Partial Class frmFullPOS
         '
         Me.grdMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ResetMenuItem})
         Me.grdMenu.Name = "grdMenu"
-        Me.grdMenu.Size = New System.Drawing.Size(103, FCPer)
+        Me.grdMenu.Size = New System.Drawing.Size(103, 26)
         '
         'ResetMenuItem
         '
         Me.ResetMenuItem.Name = "ResetMenuItem"
-        Me.ResetMenuItem.Size = New System.Drawing.Size(102, IPer)
+        Me.ResetMenuItem.Size = New System.Drawing.Size(102, 22)
         Me.ResetMenuItem.Text = "Reset"
         '
         'txtInvNo
@@ -243,7 +243,7 @@ Partial Class frmFullPOS
         Me.txtInvNo.Location = New System.Drawing.Point(4, 46)
         Me.txtInvNo.Name = "txtInvNo"
         Me.txtInvNo.ReadOnly = True
-        Me.txtInvNo.Size = New System.Drawing.Size(100, SPer)
+        Me.txtInvNo.Size = New System.Drawing.Size(100, 20)
         Me.txtInvNo.TabIndex = 1
         '
         'cboMOP
@@ -254,7 +254,7 @@ Partial Class frmFullPOS
         Me.cboMOP.Items.AddRange(New Object() {"Cash", "Credit", "Mixed"})
         Me.cboMOP.Location = New System.Drawing.Point(322, 262)
         Me.cboMOP.Name = "cboMOP"
-        Me.cboMOP.Size = New System.Drawing.Size(100, SAmt)
+        Me.cboMOP.Size = New System.Drawing.Size(100, 21)
         Me.cboMOP.TabIndex = 5
         Me.ToolTip.SetToolTip(Me.cboMOP, "Mode of Payment [Cash/Credit]")
         Me.cboMOP.Visible = False
@@ -262,19 +262,19 @@ Partial Class frmFullPOS
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(4, taxInc)
+        Me.Label1.Location = New System.Drawing.Point(4, 30)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(42, DisPer)
+        Me.Label1.Size = New System.Drawing.Size(42, 13)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "InvNo :"
         '
         'lblCustomer
         '
         Me.lblCustomer.AutoSize = True
-        Me.lblCustomer.Location = New System.Drawing.Point(495, taxInc)
+        Me.lblCustomer.Location = New System.Drawing.Point(495, 30)
         Me.lblCustomer.Name = "lblCustomer"
-        Me.lblCustomer.Size = New System.Drawing.Size(57, DisPer)
-        Me.lblCustomer.TabIndex = CRat
+        Me.lblCustomer.Size = New System.Drawing.Size(57, 13)
+        Me.lblCustomer.TabIndex = 10
         Me.lblCustomer.Text = "Customer :"
         '
         'lblTaxAmt
@@ -282,18 +282,18 @@ Partial Class frmFullPOS
         Me.lblTaxAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblTaxAmt.Location = New System.Drawing.Point(9, 148)
         Me.lblTaxAmt.Name = "lblTaxAmt"
-        Me.lblTaxAmt.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblTaxAmt.TabIndex = DisAmt
+        Me.lblTaxAmt.Size = New System.Drawing.Size(150, 25)
+        Me.lblTaxAmt.TabIndex = 14
         Me.lblTaxAmt.Text = "0.00"
         Me.lblTaxAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'lblQty
         '
         Me.lblQty.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblQty.Location = New System.Drawing.Point(9, HSN)
+        Me.lblQty.Location = New System.Drawing.Point(9, 32)
         Me.lblQty.Name = "lblQty"
-        Me.lblQty.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblQty.TabIndex = FCPer
+        Me.lblQty.Size = New System.Drawing.Size(150, 25)
+        Me.lblQty.TabIndex = 26
         Me.lblQty.Text = "0.00"
         Me.lblQty.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -302,8 +302,8 @@ Partial Class frmFullPOS
         Me.lblTaxableAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblTaxableAmt.Location = New System.Drawing.Point(9, 119)
         Me.lblTaxableAmt.Name = "lblTaxableAmt"
-        Me.lblTaxableAmt.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblTaxableAmt.TabIndex = CPer
+        Me.lblTaxableAmt.Size = New System.Drawing.Size(150, 25)
+        Me.lblTaxableAmt.TabIndex = 18
         Me.lblTaxableAmt.Text = "0.00"
         Me.lblTaxableAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -312,8 +312,8 @@ Partial Class frmFullPOS
         Me.lblNonTaxAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblNonTaxAmt.Location = New System.Drawing.Point(9, 90)
         Me.lblNonTaxAmt.Name = "lblNonTaxAmt"
-        Me.lblNonTaxAmt.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblNonTaxAmt.TabIndex = SPer
+        Me.lblNonTaxAmt.Size = New System.Drawing.Size(150, 25)
+        Me.lblNonTaxAmt.TabIndex = 20
         Me.lblNonTaxAmt.Text = "0.00"
         Me.lblNonTaxAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -322,8 +322,8 @@ Partial Class frmFullPOS
         Me.lblItemDiscount.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblItemDiscount.Location = New System.Drawing.Point(9, 61)
         Me.lblItemDiscount.Name = "lblItemDiscount"
-        Me.lblItemDiscount.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblItemDiscount.TabIndex = IPer
+        Me.lblItemDiscount.Size = New System.Drawing.Size(150, 25)
+        Me.lblItemDiscount.TabIndex = 22
         Me.lblItemDiscount.Text = "0.00"
         Me.lblItemDiscount.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -332,8 +332,8 @@ Partial Class frmFullPOS
         Me.lblGrossAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblGrossAmt.Location = New System.Drawing.Point(9, 61)
         Me.lblGrossAmt.Name = "lblGrossAmt"
-        Me.lblGrossAmt.Size = New System.Drawing.Size(120, CSAmt)
-        Me.lblGrossAmt.TabIndex = CSPer
+        Me.lblGrossAmt.Size = New System.Drawing.Size(120, 25)
+        Me.lblGrossAmt.TabIndex = 24
         Me.lblGrossAmt.Text = "0.00"
         Me.lblGrossAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
@@ -342,15 +342,15 @@ Partial Class frmFullPOS
         Me.cboSalesMan.FormattingEnabled = True
         Me.cboSalesMan.Location = New System.Drawing.Point(107, 45)
         Me.cboSalesMan.Name = "cboSalesMan"
-        Me.cboSalesMan.Size = New System.Drawing.Size(104, SAmt)
-        Me.cboSalesMan.TabIndex = taxInc
+        Me.cboSalesMan.Size = New System.Drawing.Size(104, 21)
+        Me.cboSalesMan.TabIndex = 30
         '
         'txtNarration
         '
         Me.txtNarration.Location = New System.Drawing.Point(107, 734)
         Me.txtNarration.MaxLength = 150
         Me.txtNarration.Name = "txtNarration"
-        Me.txtNarration.Size = New System.Drawing.Size(382, SPer)
+        Me.txtNarration.Size = New System.Drawing.Size(382, 20)
         Me.txtNarration.TabIndex = 38
         Me.txtNarration.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -361,8 +361,8 @@ Partial Class frmFullPOS
         Me.txtDiscount.Location = New System.Drawing.Point(305, 326)
         Me.txtDiscount.MaxLength = 9
         Me.txtDiscount.Name = "txtDiscount"
-        Me.txtDiscount.Size = New System.Drawing.Size(96, IPer)
-        Me.txtDiscount.TabIndex = KOT
+        Me.txtDiscount.Size = New System.Drawing.Size(96, 22)
+        Me.txtDiscount.TabIndex = 35
         Me.txtDiscount.Text = "0.00"
         Me.txtDiscount.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -371,8 +371,8 @@ Partial Class frmFullPOS
         Me.lblDiscount.AutoSize = True
         Me.lblDiscount.Location = New System.Drawing.Point(198, 330)
         Me.lblDiscount.Name = "lblDiscount"
-        Me.lblDiscount.Size = New System.Drawing.Size(55, DisPer)
-        Me.lblDiscount.TabIndex = CCPer
+        Me.lblDiscount.Size = New System.Drawing.Size(55, 13)
+        Me.lblDiscount.TabIndex = 33
         Me.lblDiscount.Text = "Discount :"
         '
         'txtOtherExpense
@@ -382,8 +382,8 @@ Partial Class frmFullPOS
         Me.txtOtherExpense.Location = New System.Drawing.Point(257, 302)
         Me.txtOtherExpense.MaxLength = 9
         Me.txtOtherExpense.Name = "txtOtherExpense"
-        Me.txtOtherExpense.Size = New System.Drawing.Size(144, IPer)
-        Me.txtOtherExpense.TabIndex = HSN
+        Me.txtOtherExpense.Size = New System.Drawing.Size(144, 22)
+        Me.txtOtherExpense.TabIndex = 32
         Me.txtOtherExpense.Text = "0.00"
         Me.txtOtherExpense.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.txtOtherExpense.Visible = False
@@ -393,72 +393,72 @@ Partial Class frmFullPOS
         Me.lblOtherExpense.AutoSize = True
         Me.lblOtherExpense.Location = New System.Drawing.Point(170, 306)
         Me.lblOtherExpense.Name = "lblOtherExpense"
-        Me.lblOtherExpense.Size = New System.Drawing.Size(83, DisPer)
-        Me.lblOtherExpense.TabIndex = BCT
+        Me.lblOtherExpense.Size = New System.Drawing.Size(83, 13)
+        Me.lblOtherExpense.TabIndex = 31
         Me.lblOtherExpense.Text = "Other Expense :"
         Me.lblOtherExpense.Visible = False
         '
         'lblFree1
         '
         Me.lblFree1.AutoSize = True
-        Me.lblFree1.Location = New System.Drawing.Point(DisPer, Des)
+        Me.lblFree1.Location = New System.Drawing.Point(13, 37)
         Me.lblFree1.Name = "lblFree1"
-        Me.lblFree1.Size = New System.Drawing.Size(CCAmt, DisPer)
-        Me.lblFree1.TabIndex = Amt
+        Me.lblFree1.Size = New System.Drawing.Size(34, 13)
+        Me.lblFree1.TabIndex = 15
         Me.lblFree1.Text = "Free :"
         '
         'lblNonTaxAmt1
         '
         Me.lblNonTaxAmt1.AutoSize = True
-        Me.lblNonTaxAmt1.Location = New System.Drawing.Point(DisPer, 96)
+        Me.lblNonTaxAmt1.Location = New System.Drawing.Point(13, 96)
         Me.lblNonTaxAmt1.Name = "lblNonTaxAmt1"
-        Me.lblNonTaxAmt1.Size = New System.Drawing.Size(74, DisPer)
-        Me.lblNonTaxAmt1.TabIndex = CAmt
+        Me.lblNonTaxAmt1.Size = New System.Drawing.Size(74, 13)
+        Me.lblNonTaxAmt1.TabIndex = 19
         Me.lblNonTaxAmt1.Text = "Non Taxable :"
         '
         'lblTaxableAmt1
         '
         Me.lblTaxableAmt1.AutoSize = True
-        Me.lblTaxableAmt1.Location = New System.Drawing.Point(DisPer, 125)
+        Me.lblTaxableAmt1.Location = New System.Drawing.Point(13, 125)
         Me.lblTaxableAmt1.Name = "lblTaxableAmt1"
-        Me.lblTaxableAmt1.Size = New System.Drawing.Size(51, DisPer)
-        Me.lblTaxableAmt1.TabIndex = Ntxbl
+        Me.lblTaxableAmt1.Size = New System.Drawing.Size(51, 13)
+        Me.lblTaxableAmt1.TabIndex = 17
         Me.lblTaxableAmt1.Text = "Taxable :"
         '
         'lblItemDiscount1
         '
         Me.lblItemDiscount1.AutoSize = True
-        Me.lblItemDiscount1.Location = New System.Drawing.Point(DisPer, 67)
+        Me.lblItemDiscount1.Location = New System.Drawing.Point(13, 67)
         Me.lblItemDiscount1.Name = "lblItemDiscount1"
-        Me.lblItemDiscount1.Size = New System.Drawing.Size(78, DisPer)
-        Me.lblItemDiscount1.TabIndex = SAmt
+        Me.lblItemDiscount1.Size = New System.Drawing.Size(78, 13)
+        Me.lblItemDiscount1.TabIndex = 21
         Me.lblItemDiscount1.Text = "Item Discount :"
         '
         'lblGrossAmt1
         '
         Me.lblGrossAmt1.AutoSize = True
-        Me.lblGrossAmt1.Location = New System.Drawing.Point(HSN, 67)
+        Me.lblGrossAmt1.Location = New System.Drawing.Point(32, 67)
         Me.lblGrossAmt1.Name = "lblGrossAmt1"
-        Me.lblGrossAmt1.Size = New System.Drawing.Size(73, DisPer)
-        Me.lblGrossAmt1.TabIndex = IAmt
+        Me.lblGrossAmt1.Size = New System.Drawing.Size(73, 13)
+        Me.lblGrossAmt1.TabIndex = 23
         Me.lblGrossAmt1.Text = "Gross Amount"
         '
         'lblTaxAmt1
         '
         Me.lblTaxAmt1.AutoSize = True
-        Me.lblTaxAmt1.Location = New System.Drawing.Point(DisPer, 154)
+        Me.lblTaxAmt1.Location = New System.Drawing.Point(13, 154)
         Me.lblTaxAmt1.Name = "lblTaxAmt1"
-        Me.lblTaxAmt1.Size = New System.Drawing.Size(70, DisPer)
-        Me.lblTaxAmt1.TabIndex = DisPer
+        Me.lblTaxAmt1.Size = New System.Drawing.Size(70, 13)
+        Me.lblTaxAmt1.TabIndex = 13
         Me.lblTaxAmt1.Text = "Tax Amount :"
         '
         'lblQty1
         '
         Me.lblQty1.AutoSize = True
-        Me.lblQty1.Location = New System.Drawing.Point(DisPer, 38)
+        Me.lblQty1.Location = New System.Drawing.Point(13, 38)
         Me.lblQty1.Name = "lblQty1"
-        Me.lblQty1.Size = New System.Drawing.Size(52, DisPer)
-        Me.lblQty1.TabIndex = CSAmt
+        Me.lblQty1.Size = New System.Drawing.Size(52, 13)
+        Me.lblQty1.TabIndex = 25
         Me.lblQty1.Text = "Quantity :"
         '
         'lblNetAmt
@@ -466,18 +466,18 @@ Partial Class frmFullPOS
         Me.lblNetAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblNetAmt.Location = New System.Drawing.Point(9, 177)
         Me.lblNetAmt.Name = "lblNetAmt"
-        Me.lblNetAmt.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblNetAmt.TabIndex = TaxAmt
+        Me.lblNetAmt.Size = New System.Drawing.Size(150, 25)
+        Me.lblNetAmt.TabIndex = 28
         Me.lblNetAmt.Text = "0.00"
         Me.lblNetAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'lblNetAmt1
         '
         Me.lblNetAmt1.AutoSize = True
-        Me.lblNetAmt1.Location = New System.Drawing.Point(DisPer, 183)
+        Me.lblNetAmt1.Location = New System.Drawing.Point(13, 183)
         Me.lblNetAmt1.Name = "lblNetAmt1"
-        Me.lblNetAmt1.Size = New System.Drawing.Size(69, DisPer)
-        Me.lblNetAmt1.TabIndex = FCAmt
+        Me.lblNetAmt1.Size = New System.Drawing.Size(69, 13)
+        Me.lblNetAmt1.TabIndex = 27
         Me.lblNetAmt1.Text = "Net Amount :"
         '
         'cboParty
@@ -487,8 +487,8 @@ Partial Class frmFullPOS
         Me.cboParty.FormattingEnabled = True
         Me.cboParty.Location = New System.Drawing.Point(495, 46)
         Me.cboParty.Name = "cboParty"
-        Me.cboParty.Size = New System.Drawing.Size(407, SAmt)
-        Me.cboParty.TabIndex = Rat
+        Me.cboParty.Size = New System.Drawing.Size(407, 21)
+        Me.cboParty.TabIndex = 11
         Me.ToolTip.SetToolTip(Me.cboParty, "NEW PARTY [F3]")
         '
         'txtRoundOff
@@ -498,8 +498,8 @@ Partial Class frmFullPOS
         Me.txtRoundOff.Location = New System.Drawing.Point(257, 350)
         Me.txtRoundOff.MaxLength = 9
         Me.txtRoundOff.Name = "txtRoundOff"
-        Me.txtRoundOff.Size = New System.Drawing.Size(144, IPer)
-        Me.txtRoundOff.TabIndex = Des
+        Me.txtRoundOff.Size = New System.Drawing.Size(144, 22)
+        Me.txtRoundOff.TabIndex = 37
         Me.txtRoundOff.Text = "0.00"
         Me.txtRoundOff.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -508,8 +508,8 @@ Partial Class frmFullPOS
         Me.lblRoundOff.AutoSize = True
         Me.lblRoundOff.Location = New System.Drawing.Point(191, 355)
         Me.lblRoundOff.Name = "lblRoundOff"
-        Me.lblRoundOff.Size = New System.Drawing.Size(62, DisPer)
-        Me.lblRoundOff.TabIndex = TPer
+        Me.lblRoundOff.Size = New System.Drawing.Size(62, 13)
+        Me.lblRoundOff.TabIndex = 36
         Me.lblRoundOff.Text = "Round Off :"
         '
         'txtDisPer
@@ -519,8 +519,8 @@ Partial Class frmFullPOS
         Me.txtDisPer.Location = New System.Drawing.Point(257, 326)
         Me.txtDisPer.MaxLength = 5
         Me.txtDisPer.Name = "txtDisPer"
-        Me.txtDisPer.Size = New System.Drawing.Size(47, IPer)
-        Me.txtDisPer.TabIndex = CCAmt
+        Me.txtDisPer.Size = New System.Drawing.Size(47, 22)
+        Me.txtDisPer.TabIndex = 34
         Me.txtDisPer.Text = "0.00"
         Me.txtDisPer.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -540,7 +540,7 @@ Partial Class frmFullPOS
         Me.lblTotal.ForeColor = System.Drawing.Color.White
         Me.lblTotal.Location = New System.Drawing.Point(110, 620)
         Me.lblTotal.Name = "lblTotal"
-        Me.lblTotal.Size = New System.Drawing.Size(220, taxInc)
+        Me.lblTotal.Size = New System.Drawing.Size(220, 30)
         Me.lblTotal.TabIndex = 96
         Me.lblTotal.Text = "0.00"
         Me.lblTotal.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -553,10 +553,10 @@ Partial Class frmFullPOS
         Me.grdKOT.BorderStyle = FlexCell.BorderStyleEnum.Raised
         Me.grdKOT.CellBorderColor = System.Drawing.Color.White
         Me.grdKOT.CheckedImage = CType(resources.GetObject("grdKOT.CheckedImage"), System.Drawing.Bitmap)
-        Me.grdKOT.Cols = CRat
+        Me.grdKOT.Cols = 10
         Me.grdKOT.ContextMenuStrip = Me.grdMenu
         Me.grdKOT.DefaultFont = New System.Drawing.Font("Tahoma", 9.0!)
-        Me.grdKOT.DefaultRowHeight = CType(SAmt, Short)
+        Me.grdKOT.DefaultRowHeight = CType(21, Short)
         Me.grdKOT.DisplayRowArrow = True
         Me.grdKOT.DisplayRowNumber = True
         Me.grdKOT.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -576,7 +576,7 @@ Partial Class frmFullPOS
         '
         Me.btnChange.Location = New System.Drawing.Point(89, 56)
         Me.btnChange.Name = "btnChange"
-        Me.btnChange.Size = New System.Drawing.Size(120, taxInc)
+        Me.btnChange.Size = New System.Drawing.Size(120, 30)
         Me.btnChange.TabIndex = 117
         Me.btnChange.Text = "Table Change"
         Me.btnChange.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
@@ -587,7 +587,7 @@ Partial Class frmFullPOS
         '
         Me.btnCancel.Location = New System.Drawing.Point(287, 56)
         Me.btnCancel.Name = "btnCancel"
-        Me.btnCancel.Size = New System.Drawing.Size(100, taxInc)
+        Me.btnCancel.Size = New System.Drawing.Size(100, 30)
         Me.btnCancel.TabIndex = 114
         Me.btnCancel.Text = "Cancel"
         Me.btnCancel.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
@@ -600,9 +600,9 @@ Partial Class frmFullPOS
         Me.chkAutoPrint.BackColor = System.Drawing.Color.White
         Me.chkAutoPrint.Checked = True
         Me.chkAutoPrint.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkAutoPrint.Location = New System.Drawing.Point(DisPer, -1)
+        Me.chkAutoPrint.Location = New System.Drawing.Point(13, -1)
         Me.chkAutoPrint.Name = "chkAutoPrint"
-        Me.chkAutoPrint.Size = New System.Drawing.Size(72, Ntxbl)
+        Me.chkAutoPrint.Size = New System.Drawing.Size(72, 17)
         Me.chkAutoPrint.TabIndex = 2
         Me.chkAutoPrint.Text = "POS Print"
         Me.chkAutoPrint.UseVisualStyleBackColor = False
@@ -617,7 +617,7 @@ Partial Class frmFullPOS
         Me.gbPOS.Controls.Add(Me.cboPrinter)
         Me.gbPOS.Controls.Add(Me.cboPrintScheme)
         Me.gbPOS.Controls.Add(Me.btnPrintDesign)
-        Me.gbPOS.Location = New System.Drawing.Point(Ntxbl, IAmt)
+        Me.gbPOS.Location = New System.Drawing.Point(17, 23)
         Me.gbPOS.Name = "gbPOS"
         Me.gbPOS.Size = New System.Drawing.Size(261, 114)
         Me.gbPOS.TabIndex = 41
@@ -625,10 +625,10 @@ Partial Class frmFullPOS
         '
         'btnPreview
         '
-        Me.btnPreview.Location = New System.Drawing.Point(DisPer, 79)
+        Me.btnPreview.Location = New System.Drawing.Point(13, 79)
         Me.btnPreview.Name = "btnPreview"
-        Me.btnPreview.Size = New System.Drawing.Size(81, IAmt)
-        Me.btnPreview.TabIndex = CCPer
+        Me.btnPreview.Size = New System.Drawing.Size(81, 23)
+        Me.btnPreview.TabIndex = 33
         Me.btnPreview.Text = "Preview"
         Me.btnPreview.UseVisualStyleBackColor = True
         '
@@ -637,8 +637,8 @@ Partial Class frmFullPOS
         Me.Label13.AutoSize = True
         Me.Label13.Location = New System.Drawing.Point(134, 83)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(Des, DisPer)
-        Me.Label13.TabIndex = HSN
+        Me.Label13.Size = New System.Drawing.Size(37, 13)
+        Me.Label13.TabIndex = 32
         Me.Label13.Text = "Copy :"
         '
         'cboCopy
@@ -648,16 +648,16 @@ Partial Class frmFullPOS
         Me.cboCopy.Items.AddRange(New Object() {"1", "2", "3", "4", "5"})
         Me.cboCopy.Location = New System.Drawing.Point(176, 79)
         Me.cboCopy.Name = "cboCopy"
-        Me.cboCopy.Size = New System.Drawing.Size(70, SAmt)
-        Me.cboCopy.TabIndex = BCT
+        Me.cboCopy.Size = New System.Drawing.Size(70, 21)
+        Me.cboCopy.TabIndex = 31
         '
         'lblPrinter
         '
         Me.lblPrinter.AutoSize = True
         Me.lblPrinter.Location = New System.Drawing.Point(49, 55)
         Me.lblPrinter.Name = "lblPrinter"
-        Me.lblPrinter.Size = New System.Drawing.Size(43, DisPer)
-        Me.lblPrinter.TabIndex = taxInc
+        Me.lblPrinter.Size = New System.Drawing.Size(43, 13)
+        Me.lblPrinter.TabIndex = 30
         Me.lblPrinter.Text = "Printer :"
         '
         'cboPrinter
@@ -665,7 +665,7 @@ Partial Class frmFullPOS
         Me.cboPrinter.FormattingEnabled = True
         Me.cboPrinter.Location = New System.Drawing.Point(100, 51)
         Me.cboPrinter.Name = "cboPrinter"
-        Me.cboPrinter.Size = New System.Drawing.Size(146, SAmt)
+        Me.cboPrinter.Size = New System.Drawing.Size(146, 21)
         Me.cboPrinter.TabIndex = 2
         '
         'cboPrintScheme
@@ -673,16 +673,16 @@ Partial Class frmFullPOS
         Me.cboPrintScheme.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPrintScheme.FormattingEnabled = True
         Me.cboPrintScheme.Items.AddRange(New Object() {"Thermal Print", "STANDARD", "Line Print"})
-        Me.cboPrintScheme.Location = New System.Drawing.Point(100, CSPer)
+        Me.cboPrintScheme.Location = New System.Drawing.Point(100, 24)
         Me.cboPrintScheme.Name = "cboPrintScheme"
-        Me.cboPrintScheme.Size = New System.Drawing.Size(146, SAmt)
+        Me.cboPrintScheme.Size = New System.Drawing.Size(146, 21)
         Me.cboPrintScheme.TabIndex = 1
         '
         'btnPrintDesign
         '
-        Me.btnPrintDesign.Location = New System.Drawing.Point(DisPer, CSPer)
+        Me.btnPrintDesign.Location = New System.Drawing.Point(13, 24)
         Me.btnPrintDesign.Name = "btnPrintDesign"
-        Me.btnPrintDesign.Size = New System.Drawing.Size(81, IAmt)
+        Me.btnPrintDesign.Size = New System.Drawing.Size(81, 23)
         Me.btnPrintDesign.TabIndex = 0
         Me.btnPrintDesign.Text = "Print Design"
         Me.btnPrintDesign.UseVisualStyleBackColor = True
@@ -690,18 +690,18 @@ Partial Class frmFullPOS
         'chkBillCopytoKOT
         '
         Me.chkBillCopytoKOT.AutoSize = True
-        Me.chkBillCopytoKOT.Location = New System.Drawing.Point(Rat, 0)
+        Me.chkBillCopytoKOT.Location = New System.Drawing.Point(11, 0)
         Me.chkBillCopytoKOT.Name = "chkBillCopytoKOT"
-        Me.chkBillCopytoKOT.Size = New System.Drawing.Size(Amt, DisAmt)
+        Me.chkBillCopytoKOT.Size = New System.Drawing.Size(15, 14)
         Me.chkBillCopytoKOT.TabIndex = 143
         Me.chkBillCopytoKOT.UseVisualStyleBackColor = True
         '
         'lblFree
         '
         Me.lblFree.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblFree.Location = New System.Drawing.Point(9, HSN)
+        Me.lblFree.Location = New System.Drawing.Point(9, 32)
         Me.lblFree.Name = "lblFree"
-        Me.lblFree.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblFree.Size = New System.Drawing.Size(150, 25)
         Me.lblFree.TabIndex = 16
         Me.lblFree.Text = "0.00"
         Me.lblFree.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -711,7 +711,7 @@ Partial Class frmFullPOS
         Me.lblAmount.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblAmount.Location = New System.Drawing.Point(9, 90)
         Me.lblAmount.Name = "lblAmount"
-        Me.lblAmount.Size = New System.Drawing.Size(120, CSAmt)
+        Me.lblAmount.Size = New System.Drawing.Size(120, 25)
         Me.lblAmount.TabIndex = 43
         Me.lblAmount.Text = "0.00"
         Me.lblAmount.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -721,7 +721,7 @@ Partial Class frmFullPOS
         Me.lblAmount1.AutoSize = True
         Me.lblAmount1.Location = New System.Drawing.Point(47, 95)
         Me.lblAmount1.Name = "lblAmount1"
-        Me.lblAmount1.Size = New System.Drawing.Size(43, DisPer)
+        Me.lblAmount1.Size = New System.Drawing.Size(43, 13)
         Me.lblAmount1.TabIndex = 44
         Me.lblAmount1.Text = "Amount"
         '
@@ -733,7 +733,7 @@ Partial Class frmFullPOS
         Me.lblSOH.ForeColor = System.Drawing.Color.White
         Me.lblSOH.Location = New System.Drawing.Point(9, 206)
         Me.lblSOH.Name = "lblSOH"
-        Me.lblSOH.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblSOH.Size = New System.Drawing.Size(150, 25)
         Me.lblSOH.TabIndex = 83
         Me.lblSOH.Text = "0.00"
         Me.lblSOH.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -744,9 +744,9 @@ Partial Class frmFullPOS
         Me.lblSOH1.BackColor = System.Drawing.Color.Black
         Me.lblSOH1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSOH1.ForeColor = System.Drawing.Color.White
-        Me.lblSOH1.Location = New System.Drawing.Point(DisPer, 210)
+        Me.lblSOH1.Location = New System.Drawing.Point(13, 210)
         Me.lblSOH1.Name = "lblSOH1"
-        Me.lblSOH1.Size = New System.Drawing.Size(41, DisAmt)
+        Me.lblSOH1.Size = New System.Drawing.Size(41, 14)
         Me.lblSOH1.TabIndex = 84
         Me.lblSOH1.Text = "SOH :"
         '
@@ -764,7 +764,7 @@ Partial Class frmFullPOS
         'tabMenu
         '
         Me.tabMenu.Controls.Add(Me.flpItem)
-        Me.tabMenu.Location = New System.Drawing.Point(4, IPer)
+        Me.tabMenu.Location = New System.Drawing.Point(4, 22)
         Me.tabMenu.Name = "tabMenu"
         Me.tabMenu.Padding = New System.Windows.Forms.Padding(3)
         Me.tabMenu.Size = New System.Drawing.Size(490, 402)
@@ -830,7 +830,7 @@ Partial Class frmFullPOS
         Me.tabGeneral.Controls.Add(Me.Label7)
         Me.tabGeneral.Controls.Add(Me.lblFloodCessAmt)
         Me.tabGeneral.Controls.Add(Me.lblTaxableAmt)
-        Me.tabGeneral.Location = New System.Drawing.Point(4, IPer)
+        Me.tabGeneral.Location = New System.Drawing.Point(4, 22)
         Me.tabGeneral.Name = "tabGeneral"
         Me.tabGeneral.Padding = New System.Windows.Forms.Padding(3)
         Me.tabGeneral.Size = New System.Drawing.Size(490, 402)
@@ -857,7 +857,7 @@ Partial Class frmFullPOS
         Me.txtServiceChargePer.Location = New System.Drawing.Point(257, 278)
         Me.txtServiceChargePer.MaxLength = 5
         Me.txtServiceChargePer.Name = "txtServiceChargePer"
-        Me.txtServiceChargePer.Size = New System.Drawing.Size(47, IPer)
+        Me.txtServiceChargePer.Size = New System.Drawing.Size(47, 22)
         Me.txtServiceChargePer.TabIndex = 113
         Me.txtServiceChargePer.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -866,7 +866,7 @@ Partial Class frmFullPOS
         Me.Label18.AutoSize = True
         Me.Label18.Location = New System.Drawing.Point(167, 282)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(86, DisPer)
+        Me.Label18.Size = New System.Drawing.Size(86, 13)
         Me.Label18.TabIndex = 112
         Me.Label18.Text = "Service Charge :"
         '
@@ -877,7 +877,7 @@ Partial Class frmFullPOS
         Me.txtServiceCharge.Location = New System.Drawing.Point(305, 278)
         Me.txtServiceCharge.MaxLength = 9
         Me.txtServiceCharge.Name = "txtServiceCharge"
-        Me.txtServiceCharge.Size = New System.Drawing.Size(96, IPer)
+        Me.txtServiceCharge.Size = New System.Drawing.Size(96, 22)
         Me.txtServiceCharge.TabIndex = 114
         Me.txtServiceCharge.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -886,7 +886,7 @@ Partial Class frmFullPOS
         Me.Label17.AutoSize = True
         Me.Label17.Location = New System.Drawing.Point(165, 258)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(88, DisPer)
+        Me.Label17.Size = New System.Drawing.Size(88, 13)
         Me.Label17.TabIndex = 111
         Me.Label17.Text = "Delivery Charge :"
         '
@@ -897,7 +897,7 @@ Partial Class frmFullPOS
         Me.txtDeliveryCharge.Location = New System.Drawing.Point(257, 254)
         Me.txtDeliveryCharge.MaxLength = 9
         Me.txtDeliveryCharge.Name = "txtDeliveryCharge"
-        Me.txtDeliveryCharge.Size = New System.Drawing.Size(144, IPer)
+        Me.txtDeliveryCharge.Size = New System.Drawing.Size(144, 22)
         Me.txtDeliveryCharge.TabIndex = 110
         Me.txtDeliveryCharge.Text = "0.00"
         Me.txtDeliveryCharge.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -907,7 +907,7 @@ Partial Class frmFullPOS
         Me.Label14.AutoSize = True
         Me.Label14.Location = New System.Drawing.Point(179, 306)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(74, DisPer)
+        Me.Label14.Size = New System.Drawing.Size(74, 13)
         Me.Label14.TabIndex = 109
         Me.Label14.Text = "Extra Charge :"
         '
@@ -918,7 +918,7 @@ Partial Class frmFullPOS
         Me.txtExtraCharge.Location = New System.Drawing.Point(257, 302)
         Me.txtExtraCharge.MaxLength = 9
         Me.txtExtraCharge.Name = "txtExtraCharge"
-        Me.txtExtraCharge.Size = New System.Drawing.Size(144, IPer)
+        Me.txtExtraCharge.Size = New System.Drawing.Size(144, 22)
         Me.txtExtraCharge.TabIndex = 108
         Me.txtExtraCharge.Text = "0.00"
         Me.txtExtraCharge.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -926,27 +926,27 @@ Partial Class frmFullPOS
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(DisPer, 265)
+        Me.Label10.Location = New System.Drawing.Point(13, 265)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(80, DisPer)
+        Me.Label10.Size = New System.Drawing.Size(80, 13)
         Me.Label10.TabIndex = 103
         Me.Label10.Text = "IGST Amount  :"
         '
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(DisPer, 325)
+        Me.Label8.Location = New System.Drawing.Point(13, 325)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(81, DisPer)
+        Me.Label8.Size = New System.Drawing.Size(81, 13)
         Me.Label8.TabIndex = 100
         Me.Label8.Text = "SGST Amount :"
         '
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(DisPer, 295)
+        Me.Label5.Location = New System.Drawing.Point(13, 295)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(81, DisPer)
+        Me.Label5.Size = New System.Drawing.Size(81, 13)
         Me.Label5.TabIndex = 98
         Me.Label5.Text = "CGST Amount :"
         '
@@ -955,7 +955,7 @@ Partial Class frmFullPOS
         Me.lblCGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblCGSTAmt.Location = New System.Drawing.Point(9, 289)
         Me.lblCGSTAmt.Name = "lblCGSTAmt"
-        Me.lblCGSTAmt.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblCGSTAmt.Size = New System.Drawing.Size(150, 25)
         Me.lblCGSTAmt.TabIndex = 99
         Me.lblCGSTAmt.Text = "0.00"
         Me.lblCGSTAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -965,7 +965,7 @@ Partial Class frmFullPOS
         Me.lblSGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblSGSTAmt.Location = New System.Drawing.Point(9, 319)
         Me.lblSGSTAmt.Name = "lblSGSTAmt"
-        Me.lblSGSTAmt.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblSGSTAmt.Size = New System.Drawing.Size(150, 25)
         Me.lblSGSTAmt.TabIndex = 101
         Me.lblSGSTAmt.Text = "0.00"
         Me.lblSGSTAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -975,7 +975,7 @@ Partial Class frmFullPOS
         Me.lblIGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblIGSTAmt.Location = New System.Drawing.Point(9, 259)
         Me.lblIGSTAmt.Name = "lblIGSTAmt"
-        Me.lblIGSTAmt.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblIGSTAmt.Size = New System.Drawing.Size(150, 25)
         Me.lblIGSTAmt.TabIndex = 102
         Me.lblIGSTAmt.Text = "0.00"
         Me.lblIGSTAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -996,7 +996,7 @@ Partial Class frmFullPOS
         Me.plCal.Controls.Add(Me.btn2)
         Me.plCal.Controls.Add(Me.btn1)
         Me.plCal.Enabled = False
-        Me.plCal.Location = New System.Drawing.Point(190, HSN)
+        Me.plCal.Location = New System.Drawing.Point(190, 32)
         Me.plCal.Name = "plCal"
         Me.plCal.Size = New System.Drawing.Size(211, 164)
         Me.plCal.TabIndex = 86
@@ -1006,8 +1006,8 @@ Partial Class frmFullPOS
         Me.btnClear.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnClear.Location = New System.Drawing.Point(6, 117)
         Me.btnClear.Name = "btnClear"
-        Me.btnClear.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btnClear.TabIndex = TaxAmt
+        Me.btnClear.Size = New System.Drawing.Size(63, 27)
+        Me.btnClear.TabIndex = 28
         Me.btnClear.Text = "Clear"
         Me.btnClear.UseVisualStyleBackColor = True
         '
@@ -1016,8 +1016,8 @@ Partial Class frmFullPOS
         Me.btndot.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btndot.Location = New System.Drawing.Point(139, 117)
         Me.btndot.Name = "btndot"
-        Me.btndot.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btndot.TabIndex = CSAmt
+        Me.btndot.Size = New System.Drawing.Size(63, 27)
+        Me.btndot.TabIndex = 25
         Me.btndot.Text = "."
         Me.btndot.UseVisualStyleBackColor = True
         '
@@ -1026,8 +1026,8 @@ Partial Class frmFullPOS
         Me.btn0.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn0.Location = New System.Drawing.Point(72, 117)
         Me.btn0.Name = "btn0"
-        Me.btn0.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn0.TabIndex = CSPer
+        Me.btn0.Size = New System.Drawing.Size(63, 27)
+        Me.btn0.TabIndex = 24
         Me.btn0.Text = "0"
         Me.btn0.UseVisualStyleBackColor = True
         '
@@ -1036,8 +1036,8 @@ Partial Class frmFullPOS
         Me.btn9.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn9.Location = New System.Drawing.Point(139, 84)
         Me.btn9.Name = "btn9"
-        Me.btn9.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn9.TabIndex = IAmt
+        Me.btn9.Size = New System.Drawing.Size(63, 27)
+        Me.btn9.TabIndex = 23
         Me.btn9.Text = "9"
         Me.btn9.UseVisualStyleBackColor = True
         '
@@ -1046,8 +1046,8 @@ Partial Class frmFullPOS
         Me.btn8.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn8.Location = New System.Drawing.Point(72, 84)
         Me.btn8.Name = "btn8"
-        Me.btn8.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn8.TabIndex = IPer
+        Me.btn8.Size = New System.Drawing.Size(63, 27)
+        Me.btn8.TabIndex = 22
         Me.btn8.Text = "8"
         Me.btn8.UseVisualStyleBackColor = True
         '
@@ -1056,8 +1056,8 @@ Partial Class frmFullPOS
         Me.btn7.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn7.Location = New System.Drawing.Point(6, 84)
         Me.btn7.Name = "btn7"
-        Me.btn7.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn7.TabIndex = SAmt
+        Me.btn7.Size = New System.Drawing.Size(63, 27)
+        Me.btn7.TabIndex = 21
         Me.btn7.Text = "7"
         Me.btn7.UseVisualStyleBackColor = True
         '
@@ -1066,8 +1066,8 @@ Partial Class frmFullPOS
         Me.btn6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn6.Location = New System.Drawing.Point(138, 51)
         Me.btn6.Name = "btn6"
-        Me.btn6.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn6.TabIndex = SPer
+        Me.btn6.Size = New System.Drawing.Size(63, 27)
+        Me.btn6.TabIndex = 20
         Me.btn6.Text = "6"
         Me.btn6.UseVisualStyleBackColor = True
         '
@@ -1076,8 +1076,8 @@ Partial Class frmFullPOS
         Me.btn5.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn5.Location = New System.Drawing.Point(72, 51)
         Me.btn5.Name = "btn5"
-        Me.btn5.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn5.TabIndex = CAmt
+        Me.btn5.Size = New System.Drawing.Size(63, 27)
+        Me.btn5.TabIndex = 19
         Me.btn5.Text = "5"
         Me.btn5.UseVisualStyleBackColor = True
         '
@@ -1086,27 +1086,27 @@ Partial Class frmFullPOS
         Me.btn4.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn4.Location = New System.Drawing.Point(6, 51)
         Me.btn4.Name = "btn4"
-        Me.btn4.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn4.TabIndex = CPer
+        Me.btn4.Size = New System.Drawing.Size(63, 27)
+        Me.btn4.TabIndex = 18
         Me.btn4.Text = "4"
         Me.btn4.UseVisualStyleBackColor = True
         '
         'btn3
         '
         Me.btn3.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btn3.Location = New System.Drawing.Point(138, CPer)
+        Me.btn3.Location = New System.Drawing.Point(138, 18)
         Me.btn3.Name = "btn3"
-        Me.btn3.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn3.TabIndex = Ntxbl
+        Me.btn3.Size = New System.Drawing.Size(63, 27)
+        Me.btn3.TabIndex = 17
         Me.btn3.Text = "3"
         Me.btn3.UseVisualStyleBackColor = True
         '
         'btn2
         '
         Me.btn2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btn2.Location = New System.Drawing.Point(72, CPer)
+        Me.btn2.Location = New System.Drawing.Point(72, 18)
         Me.btn2.Name = "btn2"
-        Me.btn2.Size = New System.Drawing.Size(63, FCAmt)
+        Me.btn2.Size = New System.Drawing.Size(63, 27)
         Me.btn2.TabIndex = 16
         Me.btn2.Text = "2"
         Me.btn2.UseVisualStyleBackColor = True
@@ -1114,19 +1114,19 @@ Partial Class frmFullPOS
         'btn1
         '
         Me.btn1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btn1.Location = New System.Drawing.Point(6, CPer)
+        Me.btn1.Location = New System.Drawing.Point(6, 18)
         Me.btn1.Name = "btn1"
-        Me.btn1.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn1.TabIndex = Amt
+        Me.btn1.Size = New System.Drawing.Size(63, 27)
+        Me.btn1.TabIndex = 15
         Me.btn1.Text = "1"
         Me.btn1.UseVisualStyleBackColor = True
         '
         'Label11
         '
         Me.Label11.AutoSize = True
-        Me.Label11.Location = New System.Drawing.Point(DisPer, 354)
+        Me.Label11.Location = New System.Drawing.Point(13, 354)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(81, DisPer)
+        Me.Label11.Size = New System.Drawing.Size(81, 13)
         Me.Label11.TabIndex = 105
         Me.Label11.Text = "Cess Amount   :"
         '
@@ -1135,7 +1135,7 @@ Partial Class frmFullPOS
         Me.lblCessAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblCessAmt.Location = New System.Drawing.Point(9, 348)
         Me.lblCessAmt.Name = "lblCessAmt"
-        Me.lblCessAmt.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblCessAmt.Size = New System.Drawing.Size(150, 25)
         Me.lblCessAmt.TabIndex = 104
         Me.lblCessAmt.Text = "0.00"
         Me.lblCessAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1143,9 +1143,9 @@ Partial Class frmFullPOS
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(DisPer, 354)
+        Me.Label7.Location = New System.Drawing.Point(13, 354)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(65, DisPer)
+        Me.Label7.Size = New System.Drawing.Size(65, 13)
         Me.Label7.TabIndex = 107
         Me.Label7.Text = "Flood Cess :"
         '
@@ -1154,7 +1154,7 @@ Partial Class frmFullPOS
         Me.lblFloodCessAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblFloodCessAmt.Location = New System.Drawing.Point(9, 348)
         Me.lblFloodCessAmt.Name = "lblFloodCessAmt"
-        Me.lblFloodCessAmt.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblFloodCessAmt.Size = New System.Drawing.Size(150, 25)
         Me.lblFloodCessAmt.TabIndex = 106
         Me.lblFloodCessAmt.Text = "0.00"
         Me.lblFloodCessAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1186,7 +1186,7 @@ Partial Class frmFullPOS
         Me.tabSettings.Controls.Add(Me.gbPOS)
         Me.tabSettings.Controls.Add(Me.cboMOP)
         Me.tabSettings.Controls.Add(Me.dtpDateK)
-        Me.tabSettings.Location = New System.Drawing.Point(4, IPer)
+        Me.tabSettings.Location = New System.Drawing.Point(4, 22)
         Me.tabSettings.Name = "tabSettings"
         Me.tabSettings.Padding = New System.Windows.Forms.Padding(3)
         Me.tabSettings.Size = New System.Drawing.Size(490, 402)
@@ -1199,7 +1199,7 @@ Partial Class frmFullPOS
         Me.lblKTokenNo.AutoSize = True
         Me.lblKTokenNo.Location = New System.Drawing.Point(329, 154)
         Me.lblKTokenNo.Name = "lblKTokenNo"
-        Me.lblKTokenNo.Size = New System.Drawing.Size(DisPer, DisPer)
+        Me.lblKTokenNo.Size = New System.Drawing.Size(13, 13)
         Me.lblKTokenNo.TabIndex = 151
         Me.lblKTokenNo.Text = "0"
         Me.lblKTokenNo.Visible = False
@@ -1209,7 +1209,7 @@ Partial Class frmFullPOS
         Me.lblTakeAway.AutoSize = True
         Me.lblTakeAway.Location = New System.Drawing.Point(319, 105)
         Me.lblTakeAway.Name = "lblTakeAway"
-        Me.lblTakeAway.Size = New System.Drawing.Size(0, DisPer)
+        Me.lblTakeAway.Size = New System.Drawing.Size(0, 13)
         Me.lblTakeAway.TabIndex = 150
         Me.lblTakeAway.Tag = "4"
         Me.lblTakeAway.Visible = False
@@ -1219,7 +1219,7 @@ Partial Class frmFullPOS
         Me.GroupBox1.Controls.Add(Me.btnPKPrintDesign)
         Me.GroupBox1.Controls.Add(Me.cboPKPrintScheme)
         Me.GroupBox1.Controls.Add(Me.chkBillCopytoKOT)
-        Me.GroupBox1.Location = New System.Drawing.Point(Ntxbl, 149)
+        Me.GroupBox1.Location = New System.Drawing.Point(17, 149)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(261, 73)
         Me.GroupBox1.TabIndex = 149
@@ -1228,9 +1228,9 @@ Partial Class frmFullPOS
         '
         'btnPKPrintDesign
         '
-        Me.btnPKPrintDesign.Location = New System.Drawing.Point(DisPer, TaxAmt)
+        Me.btnPKPrintDesign.Location = New System.Drawing.Point(13, 28)
         Me.btnPKPrintDesign.Name = "btnPKPrintDesign"
-        Me.btnPKPrintDesign.Size = New System.Drawing.Size(81, IAmt)
+        Me.btnPKPrintDesign.Size = New System.Drawing.Size(81, 23)
         Me.btnPKPrintDesign.TabIndex = 150
         Me.btnPKPrintDesign.Text = "Print Design"
         Me.btnPKPrintDesign.UseVisualStyleBackColor = True
@@ -1240,16 +1240,16 @@ Partial Class frmFullPOS
         Me.cboPKPrintScheme.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPKPrintScheme.FormattingEnabled = True
         Me.cboPKPrintScheme.Items.AddRange(New Object() {"KOT"})
-        Me.cboPKPrintScheme.Location = New System.Drawing.Point(100, NetAmt)
+        Me.cboPKPrintScheme.Location = New System.Drawing.Point(100, 29)
         Me.cboPKPrintScheme.Name = "cboPKPrintScheme"
-        Me.cboPKPrintScheme.Size = New System.Drawing.Size(146, SAmt)
+        Me.cboPKPrintScheme.Size = New System.Drawing.Size(146, 21)
         Me.cboPKPrintScheme.TabIndex = 150
         '
         'txtPartyGSTIN
         '
         Me.txtPartyGSTIN.Location = New System.Drawing.Point(322, 367)
         Me.txtPartyGSTIN.Name = "txtPartyGSTIN"
-        Me.txtPartyGSTIN.Size = New System.Drawing.Size(100, SPer)
+        Me.txtPartyGSTIN.Size = New System.Drawing.Size(100, 20)
         Me.txtPartyGSTIN.TabIndex = 148
         Me.txtPartyGSTIN.Visible = False
         '
@@ -1257,7 +1257,7 @@ Partial Class frmFullPOS
         '
         Me.txtOrderList.Location = New System.Drawing.Point(322, 344)
         Me.txtOrderList.Name = "txtOrderList"
-        Me.txtOrderList.Size = New System.Drawing.Size(100, SPer)
+        Me.txtOrderList.Size = New System.Drawing.Size(100, 20)
         Me.txtOrderList.TabIndex = 147
         Me.txtOrderList.Visible = False
         '
@@ -1266,7 +1266,7 @@ Partial Class frmFullPOS
         Me.lblPayMethod.AutoSize = True
         Me.lblPayMethod.Location = New System.Drawing.Point(418, 154)
         Me.lblPayMethod.Name = "lblPayMethod"
-        Me.lblPayMethod.Size = New System.Drawing.Size(BCT, DisPer)
+        Me.lblPayMethod.Size = New System.Drawing.Size(31, 13)
         Me.lblPayMethod.TabIndex = 146
         Me.lblPayMethod.Text = "Cash"
         Me.lblPayMethod.Visible = False
@@ -1276,7 +1276,7 @@ Partial Class frmFullPOS
         Me.lblUPIAmount.AutoSize = True
         Me.lblUPIAmount.Location = New System.Drawing.Point(383, 154)
         Me.lblUPIAmount.Name = "lblUPIAmount"
-        Me.lblUPIAmount.Size = New System.Drawing.Size(TaxAmt, DisPer)
+        Me.lblUPIAmount.Size = New System.Drawing.Size(28, 13)
         Me.lblUPIAmount.TabIndex = 145
         Me.lblUPIAmount.Text = "0.00"
         Me.lblUPIAmount.Visible = False
@@ -1285,7 +1285,7 @@ Partial Class frmFullPOS
         '
         Me.txtAddress.Location = New System.Drawing.Point(322, 320)
         Me.txtAddress.Name = "txtAddress"
-        Me.txtAddress.Size = New System.Drawing.Size(100, SPer)
+        Me.txtAddress.Size = New System.Drawing.Size(100, 20)
         Me.txtAddress.TabIndex = 143
         Me.txtAddress.Visible = False
         '
@@ -1293,7 +1293,7 @@ Partial Class frmFullPOS
         '
         Me.txtTableList.Location = New System.Drawing.Point(322, 297)
         Me.txtTableList.Name = "txtTableList"
-        Me.txtTableList.Size = New System.Drawing.Size(100, SPer)
+        Me.txtTableList.Size = New System.Drawing.Size(100, 20)
         Me.txtTableList.TabIndex = 142
         Me.txtTableList.Visible = False
         '
@@ -1302,7 +1302,7 @@ Partial Class frmFullPOS
         Me.chkCodeSearch.AutoSize = True
         Me.chkCodeSearch.Location = New System.Drawing.Point(322, 78)
         Me.chkCodeSearch.Name = "chkCodeSearch"
-        Me.chkCodeSearch.Size = New System.Drawing.Size(88, Ntxbl)
+        Me.chkCodeSearch.Size = New System.Drawing.Size(88, 17)
         Me.chkCodeSearch.TabIndex = 141
         Me.chkCodeSearch.Text = "Code Search"
         Me.chkCodeSearch.UseVisualStyleBackColor = True
@@ -1311,17 +1311,17 @@ Partial Class frmFullPOS
         '
         Me.dtpDate.CustomFormat = "dd-MMM-yyyy"
         Me.dtpDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.dtpDate.Location = New System.Drawing.Point(taxInc, 248)
+        Me.dtpDate.Location = New System.Drawing.Point(30, 248)
         Me.dtpDate.Name = "dtpDate"
-        Me.dtpDate.Size = New System.Drawing.Size(110, SPer)
+        Me.dtpDate.Size = New System.Drawing.Size(110, 20)
         Me.dtpDate.TabIndex = 140
         '
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(TaxAmt, 232)
+        Me.Label2.Location = New System.Drawing.Point(28, 232)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(TPer, DisPer)
+        Me.Label2.Size = New System.Drawing.Size(36, 13)
         Me.Label2.TabIndex = 127
         Me.Label2.Text = "Date :"
         '
@@ -1343,10 +1343,10 @@ Partial Class frmFullPOS
         '
         'btnKOTPreview
         '
-        Me.btnKOTPreview.Location = New System.Drawing.Point(DisAmt, 77)
+        Me.btnKOTPreview.Location = New System.Drawing.Point(14, 77)
         Me.btnKOTPreview.Name = "btnKOTPreview"
-        Me.btnKOTPreview.Size = New System.Drawing.Size(81, IAmt)
-        Me.btnKOTPreview.TabIndex = KOT
+        Me.btnKOTPreview.Size = New System.Drawing.Size(81, 23)
+        Me.btnKOTPreview.TabIndex = 35
         Me.btnKOTPreview.Text = "Preview"
         Me.btnKOTPreview.UseVisualStyleBackColor = True
         Me.btnKOTPreview.Visible = False
@@ -1356,8 +1356,8 @@ Partial Class frmFullPOS
         Me.Label16.AutoSize = True
         Me.Label16.Location = New System.Drawing.Point(137, 81)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(Des, DisPer)
-        Me.Label16.TabIndex = CCAmt
+        Me.Label16.Size = New System.Drawing.Size(37, 13)
+        Me.Label16.TabIndex = 34
         Me.Label16.Text = "Copy :"
         '
         'cboKOTCopy
@@ -1367,16 +1367,16 @@ Partial Class frmFullPOS
         Me.cboKOTCopy.Items.AddRange(New Object() {"1", "2", "3", "4", "5"})
         Me.cboKOTCopy.Location = New System.Drawing.Point(177, 77)
         Me.cboKOTCopy.Name = "cboKOTCopy"
-        Me.cboKOTCopy.Size = New System.Drawing.Size(70, SAmt)
-        Me.cboKOTCopy.TabIndex = CCPer
+        Me.cboKOTCopy.Size = New System.Drawing.Size(70, 21)
+        Me.cboKOTCopy.TabIndex = 33
         '
         'chkKOTAutoPrint
         '
         Me.chkKOTAutoPrint.AutoSize = True
         Me.chkKOTAutoPrint.BackColor = System.Drawing.Color.White
-        Me.chkKOTAutoPrint.Location = New System.Drawing.Point(DisPer, -1)
+        Me.chkKOTAutoPrint.Location = New System.Drawing.Point(13, -1)
         Me.chkKOTAutoPrint.Name = "chkKOTAutoPrint"
-        Me.chkKOTAutoPrint.Size = New System.Drawing.Size(72, Ntxbl)
+        Me.chkKOTAutoPrint.Size = New System.Drawing.Size(72, 17)
         Me.chkKOTAutoPrint.TabIndex = 2
         Me.chkKOTAutoPrint.Text = "KOT Print"
         Me.chkKOTAutoPrint.UseVisualStyleBackColor = False
@@ -1386,8 +1386,8 @@ Partial Class frmFullPOS
         Me.Label6.AutoSize = True
         Me.Label6.Location = New System.Drawing.Point(49, 54)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(43, DisPer)
-        Me.Label6.TabIndex = taxInc
+        Me.Label6.Size = New System.Drawing.Size(43, 13)
+        Me.Label6.TabIndex = 30
         Me.Label6.Text = "Printer :"
         '
         'cboKOTPrinter
@@ -1395,7 +1395,7 @@ Partial Class frmFullPOS
         Me.cboKOTPrinter.FormattingEnabled = True
         Me.cboKOTPrinter.Location = New System.Drawing.Point(100, 50)
         Me.cboKOTPrinter.Name = "cboKOTPrinter"
-        Me.cboKOTPrinter.Size = New System.Drawing.Size(146, SAmt)
+        Me.cboKOTPrinter.Size = New System.Drawing.Size(146, 21)
         Me.cboKOTPrinter.TabIndex = 2
         '
         'cboKOTPrintScheme
@@ -1403,16 +1403,16 @@ Partial Class frmFullPOS
         Me.cboKOTPrintScheme.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboKOTPrintScheme.FormattingEnabled = True
         Me.cboKOTPrintScheme.Items.AddRange(New Object() {"Order Print"})
-        Me.cboKOTPrintScheme.Location = New System.Drawing.Point(100, IPer)
+        Me.cboKOTPrintScheme.Location = New System.Drawing.Point(100, 22)
         Me.cboKOTPrintScheme.Name = "cboKOTPrintScheme"
-        Me.cboKOTPrintScheme.Size = New System.Drawing.Size(146, SAmt)
+        Me.cboKOTPrintScheme.Size = New System.Drawing.Size(146, 21)
         Me.cboKOTPrintScheme.TabIndex = 1
         '
         'btnKOTPrintDesign
         '
-        Me.btnKOTPrintDesign.Location = New System.Drawing.Point(DisPer, IPer)
+        Me.btnKOTPrintDesign.Location = New System.Drawing.Point(13, 22)
         Me.btnKOTPrintDesign.Name = "btnKOTPrintDesign"
-        Me.btnKOTPrintDesign.Size = New System.Drawing.Size(81, IAmt)
+        Me.btnKOTPrintDesign.Size = New System.Drawing.Size(81, 23)
         Me.btnKOTPrintDesign.TabIndex = 0
         Me.btnKOTPrintDesign.Text = "Print Design"
         Me.btnKOTPrintDesign.UseVisualStyleBackColor = True
@@ -1424,7 +1424,7 @@ Partial Class frmFullPOS
         Me.chkClosedBill.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chkClosedBill.Location = New System.Drawing.Point(322, 53)
         Me.chkClosedBill.Name = "chkClosedBill"
-        Me.chkClosedBill.Size = New System.Drawing.Size(74, Ntxbl)
+        Me.chkClosedBill.Size = New System.Drawing.Size(74, 17)
         Me.chkClosedBill.TabIndex = 124
         Me.chkClosedBill.Text = "Closed Bill"
         Me.chkClosedBill.UseVisualStyleBackColor = True
@@ -1434,7 +1434,7 @@ Partial Class frmFullPOS
         Me.lblBalance.AutoSize = True
         Me.lblBalance.Location = New System.Drawing.Point(382, 177)
         Me.lblBalance.Name = "lblBalance"
-        Me.lblBalance.Size = New System.Drawing.Size(TaxAmt, DisPer)
+        Me.lblBalance.Size = New System.Drawing.Size(28, 13)
         Me.lblBalance.TabIndex = 114
         Me.lblBalance.Text = "0.00"
         Me.lblBalance.Visible = False
@@ -1444,7 +1444,7 @@ Partial Class frmFullPOS
         Me.lblCash.AutoSize = True
         Me.lblCash.Location = New System.Drawing.Point(314, 177)
         Me.lblCash.Name = "lblCash"
-        Me.lblCash.Size = New System.Drawing.Size(TaxAmt, DisPer)
+        Me.lblCash.Size = New System.Drawing.Size(28, 13)
         Me.lblCash.TabIndex = 113
         Me.lblCash.Text = "0.00"
         Me.lblCash.Visible = False
@@ -1454,7 +1454,7 @@ Partial Class frmFullPOS
         Me.lblCounter.AutoSize = True
         Me.lblCounter.Location = New System.Drawing.Point(145, 232)
         Me.lblCounter.Name = "lblCounter"
-        Me.lblCounter.Size = New System.Drawing.Size(50, DisPer)
+        Me.lblCounter.Size = New System.Drawing.Size(50, 13)
         Me.lblCounter.TabIndex = 113
         Me.lblCounter.Text = "Counter :"
         '
@@ -1467,7 +1467,7 @@ Partial Class frmFullPOS
         Me.cboBillType.Items.AddRange(New Object() {"NONE", "GSTR1 B2B", "GSTR1 B2CL", "GSTR1 B2CS"})
         Me.cboBillType.Location = New System.Drawing.Point(322, 237)
         Me.cboBillType.Name = "cboBillType"
-        Me.cboBillType.Size = New System.Drawing.Size(100, SAmt)
+        Me.cboBillType.Size = New System.Drawing.Size(100, 21)
         Me.cboBillType.TabIndex = 103
         Me.cboBillType.Visible = False
         '
@@ -1476,7 +1476,7 @@ Partial Class frmFullPOS
         Me.lblCardAmount.AutoSize = True
         Me.lblCardAmount.Location = New System.Drawing.Point(348, 177)
         Me.lblCardAmount.Name = "lblCardAmount"
-        Me.lblCardAmount.Size = New System.Drawing.Size(TaxAmt, DisPer)
+        Me.lblCardAmount.Size = New System.Drawing.Size(28, 13)
         Me.lblCardAmount.TabIndex = 112
         Me.lblCardAmount.Text = "0.00"
         Me.lblCardAmount.Visible = False
@@ -1489,7 +1489,7 @@ Partial Class frmFullPOS
         Me.cboState.Items.AddRange(New Object() {"Jammu and Kashmir - 1", "Himachal Pradesh - 2", "Punjab - 3", "Chandigarh - 4", "Uttarakhand - 5", "Haryana - 6", "Delhi - 7", "Rajasthan - 8", "Uttar Pradesh - 9", "Bihar - 10", "Sikkim - 11", "Arunachal Pradesh - 12", "Nagaland - 13", "Manipur - 14", "Mizoram - 15", "Tripura - 16", "Meghalaya - 17", "Assam - 18", "West Bengal - 19", "Jharkhand - 20", "Odisha - 21", "Chattisgarh - 22", "Madhya Pradesh - 23", "Gujarat - 24", "Daman and diu - 25", "Dadra and nagar haveli - 26", "Maharashtra - 27", "Andhra pradesh(before division) - 28", "Karnataka" & vbTab & "- 29", "Goa - 30", "Lakshwadeep - 31", "Kerala - 32", "Tamil nadu - 33", "Puducherry - 34", "Andaman and nicobar islands - 35", "Telangana - 36", "Andhra pradesh (new) - 37"})
         Me.cboState.Location = New System.Drawing.Point(322, 211)
         Me.cboState.Name = "cboState"
-        Me.cboState.Size = New System.Drawing.Size(100, IPer)
+        Me.cboState.Size = New System.Drawing.Size(100, 22)
         Me.cboState.TabIndex = 102
         Me.cboState.Visible = False
         '
@@ -1498,7 +1498,7 @@ Partial Class frmFullPOS
         Me.cboCounter.FormattingEnabled = True
         Me.cboCounter.Location = New System.Drawing.Point(146, 248)
         Me.cboCounter.Name = "cboCounter"
-        Me.cboCounter.Size = New System.Drawing.Size(120, SAmt)
+        Me.cboCounter.Size = New System.Drawing.Size(120, 21)
         Me.cboCounter.TabIndex = 114
         '
         'lblBankLedger
@@ -1506,7 +1506,7 @@ Partial Class frmFullPOS
         Me.lblBankLedger.AutoSize = True
         Me.lblBankLedger.Location = New System.Drawing.Point(416, 177)
         Me.lblBankLedger.Name = "lblBankLedger"
-        Me.lblBankLedger.Size = New System.Drawing.Size(TPer, DisPer)
+        Me.lblBankLedger.Size = New System.Drawing.Size(36, 13)
         Me.lblBankLedger.TabIndex = 109
         Me.lblBankLedger.Tag = "4"
         Me.lblBankLedger.Text = "BANK"
@@ -1516,9 +1516,9 @@ Partial Class frmFullPOS
         '
         Me.dtpDateK.CustomFormat = "dd-MMM-yyyy"
         Me.dtpDateK.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.dtpDateK.Location = New System.Drawing.Point(taxInc, 248)
+        Me.dtpDateK.Location = New System.Drawing.Point(30, 248)
         Me.dtpDateK.Name = "dtpDateK"
-        Me.dtpDateK.Size = New System.Drawing.Size(110, SPer)
+        Me.dtpDateK.Size = New System.Drawing.Size(110, 20)
         Me.dtpDateK.TabIndex = 152
         '
         'plMod
@@ -1537,15 +1537,15 @@ Partial Class frmFullPOS
         Me.flpMod.Location = New System.Drawing.Point(4, 3)
         Me.flpMod.Name = "flpMod"
         Me.flpMod.Size = New System.Drawing.Size(255, 150)
-        Me.flpMod.TabIndex = taxInc
+        Me.flpMod.TabIndex = 30
         '
         'btnModClose
         '
         Me.btnModClose.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnModClose.Location = New System.Drawing.Point(87, 156)
         Me.btnModClose.Name = "btnModClose"
-        Me.btnModClose.Size = New System.Drawing.Size(100, CSAmt)
-        Me.btnModClose.TabIndex = NetAmt
+        Me.btnModClose.Size = New System.Drawing.Size(100, 25)
+        Me.btnModClose.TabIndex = 29
         Me.btnModClose.Text = "Close"
         Me.btnModClose.UseVisualStyleBackColor = True
         '
@@ -1553,7 +1553,7 @@ Partial Class frmFullPOS
         '
         Me.txtMobileNo.Location = New System.Drawing.Point(803, 46)
         Me.txtMobileNo.Name = "txtMobileNo"
-        Me.txtMobileNo.Size = New System.Drawing.Size(100, SPer)
+        Me.txtMobileNo.Size = New System.Drawing.Size(100, 20)
         Me.txtMobileNo.TabIndex = 144
         '
         'cboTable
@@ -1561,9 +1561,9 @@ Partial Class frmFullPOS
         Me.cboTable.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboTable.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.cboTable.FormattingEnabled = True
-        Me.cboTable.Location = New System.Drawing.Point(89, NetAmt)
+        Me.cboTable.Location = New System.Drawing.Point(89, 29)
         Me.cboTable.Name = "cboTable"
-        Me.cboTable.Size = New System.Drawing.Size(120, SAmt)
+        Me.cboTable.Size = New System.Drawing.Size(120, 21)
         Me.cboTable.TabIndex = 126
         '
         'flpCategory
@@ -1582,7 +1582,7 @@ Partial Class frmFullPOS
         '
         Me.txtItemCode.Location = New System.Drawing.Point(5, 332)
         Me.txtItemCode.Name = "txtItemCode"
-        Me.txtItemCode.Size = New System.Drawing.Size(210, SPer)
+        Me.txtItemCode.Size = New System.Drawing.Size(210, 20)
         Me.txtItemCode.TabIndex = 0
         '
         'btnPLUS
@@ -1594,7 +1594,7 @@ Partial Class frmFullPOS
         Me.btnPLUS.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnPLUS.Location = New System.Drawing.Point(221, 326)
         Me.btnPLUS.Name = "btnPLUS"
-        Me.btnPLUS.Size = New System.Drawing.Size(85, taxInc)
+        Me.btnPLUS.Size = New System.Drawing.Size(85, 30)
         Me.btnPLUS.TabIndex = 100
         Me.btnPLUS.UseVisualStyleBackColor = True
         '
@@ -1607,7 +1607,7 @@ Partial Class frmFullPOS
         Me.btnMinus.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnMinus.Location = New System.Drawing.Point(312, 326)
         Me.btnMinus.Name = "btnMinus"
-        Me.btnMinus.Size = New System.Drawing.Size(85, taxInc)
+        Me.btnMinus.Size = New System.Drawing.Size(85, 30)
         Me.btnMinus.TabIndex = 94
         Me.btnMinus.UseVisualStyleBackColor = True
         '
@@ -1620,7 +1620,7 @@ Partial Class frmFullPOS
         Me.btnRemove.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnRemove.Location = New System.Drawing.Point(403, 326)
         Me.btnRemove.Name = "btnRemove"
-        Me.btnRemove.Size = New System.Drawing.Size(85, taxInc)
+        Me.btnRemove.Size = New System.Drawing.Size(85, 30)
         Me.btnRemove.TabIndex = 95
         Me.btnRemove.UseVisualStyleBackColor = True
         '
@@ -1628,7 +1628,7 @@ Partial Class frmFullPOS
         '
         Me.txtBatchCode.Location = New System.Drawing.Point(5, 332)
         Me.txtBatchCode.Name = "txtBatchCode"
-        Me.txtBatchCode.Size = New System.Drawing.Size(210, SPer)
+        Me.txtBatchCode.Size = New System.Drawing.Size(210, 20)
         Me.txtBatchCode.TabIndex = 1
         '
         'flpTable
@@ -1682,8 +1682,8 @@ Partial Class frmFullPOS
         Me.btnC.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnC.Location = New System.Drawing.Point(6, 140)
         Me.btnC.Name = "btnC"
-        Me.btnC.Size = New System.Drawing.Size(129, FCAmt)
-        Me.btnC.TabIndex = taxInc
+        Me.btnC.Size = New System.Drawing.Size(129, 27)
+        Me.btnC.TabIndex = 30
         Me.btnC.Text = "C"
         Me.btnC.UseVisualStyleBackColor = True
         '
@@ -1693,7 +1693,7 @@ Partial Class frmFullPOS
         Me.bClose.Location = New System.Drawing.Point(138, 107)
         Me.bClose.Name = "bClose"
         Me.bClose.Size = New System.Drawing.Size(63, 61)
-        Me.bClose.TabIndex = NetAmt
+        Me.bClose.TabIndex = 29
         Me.bClose.Text = "Close"
         Me.bClose.UseVisualStyleBackColor = True
         '
@@ -1702,8 +1702,8 @@ Partial Class frmFullPOS
         Me.bClear.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.bClear.Location = New System.Drawing.Point(138, 107)
         Me.bClear.Name = "bClear"
-        Me.bClear.Size = New System.Drawing.Size(63, FCAmt)
-        Me.bClear.TabIndex = TaxAmt
+        Me.bClear.Size = New System.Drawing.Size(63, 27)
+        Me.bClear.TabIndex = 28
         Me.bClear.Text = "Clear"
         Me.bClear.UseVisualStyleBackColor = True
         '
@@ -1712,8 +1712,8 @@ Partial Class frmFullPOS
         Me.bDot.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.bDot.Location = New System.Drawing.Point(6, 107)
         Me.bDot.Name = "bDot"
-        Me.bDot.Size = New System.Drawing.Size(63, FCAmt)
-        Me.bDot.TabIndex = CSAmt
+        Me.bDot.Size = New System.Drawing.Size(63, 27)
+        Me.bDot.TabIndex = 25
         Me.bDot.Text = "."
         Me.bDot.UseVisualStyleBackColor = True
         '
@@ -1722,8 +1722,8 @@ Partial Class frmFullPOS
         Me.b0.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b0.Location = New System.Drawing.Point(72, 107)
         Me.b0.Name = "b0"
-        Me.b0.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b0.TabIndex = CSPer
+        Me.b0.Size = New System.Drawing.Size(63, 27)
+        Me.b0.TabIndex = 24
         Me.b0.Text = "0"
         Me.b0.UseVisualStyleBackColor = True
         '
@@ -1732,8 +1732,8 @@ Partial Class frmFullPOS
         Me.b9.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b9.Location = New System.Drawing.Point(139, 74)
         Me.b9.Name = "b9"
-        Me.b9.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b9.TabIndex = IAmt
+        Me.b9.Size = New System.Drawing.Size(63, 27)
+        Me.b9.TabIndex = 23
         Me.b9.Text = "9"
         Me.b9.UseVisualStyleBackColor = True
         '
@@ -1742,8 +1742,8 @@ Partial Class frmFullPOS
         Me.b8.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b8.Location = New System.Drawing.Point(72, 74)
         Me.b8.Name = "b8"
-        Me.b8.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b8.TabIndex = IPer
+        Me.b8.Size = New System.Drawing.Size(63, 27)
+        Me.b8.TabIndex = 22
         Me.b8.Text = "8"
         Me.b8.UseVisualStyleBackColor = True
         '
@@ -1752,8 +1752,8 @@ Partial Class frmFullPOS
         Me.b7.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b7.Location = New System.Drawing.Point(6, 74)
         Me.b7.Name = "b7"
-        Me.b7.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b7.TabIndex = SAmt
+        Me.b7.Size = New System.Drawing.Size(63, 27)
+        Me.b7.TabIndex = 21
         Me.b7.Text = "7"
         Me.b7.UseVisualStyleBackColor = True
         '
@@ -1762,8 +1762,8 @@ Partial Class frmFullPOS
         Me.b6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b6.Location = New System.Drawing.Point(138, 41)
         Me.b6.Name = "b6"
-        Me.b6.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b6.TabIndex = SPer
+        Me.b6.Size = New System.Drawing.Size(63, 27)
+        Me.b6.TabIndex = 20
         Me.b6.Text = "6"
         Me.b6.UseVisualStyleBackColor = True
         '
@@ -1772,8 +1772,8 @@ Partial Class frmFullPOS
         Me.b5.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b5.Location = New System.Drawing.Point(72, 41)
         Me.b5.Name = "b5"
-        Me.b5.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b5.TabIndex = CAmt
+        Me.b5.Size = New System.Drawing.Size(63, 27)
+        Me.b5.TabIndex = 19
         Me.b5.Text = "5"
         Me.b5.UseVisualStyleBackColor = True
         '
@@ -1782,8 +1782,8 @@ Partial Class frmFullPOS
         Me.b4.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b4.Location = New System.Drawing.Point(6, 41)
         Me.b4.Name = "b4"
-        Me.b4.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b4.TabIndex = CPer
+        Me.b4.Size = New System.Drawing.Size(63, 27)
+        Me.b4.TabIndex = 18
         Me.b4.Text = "4"
         Me.b4.UseVisualStyleBackColor = True
         '
@@ -1792,8 +1792,8 @@ Partial Class frmFullPOS
         Me.b3.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b3.Location = New System.Drawing.Point(138, 8)
         Me.b3.Name = "b3"
-        Me.b3.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b3.TabIndex = Ntxbl
+        Me.b3.Size = New System.Drawing.Size(63, 27)
+        Me.b3.TabIndex = 17
         Me.b3.Text = "3"
         Me.b3.UseVisualStyleBackColor = True
         '
@@ -1802,7 +1802,7 @@ Partial Class frmFullPOS
         Me.b2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b2.Location = New System.Drawing.Point(72, 8)
         Me.b2.Name = "b2"
-        Me.b2.Size = New System.Drawing.Size(63, FCAmt)
+        Me.b2.Size = New System.Drawing.Size(63, 27)
         Me.b2.TabIndex = 16
         Me.b2.Text = "2"
         Me.b2.UseVisualStyleBackColor = True
@@ -1812,14 +1812,14 @@ Partial Class frmFullPOS
         Me.b1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b1.Location = New System.Drawing.Point(6, 8)
         Me.b1.Name = "b1"
-        Me.b1.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b1.TabIndex = Amt
+        Me.b1.Size = New System.Drawing.Size(63, 27)
+        Me.b1.TabIndex = 15
         Me.b1.Text = "1"
         Me.b1.UseVisualStyleBackColor = True
         '
         'btnPendingBill
         '
-        Me.btnPendingBill.Location = New System.Drawing.Point(324, FCAmt)
+        Me.btnPendingBill.Location = New System.Drawing.Point(324, 27)
         Me.btnPendingBill.Name = "btnPendingBill"
         Me.btnPendingBill.Size = New System.Drawing.Size(80, 40)
         Me.btnPendingBill.TabIndex = 122
@@ -1834,7 +1834,7 @@ Partial Class frmFullPOS
         Me.btnClose.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnClose.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnClose.ForeColor = System.Drawing.Color.White
-        Me.btnClose.Location = New System.Drawing.Point(918, Ntxbl)
+        Me.btnClose.Location = New System.Drawing.Point(918, 17)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(75, 50)
         Me.btnClose.TabIndex = 123
@@ -1847,7 +1847,7 @@ Partial Class frmFullPOS
         Me.btnKOT.FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(108, Byte), Integer), CType(CType(56, Byte), Integer), CType(CType(42, Byte), Integer))
         Me.btnKOT.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnKOT.ForeColor = System.Drawing.Color.White
-        Me.btnKOT.Location = New System.Drawing.Point(407, Ntxbl)
+        Me.btnKOT.Location = New System.Drawing.Point(407, 17)
         Me.btnKOT.Name = "btnKOT"
         Me.btnKOT.Size = New System.Drawing.Size(80, 50)
         Me.btnKOT.TabIndex = 124
@@ -1859,7 +1859,7 @@ Partial Class frmFullPOS
         Me.txtInvNoK.Location = New System.Drawing.Point(4, 46)
         Me.txtInvNoK.Name = "txtInvNoK"
         Me.txtInvNoK.ReadOnly = True
-        Me.txtInvNoK.Size = New System.Drawing.Size(100, SPer)
+        Me.txtInvNoK.Size = New System.Drawing.Size(100, 20)
         Me.txtInvNoK.TabIndex = 129
         Me.txtInvNoK.Visible = False
         '
@@ -1881,9 +1881,9 @@ Partial Class frmFullPOS
         'Label12
         '
         Me.Label12.AutoSize = True
-        Me.Label12.Location = New System.Drawing.Point(88, DisPer)
+        Me.Label12.Location = New System.Drawing.Point(88, 13)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(47, DisPer)
+        Me.Label12.Size = New System.Drawing.Size(47, 13)
         Me.Label12.TabIndex = 129
         Me.Label12.Text = "TABLE :"
         '
@@ -1891,17 +1891,17 @@ Partial Class frmFullPOS
         '
         Me.cboKOT.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboKOT.FormattingEnabled = True
-        Me.cboKOT.Location = New System.Drawing.Point(287, NetAmt)
+        Me.cboKOT.Location = New System.Drawing.Point(287, 29)
         Me.cboKOT.Name = "cboKOT"
-        Me.cboKOT.Size = New System.Drawing.Size(100, SAmt)
+        Me.cboKOT.Size = New System.Drawing.Size(100, 21)
         Me.cboKOT.TabIndex = 128
         '
         'Label9
         '
         Me.Label9.AutoSize = True
-        Me.Label9.Location = New System.Drawing.Point(286, DisPer)
+        Me.Label9.Location = New System.Drawing.Point(286, 13)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(KOT, DisPer)
+        Me.Label9.Size = New System.Drawing.Size(35, 13)
         Me.Label9.TabIndex = 116
         Me.Label9.Text = "KOT :"
         '
@@ -1909,7 +1909,7 @@ Partial Class frmFullPOS
         '
         Me.flp.AutoScroll = True
         Me.flp.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.flp.Location = New System.Drawing.Point(495, Amt)
+        Me.flp.Location = New System.Drawing.Point(495, 15)
         Me.flp.Name = "flp"
         Me.flp.Size = New System.Drawing.Size(409, 52)
         Me.flp.TabIndex = 138
@@ -1931,9 +1931,9 @@ Partial Class frmFullPOS
         'rdoMixed
         '
         Me.rdoMixed.AutoSize = True
-        Me.rdoMixed.Location = New System.Drawing.Point(146, FCPer)
+        Me.rdoMixed.Location = New System.Drawing.Point(146, 26)
         Me.rdoMixed.Name = "rdoMixed"
-        Me.rdoMixed.Size = New System.Drawing.Size(53, Ntxbl)
+        Me.rdoMixed.Size = New System.Drawing.Size(53, 17)
         Me.rdoMixed.TabIndex = 2
         Me.rdoMixed.TabStop = True
         Me.rdoMixed.Text = "Mixed"
@@ -1942,9 +1942,9 @@ Partial Class frmFullPOS
         'rdoCredit
         '
         Me.rdoCredit.AutoSize = True
-        Me.rdoCredit.Location = New System.Drawing.Point(82, FCPer)
+        Me.rdoCredit.Location = New System.Drawing.Point(82, 26)
         Me.rdoCredit.Name = "rdoCredit"
-        Me.rdoCredit.Size = New System.Drawing.Size(52, Ntxbl)
+        Me.rdoCredit.Size = New System.Drawing.Size(52, 17)
         Me.rdoCredit.TabIndex = 1
         Me.rdoCredit.TabStop = True
         Me.rdoCredit.Text = "Credit"
@@ -1954,9 +1954,9 @@ Partial Class frmFullPOS
         '
         Me.rdoCash.AutoSize = True
         Me.rdoCash.Checked = True
-        Me.rdoCash.Location = New System.Drawing.Point(SAmt, FCPer)
+        Me.rdoCash.Location = New System.Drawing.Point(21, 26)
         Me.rdoCash.Name = "rdoCash"
-        Me.rdoCash.Size = New System.Drawing.Size(49, Ntxbl)
+        Me.rdoCash.Size = New System.Drawing.Size(49, 17)
         Me.rdoCash.TabIndex = 0
         Me.rdoCash.TabStop = True
         Me.rdoCash.Text = "Cash"
@@ -1964,7 +1964,7 @@ Partial Class frmFullPOS
         '
         'btnHold
         '
-        Me.btnHold.BackColor = System.Drawing.Color.FromArgb(CCPer, 166, 152)
+        Me.btnHold.BackColor = System.Drawing.Color.FromArgb(33, 166, 152)
         Me.btnHold.FlatAppearance.BorderColor = System.Drawing.SystemColors.ActiveCaption
         Me.btnHold.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnHold.Font = New System.Drawing.Font("Helvetica", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -1978,7 +1978,7 @@ Partial Class frmFullPOS
         '
         'btnPrint
         '
-        Me.btnPrint.BackColor = System.Drawing.Color.FromArgb(CCPer, 166, 152)
+        Me.btnPrint.BackColor = System.Drawing.Color.FromArgb(33, 166, 152)
         Me.btnPrint.FlatAppearance.BorderColor = System.Drawing.Color.MediumAquamarine
         Me.btnPrint.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnPrint.Font = New System.Drawing.Font("Helvetica", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -1992,7 +1992,7 @@ Partial Class frmFullPOS
         '
         'btnSave1
         '
-        Me.btnSave1.BackColor = System.Drawing.Color.FromArgb(CCPer, 166, 152)
+        Me.btnSave1.BackColor = System.Drawing.Color.FromArgb(33, 166, 152)
         Me.btnSave1.FlatAppearance.BorderColor = System.Drawing.SystemColors.ActiveCaption
         Me.btnSave1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnSave1.Font = New System.Drawing.Font("Helvetica", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -2006,7 +2006,7 @@ Partial Class frmFullPOS
         '
         'btnNew
         '
-        Me.btnNew.BackColor = System.Drawing.Color.FromArgb(CCPer, 166, 152)
+        Me.btnNew.BackColor = System.Drawing.Color.FromArgb(33, 166, 152)
         Me.btnNew.FlatAppearance.BorderColor = System.Drawing.SystemColors.ActiveCaption
         Me.btnNew.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnNew.Font = New System.Drawing.Font("Helvetica", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -2023,15 +2023,15 @@ Partial Class frmFullPOS
         Me.cboPriceList.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPriceList.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.cboPriceList.FormattingEnabled = True
-        Me.cboPriceList.Location = New System.Drawing.Point(4, CSAmt)
+        Me.cboPriceList.Location = New System.Drawing.Point(4, 25)
         Me.cboPriceList.Name = "cboPriceList"
-        Me.cboPriceList.Size = New System.Drawing.Size(100, SAmt)
+        Me.cboPriceList.Size = New System.Drawing.Size(100, 21)
         Me.cboPriceList.TabIndex = 126
         '
         'gbPL
         '
         Me.gbPL.Controls.Add(Me.cboPriceList)
-        Me.gbPL.Location = New System.Drawing.Point(214, Amt)
+        Me.gbPL.Location = New System.Drawing.Point(214, 15)
         Me.gbPL.Name = "gbPL"
         Me.gbPL.Size = New System.Drawing.Size(107, 56)
         Me.gbPL.TabIndex = 137
@@ -2041,9 +2041,9 @@ Partial Class frmFullPOS
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(106, NetAmt)
+        Me.Label4.Location = New System.Drawing.Point(106, 29)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(44, DisPer)
+        Me.Label4.Size = New System.Drawing.Size(44, 13)
         Me.Label4.TabIndex = 140
         Me.Label4.Text = "Waiter :"
         '
@@ -2054,7 +2054,7 @@ Partial Class frmFullPOS
         Me.txtNOP.Location = New System.Drawing.Point(5, 734)
         Me.txtNOP.MaxLength = 9
         Me.txtNOP.Name = "txtNOP"
-        Me.txtNOP.Size = New System.Drawing.Size(99, SPer)
+        Me.txtNOP.Size = New System.Drawing.Size(99, 20)
         Me.txtNOP.TabIndex = 110
         Me.txtNOP.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -2063,15 +2063,15 @@ Partial Class frmFullPOS
         Me.lblNOP.AutoSize = True
         Me.lblNOP.Location = New System.Drawing.Point(4, 718)
         Me.lblNOP.Name = "lblNOP"
-        Me.lblNOP.Size = New System.Drawing.Size(TPer, DisPer)
+        Me.lblNOP.Size = New System.Drawing.Size(36, 13)
         Me.lblNOP.TabIndex = 111
         Me.lblNOP.Text = "NOP :"
         '
         'btnBillList
         '
-        Me.btnBillList.Location = New System.Drawing.Point(4, Amt)
+        Me.btnBillList.Location = New System.Drawing.Point(4, 15)
         Me.btnBillList.Name = "btnBillList"
-        Me.btnBillList.Size = New System.Drawing.Size(100, TaxAmt)
+        Me.btnBillList.Size = New System.Drawing.Size(100, 28)
         Me.btnBillList.TabIndex = 141
         Me.btnBillList.Text = "BILL LIST ->>"
         Me.btnBillList.UseVisualStyleBackColor = True
@@ -2079,9 +2079,9 @@ Partial Class frmFullPOS
         'lblTokenNo
         '
         Me.lblTokenNo.AutoSize = True
-        Me.lblTokenNo.Location = New System.Drawing.Point(157, Amt)
+        Me.lblTokenNo.Location = New System.Drawing.Point(157, 15)
         Me.lblTokenNo.Name = "lblTokenNo"
-        Me.lblTokenNo.Size = New System.Drawing.Size(DisPer, DisPer)
+        Me.lblTokenNo.Size = New System.Drawing.Size(13, 13)
         Me.lblTokenNo.TabIndex = 142
         Me.lblTokenNo.Text = "0"
         Me.lblTokenNo.Visible = False
@@ -2089,9 +2089,9 @@ Partial Class frmFullPOS
         'lblMobleNo
         '
         Me.lblMobleNo.AutoSize = True
-        Me.lblMobleNo.Location = New System.Drawing.Point(802, taxInc)
+        Me.lblMobleNo.Location = New System.Drawing.Point(802, 30)
         Me.lblMobleNo.Name = "lblMobleNo"
-        Me.lblMobleNo.Size = New System.Drawing.Size(61, DisPer)
+        Me.lblMobleNo.Size = New System.Drawing.Size(61, 13)
         Me.lblMobleNo.TabIndex = 145
         Me.lblMobleNo.Text = "Mobile No :"
         '
@@ -2106,9 +2106,9 @@ Partial Class frmFullPOS
         Me.btnCustAdd.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnCustAdd.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnCustAdd.ForeColor = System.Drawing.Color.White
-        Me.btnCustAdd.Location = New System.Drawing.Point(891, Ntxbl)
+        Me.btnCustAdd.Location = New System.Drawing.Point(891, 17)
         Me.btnCustAdd.Name = "btnCustAdd"
-        Me.btnCustAdd.Size = New System.Drawing.Size(CSAmt, 50)
+        Me.btnCustAdd.Size = New System.Drawing.Size(25, 50)
         Me.btnCustAdd.TabIndex = 146
         Me.btnCustAdd.Text = "+"
         Me.btnCustAdd.UseVisualStyleBackColor = False
@@ -2127,7 +2127,7 @@ Partial Class frmFullPOS
         '
         'btnDrawer
         '
-        Me.btnDrawer.BackColor = System.Drawing.Color.FromArgb(CCPer, 166, 152)
+        Me.btnDrawer.BackColor = System.Drawing.Color.FromArgb(33, 166, 152)
         Me.btnDrawer.FlatAppearance.BorderColor = System.Drawing.Color.MediumAquamarine
         Me.btnDrawer.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnDrawer.Font = New System.Drawing.Font("Helvetica", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))

@@ -170,7 +170,7 @@ Partial Class frmPOS
         Me.grd.Cols = 37
         Me.grd.ContextMenuStrip = Me.grdMenu
         Me.grd.DefaultFont = New System.Drawing.Font("Tahoma", 9.0!)
-        Me.grd.DefaultRowHeight = CShort(SAmt)
+        Me.grd.DefaultRowHeight = CShort(21)
         Me.grd.DisplayRowArrow = True
         Me.grd.DisplayRowNumber = True
         Me.grd.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -181,7 +181,7 @@ Partial Class frmPOS
         Me.grd.NullText = ""
         Me.grd.Rows = 2
         Me.grd.Size = New System.Drawing.Size(485, 200)
-        Me.grd.TabIndex = groAmt
+        Me.grd.TabIndex = 12
         Me.ToolTip.SetToolTip(Me.grd, "NEW ITEM [F3],ROW DELETE [F8]")
         Me.grd.UncheckedImage = CType(resources.GetObject("grd.UncheckedImage"), System.Drawing.Bitmap)
         '
@@ -189,12 +189,12 @@ Partial Class frmPOS
         '
         Me.grdMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ResetMenuItem})
         Me.grdMenu.Name = "grdMenu"
-        Me.grdMenu.Size = New System.Drawing.Size(103, FCPer)
+        Me.grdMenu.Size = New System.Drawing.Size(103, 26)
         '
         'ResetMenuItem
         '
         Me.ResetMenuItem.Name = "ResetMenuItem"
-        Me.ResetMenuItem.Size = New System.Drawing.Size(102, IPer)
+        Me.ResetMenuItem.Size = New System.Drawing.Size(102, 22)
         Me.ResetMenuItem.Text = "Reset"
         '
         'dtpDate
@@ -203,17 +203,17 @@ Partial Class frmPOS
         Me.dtpDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpDate.Location = New System.Drawing.Point(110, 46)
         Me.dtpDate.Name = "dtpDate"
-        Me.dtpDate.Size = New System.Drawing.Size(100, SPer)
+        Me.dtpDate.Size = New System.Drawing.Size(100, 20)
         Me.dtpDate.TabIndex = 3
         Me.ToolTip.SetToolTip(Me.dtpDate, "Invoice Date [Bill Date]")
-        Me.dtpDate.Value = New Date(2009, groAmt, IPer, 0, 0, 0, 0)
+        Me.dtpDate.Value = New Date(2009, 12, 22, 0, 0, 0, 0)
         '
         'txtInvNo
         '
         Me.txtInvNo.Location = New System.Drawing.Point(4, 46)
         Me.txtInvNo.Name = "txtInvNo"
         Me.txtInvNo.ReadOnly = True
-        Me.txtInvNo.Size = New System.Drawing.Size(100, SPer)
+        Me.txtInvNo.Size = New System.Drawing.Size(100, 20)
         Me.txtInvNo.TabIndex = 1
         '
         'cboMOP
@@ -224,44 +224,44 @@ Partial Class frmPOS
         Me.cboMOP.Items.AddRange(New Object() {"Cash", "Credit", "Mixed"})
         Me.cboMOP.Location = New System.Drawing.Point(214, 45)
         Me.cboMOP.Name = "cboMOP"
-        Me.cboMOP.Size = New System.Drawing.Size(80, SAmt)
+        Me.cboMOP.Size = New System.Drawing.Size(80, 21)
         Me.cboMOP.TabIndex = 5
         Me.ToolTip.SetToolTip(Me.cboMOP, "Mode of Payment [Cash/Credit]")
         '
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(4, BCT)
+        Me.Label1.Location = New System.Drawing.Point(4, 31)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(42, DisPer)
+        Me.Label1.Size = New System.Drawing.Size(42, 13)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "InvNo :"
         '
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(109, BCT)
+        Me.Label2.Location = New System.Drawing.Point(109, 31)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(TPer, DisPer)
+        Me.Label2.Size = New System.Drawing.Size(36, 13)
         Me.Label2.TabIndex = 2
         Me.Label2.Text = "Date :"
         '
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(216, taxInc)
+        Me.Label4.Location = New System.Drawing.Point(216, 30)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(37, DisPer)
+        Me.Label4.Size = New System.Drawing.Size(37, 13)
         Me.Label4.TabIndex = 4
         Me.Label4.Text = "MOP :"
         '
         'lblCustomer
         '
         Me.lblCustomer.AutoSize = True
-        Me.lblCustomer.Location = New System.Drawing.Point(495, taxInc)
+        Me.lblCustomer.Location = New System.Drawing.Point(495, 30)
         Me.lblCustomer.Name = "lblCustomer"
-        Me.lblCustomer.Size = New System.Drawing.Size(57, DisPer)
-        Me.lblCustomer.TabIndex = CRat
+        Me.lblCustomer.Size = New System.Drawing.Size(57, 13)
+        Me.lblCustomer.TabIndex = 10
         Me.lblCustomer.Text = "Customer :"
         '
         'lblTaxAmt
@@ -269,18 +269,18 @@ Partial Class frmPOS
         Me.lblTaxAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblTaxAmt.Location = New System.Drawing.Point(9, 168)
         Me.lblTaxAmt.Name = "lblTaxAmt"
-        Me.lblTaxAmt.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblTaxAmt.TabIndex = DisAmt
+        Me.lblTaxAmt.Size = New System.Drawing.Size(150, 25)
+        Me.lblTaxAmt.TabIndex = 14
         Me.lblTaxAmt.Text = "0.00"
         Me.lblTaxAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'lblQty
         '
         Me.lblQty.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblQty.Location = New System.Drawing.Point(9, IAmt)
+        Me.lblQty.Location = New System.Drawing.Point(9, 23)
         Me.lblQty.Name = "lblQty"
-        Me.lblQty.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblQty.TabIndex = FCPer
+        Me.lblQty.Size = New System.Drawing.Size(150, 25)
+        Me.lblQty.TabIndex = 26
         Me.lblQty.Text = "0.00"
         Me.lblQty.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -289,8 +289,8 @@ Partial Class frmPOS
         Me.lblTaxableAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblTaxableAmt.Location = New System.Drawing.Point(9, 139)
         Me.lblTaxableAmt.Name = "lblTaxableAmt"
-        Me.lblTaxableAmt.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblTaxableAmt.TabIndex = CPer
+        Me.lblTaxableAmt.Size = New System.Drawing.Size(150, 25)
+        Me.lblTaxableAmt.TabIndex = 18
         Me.lblTaxableAmt.Text = "0.00"
         Me.lblTaxableAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -299,8 +299,8 @@ Partial Class frmPOS
         Me.lblNonTaxAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblNonTaxAmt.Location = New System.Drawing.Point(9, 110)
         Me.lblNonTaxAmt.Name = "lblNonTaxAmt"
-        Me.lblNonTaxAmt.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblNonTaxAmt.TabIndex = SPer
+        Me.lblNonTaxAmt.Size = New System.Drawing.Size(150, 25)
+        Me.lblNonTaxAmt.TabIndex = 20
         Me.lblNonTaxAmt.Text = "0.00"
         Me.lblNonTaxAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -309,8 +309,8 @@ Partial Class frmPOS
         Me.lblItemDiscount.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblItemDiscount.Location = New System.Drawing.Point(9, 81)
         Me.lblItemDiscount.Name = "lblItemDiscount"
-        Me.lblItemDiscount.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblItemDiscount.TabIndex = IPer
+        Me.lblItemDiscount.Size = New System.Drawing.Size(150, 25)
+        Me.lblItemDiscount.TabIndex = 22
         Me.lblItemDiscount.Text = "0.00"
         Me.lblItemDiscount.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -319,8 +319,8 @@ Partial Class frmPOS
         Me.lblGrossAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblGrossAmt.Location = New System.Drawing.Point(9, 81)
         Me.lblGrossAmt.Name = "lblGrossAmt"
-        Me.lblGrossAmt.Size = New System.Drawing.Size(120, CSAmt)
-        Me.lblGrossAmt.TabIndex = CSPer
+        Me.lblGrossAmt.Size = New System.Drawing.Size(120, 25)
+        Me.lblGrossAmt.TabIndex = 24
         Me.lblGrossAmt.Text = "0.00"
         Me.lblGrossAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
@@ -330,15 +330,15 @@ Partial Class frmPOS
         Me.cboSalesMan.FormattingEnabled = True
         Me.cboSalesMan.Location = New System.Drawing.Point(2, 560)
         Me.cboSalesMan.Name = "cboSalesMan"
-        Me.cboSalesMan.Size = New System.Drawing.Size(130, SAmt)
-        Me.cboSalesMan.TabIndex = taxInc
+        Me.cboSalesMan.Size = New System.Drawing.Size(130, 21)
+        Me.cboSalesMan.TabIndex = 30
         '
         'txtNarration
         '
         Me.txtNarration.Location = New System.Drawing.Point(4, 593)
         Me.txtNarration.MaxLength = 150
         Me.txtNarration.Name = "txtNarration"
-        Me.txtNarration.Size = New System.Drawing.Size(485, SPer)
+        Me.txtNarration.Size = New System.Drawing.Size(485, 20)
         Me.txtNarration.TabIndex = 38
         '
         'lblSalesMan
@@ -346,8 +346,8 @@ Partial Class frmPOS
         Me.lblSalesMan.AutoSize = True
         Me.lblSalesMan.Location = New System.Drawing.Point(0, 543)
         Me.lblSalesMan.Name = "lblSalesMan"
-        Me.lblSalesMan.Size = New System.Drawing.Size(60, DisPer)
-        Me.lblSalesMan.TabIndex = NetAmt
+        Me.lblSalesMan.Size = New System.Drawing.Size(60, 13)
+        Me.lblSalesMan.TabIndex = 29
         Me.lblSalesMan.Text = "SalesMan :"
         '
         'txtDiscount
@@ -357,8 +357,8 @@ Partial Class frmPOS
         Me.txtDiscount.Location = New System.Drawing.Point(300, 359)
         Me.txtDiscount.MaxLength = 9
         Me.txtDiscount.Name = "txtDiscount"
-        Me.txtDiscount.Size = New System.Drawing.Size(96, IPer)
-        Me.txtDiscount.TabIndex = KOT
+        Me.txtDiscount.Size = New System.Drawing.Size(96, 22)
+        Me.txtDiscount.TabIndex = 35
         Me.txtDiscount.Text = "0.00"
         Me.txtDiscount.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -367,8 +367,8 @@ Partial Class frmPOS
         Me.lblDiscount.AutoSize = True
         Me.lblDiscount.Location = New System.Drawing.Point(193, 363)
         Me.lblDiscount.Name = "lblDiscount"
-        Me.lblDiscount.Size = New System.Drawing.Size(55, DisPer)
-        Me.lblDiscount.TabIndex = CCPer
+        Me.lblDiscount.Size = New System.Drawing.Size(55, 13)
+        Me.lblDiscount.TabIndex = 33
         Me.lblDiscount.Text = "Discount :"
         '
         'txtOtherExpense
@@ -378,8 +378,8 @@ Partial Class frmPOS
         Me.txtOtherExpense.Location = New System.Drawing.Point(252, 335)
         Me.txtOtherExpense.MaxLength = 9
         Me.txtOtherExpense.Name = "txtOtherExpense"
-        Me.txtOtherExpense.Size = New System.Drawing.Size(144, IPer)
-        Me.txtOtherExpense.TabIndex = HSN
+        Me.txtOtherExpense.Size = New System.Drawing.Size(144, 22)
+        Me.txtOtherExpense.TabIndex = 32
         Me.txtOtherExpense.Text = "0.00"
         Me.txtOtherExpense.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.txtOtherExpense.Visible = False
@@ -389,72 +389,72 @@ Partial Class frmPOS
         Me.lblOtherExpense.AutoSize = True
         Me.lblOtherExpense.Location = New System.Drawing.Point(165, 339)
         Me.lblOtherExpense.Name = "lblOtherExpense"
-        Me.lblOtherExpense.Size = New System.Drawing.Size(83, DisPer)
-        Me.lblOtherExpense.TabIndex = BCT
+        Me.lblOtherExpense.Size = New System.Drawing.Size(83, 13)
+        Me.lblOtherExpense.TabIndex = 31
         Me.lblOtherExpense.Text = "Other Expense :"
         Me.lblOtherExpense.Visible = False
         '
         'lblFree1
         '
         Me.lblFree1.AutoSize = True
-        Me.lblFree1.Location = New System.Drawing.Point(DisPer, 58)
+        Me.lblFree1.Location = New System.Drawing.Point(13, 58)
         Me.lblFree1.Name = "lblFree1"
-        Me.lblFree1.Size = New System.Drawing.Size(CCAmt, DisPer)
-        Me.lblFree1.TabIndex = Amt
+        Me.lblFree1.Size = New System.Drawing.Size(34, 13)
+        Me.lblFree1.TabIndex = 15
         Me.lblFree1.Text = "Free :"
         '
         'lblNonTaxAmt1
         '
         Me.lblNonTaxAmt1.AutoSize = True
-        Me.lblNonTaxAmt1.Location = New System.Drawing.Point(DisPer, 116)
+        Me.lblNonTaxAmt1.Location = New System.Drawing.Point(13, 116)
         Me.lblNonTaxAmt1.Name = "lblNonTaxAmt1"
-        Me.lblNonTaxAmt1.Size = New System.Drawing.Size(74, DisPer)
-        Me.lblNonTaxAmt1.TabIndex = CAmt
+        Me.lblNonTaxAmt1.Size = New System.Drawing.Size(74, 13)
+        Me.lblNonTaxAmt1.TabIndex = 19
         Me.lblNonTaxAmt1.Text = "Non Taxable :"
         '
         'lblTaxableAmt1
         '
         Me.lblTaxableAmt1.AutoSize = True
-        Me.lblTaxableAmt1.Location = New System.Drawing.Point(DisPer, 145)
+        Me.lblTaxableAmt1.Location = New System.Drawing.Point(13, 145)
         Me.lblTaxableAmt1.Name = "lblTaxableAmt1"
-        Me.lblTaxableAmt1.Size = New System.Drawing.Size(51, DisPer)
-        Me.lblTaxableAmt1.TabIndex = Ntxbl
+        Me.lblTaxableAmt1.Size = New System.Drawing.Size(51, 13)
+        Me.lblTaxableAmt1.TabIndex = 17
         Me.lblTaxableAmt1.Text = "Taxable :"
         '
         'lblItemDiscount1
         '
         Me.lblItemDiscount1.AutoSize = True
-        Me.lblItemDiscount1.Location = New System.Drawing.Point(DisPer, 87)
+        Me.lblItemDiscount1.Location = New System.Drawing.Point(13, 87)
         Me.lblItemDiscount1.Name = "lblItemDiscount1"
-        Me.lblItemDiscount1.Size = New System.Drawing.Size(78, DisPer)
-        Me.lblItemDiscount1.TabIndex = SAmt
+        Me.lblItemDiscount1.Size = New System.Drawing.Size(78, 13)
+        Me.lblItemDiscount1.TabIndex = 21
         Me.lblItemDiscount1.Text = "Item Discount :"
         '
         'lblGrossAmt1
         '
         Me.lblGrossAmt1.AutoSize = True
-        Me.lblGrossAmt1.Location = New System.Drawing.Point(HSN, 87)
+        Me.lblGrossAmt1.Location = New System.Drawing.Point(32, 87)
         Me.lblGrossAmt1.Name = "lblGrossAmt1"
-        Me.lblGrossAmt1.Size = New System.Drawing.Size(73, DisPer)
-        Me.lblGrossAmt1.TabIndex = IAmt
+        Me.lblGrossAmt1.Size = New System.Drawing.Size(73, 13)
+        Me.lblGrossAmt1.TabIndex = 23
         Me.lblGrossAmt1.Text = "Gross Amount"
         '
         'lblTaxAmt1
         '
         Me.lblTaxAmt1.AutoSize = True
-        Me.lblTaxAmt1.Location = New System.Drawing.Point(DisPer, 174)
+        Me.lblTaxAmt1.Location = New System.Drawing.Point(13, 174)
         Me.lblTaxAmt1.Name = "lblTaxAmt1"
-        Me.lblTaxAmt1.Size = New System.Drawing.Size(70, DisPer)
-        Me.lblTaxAmt1.TabIndex = DisPer
+        Me.lblTaxAmt1.Size = New System.Drawing.Size(70, 13)
+        Me.lblTaxAmt1.TabIndex = 13
         Me.lblTaxAmt1.Text = "Tax Amount :"
         '
         'lblQty1
         '
         Me.lblQty1.AutoSize = True
-        Me.lblQty1.Location = New System.Drawing.Point(DisPer, NetAmt)
+        Me.lblQty1.Location = New System.Drawing.Point(13, 29)
         Me.lblQty1.Name = "lblQty1"
-        Me.lblQty1.Size = New System.Drawing.Size(52, DisPer)
-        Me.lblQty1.TabIndex = CSAmt
+        Me.lblQty1.Size = New System.Drawing.Size(52, 13)
+        Me.lblQty1.TabIndex = 25
         Me.lblQty1.Text = "Quantity :"
         '
         'lblNetAmt
@@ -462,18 +462,18 @@ Partial Class frmPOS
         Me.lblNetAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblNetAmt.Location = New System.Drawing.Point(9, 197)
         Me.lblNetAmt.Name = "lblNetAmt"
-        Me.lblNetAmt.Size = New System.Drawing.Size(150, CSAmt)
-        Me.lblNetAmt.TabIndex = TaxAmt
+        Me.lblNetAmt.Size = New System.Drawing.Size(150, 25)
+        Me.lblNetAmt.TabIndex = 28
         Me.lblNetAmt.Text = "0.00"
         Me.lblNetAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'lblNetAmt1
         '
         Me.lblNetAmt1.AutoSize = True
-        Me.lblNetAmt1.Location = New System.Drawing.Point(DisPer, 203)
+        Me.lblNetAmt1.Location = New System.Drawing.Point(13, 203)
         Me.lblNetAmt1.Name = "lblNetAmt1"
-        Me.lblNetAmt1.Size = New System.Drawing.Size(69, DisPer)
-        Me.lblNetAmt1.TabIndex = FCAmt
+        Me.lblNetAmt1.Size = New System.Drawing.Size(69, 13)
+        Me.lblNetAmt1.TabIndex = 27
         Me.lblNetAmt1.Text = "Net Amount :"
         '
         'cboParty
@@ -483,8 +483,8 @@ Partial Class frmPOS
         Me.cboParty.FormattingEnabled = True
         Me.cboParty.Location = New System.Drawing.Point(495, 46)
         Me.cboParty.Name = "cboParty"
-        Me.cboParty.Size = New System.Drawing.Size(498, SAmt)
-        Me.cboParty.TabIndex = Rat
+        Me.cboParty.Size = New System.Drawing.Size(498, 21)
+        Me.cboParty.TabIndex = 11
         Me.ToolTip.SetToolTip(Me.cboParty, "NEW PARTY [F3]")
         '
         'txtRoundOff
@@ -494,7 +494,7 @@ Partial Class frmPOS
         Me.txtRoundOff.Location = New System.Drawing.Point(252, 383)
         Me.txtRoundOff.MaxLength = 9
         Me.txtRoundOff.Name = "txtRoundOff"
-        Me.txtRoundOff.Size = New System.Drawing.Size(144, IPer)
+        Me.txtRoundOff.Size = New System.Drawing.Size(144, 22)
         Me.txtRoundOff.TabIndex = 37
         Me.txtRoundOff.Text = "0.00"
         Me.txtRoundOff.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -504,8 +504,8 @@ Partial Class frmPOS
         Me.lblRoundOff.AutoSize = True
         Me.lblRoundOff.Location = New System.Drawing.Point(186, 388)
         Me.lblRoundOff.Name = "lblRoundOff"
-        Me.lblRoundOff.Size = New System.Drawing.Size(62, DisPer)
-        Me.lblRoundOff.TabIndex = TPer
+        Me.lblRoundOff.Size = New System.Drawing.Size(62, 13)
+        Me.lblRoundOff.TabIndex = 36
         Me.lblRoundOff.Text = "Round Off :"
         '
         'txtDisPer
@@ -515,8 +515,8 @@ Partial Class frmPOS
         Me.txtDisPer.Location = New System.Drawing.Point(252, 359)
         Me.txtDisPer.MaxLength = 5
         Me.txtDisPer.Name = "txtDisPer"
-        Me.txtDisPer.Size = New System.Drawing.Size(47, IPer)
-        Me.txtDisPer.TabIndex = CCAmt
+        Me.txtDisPer.Size = New System.Drawing.Size(47, 22)
+        Me.txtDisPer.TabIndex = 34
         Me.txtDisPer.Text = "0.00"
         Me.txtDisPer.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -536,7 +536,7 @@ Partial Class frmPOS
         Me.lblTotal.ForeColor = System.Drawing.Color.White
         Me.lblTotal.Location = New System.Drawing.Point(122, 488)
         Me.lblTotal.Name = "lblTotal"
-        Me.lblTotal.Size = New System.Drawing.Size(260, BCT)
+        Me.lblTotal.Size = New System.Drawing.Size(260, 31)
         Me.lblTotal.TabIndex = 96
         Me.lblTotal.Text = "0.00"
         Me.lblTotal.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -547,7 +547,7 @@ Partial Class frmPOS
         Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.SaveToolStripButton, Me.ToolStripSeparator1, Me.PrintToolStripButton, Me.PrintPreviewToolStripButton, Me.ToolStripSeparator2, Me.HelpToolStripButton})
         Me.ToolStrip.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip.Name = "ToolStrip"
-        Me.ToolStrip.Size = New System.Drawing.Size(1002, CSAmt)
+        Me.ToolStrip.Size = New System.Drawing.Size(1002, 25)
         Me.ToolStrip.TabIndex = 40
         Me.ToolStrip.Text = "ToolStrip"
         '
@@ -557,7 +557,7 @@ Partial Class frmPOS
         Me.NewToolStripButton.Image = CType(resources.GetObject("NewToolStripButton.Image"), System.Drawing.Image)
         Me.NewToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.NewToolStripButton.Name = "NewToolStripButton"
-        Me.NewToolStripButton.Size = New System.Drawing.Size(IAmt, IPer)
+        Me.NewToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.NewToolStripButton.Text = "New"
         '
         'SaveToolStripButton
@@ -566,14 +566,14 @@ Partial Class frmPOS
         Me.SaveToolStripButton.Image = CType(resources.GetObject("SaveToolStripButton.Image"), System.Drawing.Image)
         Me.SaveToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.SaveToolStripButton.Name = "SaveToolStripButton"
-        Me.SaveToolStripButton.Size = New System.Drawing.Size(IAmt, IPer)
+        Me.SaveToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.SaveToolStripButton.Text = "Save"
         Me.SaveToolStripButton.ToolTipText = "Save [F2]"
         '
         'ToolStripSeparator1
         '
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
-        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, CSAmt)
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 25)
         '
         'PrintToolStripButton
         '
@@ -581,7 +581,7 @@ Partial Class frmPOS
         Me.PrintToolStripButton.Image = CType(resources.GetObject("PrintToolStripButton.Image"), System.Drawing.Image)
         Me.PrintToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.PrintToolStripButton.Name = "PrintToolStripButton"
-        Me.PrintToolStripButton.Size = New System.Drawing.Size(IAmt, IPer)
+        Me.PrintToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.PrintToolStripButton.Text = "Print"
         '
         'PrintPreviewToolStripButton
@@ -590,13 +590,13 @@ Partial Class frmPOS
         Me.PrintPreviewToolStripButton.Image = CType(resources.GetObject("PrintPreviewToolStripButton.Image"), System.Drawing.Image)
         Me.PrintPreviewToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.PrintPreviewToolStripButton.Name = "PrintPreviewToolStripButton"
-        Me.PrintPreviewToolStripButton.Size = New System.Drawing.Size(IAmt, IPer)
+        Me.PrintPreviewToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.PrintPreviewToolStripButton.Text = "Print Preview"
         '
         'ToolStripSeparator2
         '
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
-        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, CSAmt)
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 25)
         '
         'HelpToolStripButton
         '
@@ -604,7 +604,7 @@ Partial Class frmPOS
         Me.HelpToolStripButton.Image = CType(resources.GetObject("HelpToolStripButton.Image"), System.Drawing.Image)
         Me.HelpToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.HelpToolStripButton.Name = "HelpToolStripButton"
-        Me.HelpToolStripButton.Size = New System.Drawing.Size(IAmt, IPer)
+        Me.HelpToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.HelpToolStripButton.Text = "Help"
         '
         'chkAutoPrint
@@ -614,7 +614,7 @@ Partial Class frmPOS
         Me.chkAutoPrint.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chkAutoPrint.Location = New System.Drawing.Point(100, 39)
         Me.chkAutoPrint.Name = "chkAutoPrint"
-        Me.chkAutoPrint.Size = New System.Drawing.Size(72, Ntxbl)
+        Me.chkAutoPrint.Size = New System.Drawing.Size(72, 17)
         Me.chkAutoPrint.TabIndex = 2
         Me.chkAutoPrint.Text = "Auto Print"
         Me.chkAutoPrint.UseVisualStyleBackColor = True
@@ -624,7 +624,7 @@ Partial Class frmPOS
         Me.chkPrintPreview.AutoSize = True
         Me.chkPrintPreview.Location = New System.Drawing.Point(100, 16)
         Me.chkPrintPreview.Name = "chkPrintPreview"
-        Me.chkPrintPreview.Size = New System.Drawing.Size(88, Ntxbl)
+        Me.chkPrintPreview.Size = New System.Drawing.Size(88, 17)
         Me.chkPrintPreview.TabIndex = 1
         Me.chkPrintPreview.Text = "Print Preview"
         Me.chkPrintPreview.UseVisualStyleBackColor = True
@@ -637,7 +637,7 @@ Partial Class frmPOS
         Me.GroupBox1.Controls.Add(Me.cboPrintScheme)
         Me.GroupBox1.Controls.Add(Me.chkPrintPreview)
         Me.GroupBox1.Controls.Add(Me.btnPrintDesign)
-        Me.GroupBox1.Location = New System.Drawing.Point(Ntxbl, TaxAmt)
+        Me.GroupBox1.Location = New System.Drawing.Point(17, 28)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(278, 141)
         Me.GroupBox1.TabIndex = 41
@@ -649,8 +649,8 @@ Partial Class frmPOS
         Me.lblPrinter.AutoSize = True
         Me.lblPrinter.Location = New System.Drawing.Point(49, 104)
         Me.lblPrinter.Name = "lblPrinter"
-        Me.lblPrinter.Size = New System.Drawing.Size(43, DisPer)
-        Me.lblPrinter.TabIndex = taxInc
+        Me.lblPrinter.Size = New System.Drawing.Size(43, 13)
+        Me.lblPrinter.TabIndex = 30
         Me.lblPrinter.Text = "Printer :"
         '
         'cboPrinter
@@ -659,7 +659,7 @@ Partial Class frmPOS
         Me.cboPrinter.FormattingEnabled = True
         Me.cboPrinter.Location = New System.Drawing.Point(100, 100)
         Me.cboPrinter.Name = "cboPrinter"
-        Me.cboPrinter.Size = New System.Drawing.Size(146, SAmt)
+        Me.cboPrinter.Size = New System.Drawing.Size(146, 21)
         Me.cboPrinter.TabIndex = 2
         '
         'cboPrintScheme
@@ -669,14 +669,14 @@ Partial Class frmPOS
         Me.cboPrintScheme.Items.AddRange(New Object() {"Line Print", "Thermal Print"})
         Me.cboPrintScheme.Location = New System.Drawing.Point(100, 67)
         Me.cboPrintScheme.Name = "cboPrintScheme"
-        Me.cboPrintScheme.Size = New System.Drawing.Size(146, SAmt)
+        Me.cboPrintScheme.Size = New System.Drawing.Size(146, 21)
         Me.cboPrintScheme.TabIndex = 1
         '
         'btnPrintDesign
         '
-        Me.btnPrintDesign.Location = New System.Drawing.Point(DisPer, 67)
+        Me.btnPrintDesign.Location = New System.Drawing.Point(13, 67)
         Me.btnPrintDesign.Name = "btnPrintDesign"
-        Me.btnPrintDesign.Size = New System.Drawing.Size(81, IAmt)
+        Me.btnPrintDesign.Size = New System.Drawing.Size(81, 23)
         Me.btnPrintDesign.TabIndex = 0
         Me.btnPrintDesign.Text = "Print Design"
         Me.btnPrintDesign.UseVisualStyleBackColor = True
@@ -686,7 +686,7 @@ Partial Class frmPOS
         Me.lblFree.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblFree.Location = New System.Drawing.Point(9, 52)
         Me.lblFree.Name = "lblFree"
-        Me.lblFree.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblFree.Size = New System.Drawing.Size(150, 25)
         Me.lblFree.TabIndex = 16
         Me.lblFree.Text = "0.00"
         Me.lblFree.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -696,7 +696,7 @@ Partial Class frmPOS
         Me.lblAmount.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblAmount.Location = New System.Drawing.Point(9, 110)
         Me.lblAmount.Name = "lblAmount"
-        Me.lblAmount.Size = New System.Drawing.Size(120, CSAmt)
+        Me.lblAmount.Size = New System.Drawing.Size(120, 25)
         Me.lblAmount.TabIndex = 43
         Me.lblAmount.Text = "0.00"
         Me.lblAmount.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -706,7 +706,7 @@ Partial Class frmPOS
         Me.lblAmount1.AutoSize = True
         Me.lblAmount1.Location = New System.Drawing.Point(47, 115)
         Me.lblAmount1.Name = "lblAmount1"
-        Me.lblAmount1.Size = New System.Drawing.Size(43, DisPer)
+        Me.lblAmount1.Size = New System.Drawing.Size(43, 13)
         Me.lblAmount1.TabIndex = 44
         Me.lblAmount1.Text = "Amount"
         '
@@ -718,7 +718,7 @@ Partial Class frmPOS
         Me.lblSOH.ForeColor = System.Drawing.Color.White
         Me.lblSOH.Location = New System.Drawing.Point(9, 226)
         Me.lblSOH.Name = "lblSOH"
-        Me.lblSOH.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblSOH.Size = New System.Drawing.Size(150, 25)
         Me.lblSOH.TabIndex = 83
         Me.lblSOH.Text = "0.00"
         Me.lblSOH.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -729,9 +729,9 @@ Partial Class frmPOS
         Me.lblSOH1.BackColor = System.Drawing.Color.Black
         Me.lblSOH1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSOH1.ForeColor = System.Drawing.Color.White
-        Me.lblSOH1.Location = New System.Drawing.Point(DisPer, 232)
+        Me.lblSOH1.Location = New System.Drawing.Point(13, 232)
         Me.lblSOH1.Name = "lblSOH1"
-        Me.lblSOH1.Size = New System.Drawing.Size(41, DisAmt)
+        Me.lblSOH1.Size = New System.Drawing.Size(41, 14)
         Me.lblSOH1.TabIndex = 84
         Me.lblSOH1.Text = "SOH :"
         '
@@ -740,7 +740,7 @@ Partial Class frmPOS
         Me.txtEVchID.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtEVchID.Location = New System.Drawing.Point(209, 5)
         Me.txtEVchID.Name = "txtEVchID"
-        Me.txtEVchID.Size = New System.Drawing.Size(50, SPer)
+        Me.txtEVchID.Size = New System.Drawing.Size(50, 20)
         Me.txtEVchID.TabIndex = 86
         '
         'btnNext
@@ -749,7 +749,7 @@ Partial Class frmPOS
         Me.btnNext.ForeColor = System.Drawing.Color.DimGray
         Me.btnNext.Location = New System.Drawing.Point(231, 3)
         Me.btnNext.Name = "btnNext"
-        Me.btnNext.Size = New System.Drawing.Size(taxInc, SPer)
+        Me.btnNext.Size = New System.Drawing.Size(30, 20)
         Me.btnNext.TabIndex = 87
         Me.btnNext.TabStop = False
         Me.btnNext.Text = ">"
@@ -762,7 +762,7 @@ Partial Class frmPOS
         Me.btnPrev.ForeColor = System.Drawing.Color.DimGray
         Me.btnPrev.Location = New System.Drawing.Point(149, 3)
         Me.btnPrev.Name = "btnPrev"
-        Me.btnPrev.Size = New System.Drawing.Size(taxInc, SPer)
+        Me.btnPrev.Size = New System.Drawing.Size(30, 20)
         Me.btnPrev.TabIndex = 88
         Me.btnPrev.TabStop = False
         Me.btnPrev.Text = "<"
@@ -773,7 +773,7 @@ Partial Class frmPOS
         '
         Me.txt.Location = New System.Drawing.Point(180, 3)
         Me.txt.Name = "txt"
-        Me.txt.Size = New System.Drawing.Size(50, SPer)
+        Me.txt.Size = New System.Drawing.Size(50, 20)
         Me.txt.TabIndex = 89
         Me.txt.TabStop = False
         Me.txt.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -793,7 +793,7 @@ Partial Class frmPOS
         '
         Me.tabMenu.Controls.Add(Me.flpItem)
         Me.tabMenu.Controls.Add(Me.flpCategory)
-        Me.tabMenu.Location = New System.Drawing.Point(4, IPer)
+        Me.tabMenu.Location = New System.Drawing.Point(4, 22)
         Me.tabMenu.Name = "tabMenu"
         Me.tabMenu.Padding = New System.Windows.Forms.Padding(3)
         Me.tabMenu.Size = New System.Drawing.Size(490, 425)
@@ -863,7 +863,7 @@ Partial Class frmPOS
         Me.tabGeneral.Controls.Add(Me.lblItemDiscount)
         Me.tabGeneral.Controls.Add(Me.lblGrossAmt)
         Me.tabGeneral.Controls.Add(Me.lblGrossAmt1)
-        Me.tabGeneral.Location = New System.Drawing.Point(4, IPer)
+        Me.tabGeneral.Location = New System.Drawing.Point(4, 22)
         Me.tabGeneral.Name = "tabGeneral"
         Me.tabGeneral.Padding = New System.Windows.Forms.Padding(3)
         Me.tabGeneral.Size = New System.Drawing.Size(490, 425)
@@ -876,7 +876,7 @@ Partial Class frmPOS
         Me.Label12.AutoSize = True
         Me.Label12.Location = New System.Drawing.Point(174, 339)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(74, DisPer)
+        Me.Label12.Size = New System.Drawing.Size(74, 13)
         Me.Label12.TabIndex = 109
         Me.Label12.Text = "Extra Charge :"
         '
@@ -887,7 +887,7 @@ Partial Class frmPOS
         Me.txtExtraCharge.Location = New System.Drawing.Point(252, 335)
         Me.txtExtraCharge.MaxLength = 9
         Me.txtExtraCharge.Name = "txtExtraCharge"
-        Me.txtExtraCharge.Size = New System.Drawing.Size(144, IPer)
+        Me.txtExtraCharge.Size = New System.Drawing.Size(144, 22)
         Me.txtExtraCharge.TabIndex = 108
         Me.txtExtraCharge.Text = "0.00"
         Me.txtExtraCharge.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -895,9 +895,9 @@ Partial Class frmPOS
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(DisPer, 386)
+        Me.Label7.Location = New System.Drawing.Point(13, 386)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(65, DisPer)
+        Me.Label7.Size = New System.Drawing.Size(65, 13)
         Me.Label7.TabIndex = 107
         Me.Label7.Text = "Flood Cess :"
         '
@@ -906,7 +906,7 @@ Partial Class frmPOS
         Me.lblFloodCessAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblFloodCessAmt.Location = New System.Drawing.Point(9, 380)
         Me.lblFloodCessAmt.Name = "lblFloodCessAmt"
-        Me.lblFloodCessAmt.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblFloodCessAmt.Size = New System.Drawing.Size(150, 25)
         Me.lblFloodCessAmt.TabIndex = 106
         Me.lblFloodCessAmt.Text = "0.00"
         Me.lblFloodCessAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -914,36 +914,36 @@ Partial Class frmPOS
         'Label11
         '
         Me.Label11.AutoSize = True
-        Me.Label11.Location = New System.Drawing.Point(DisPer, 357)
+        Me.Label11.Location = New System.Drawing.Point(13, 357)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(75, DisPer)
+        Me.Label11.Size = New System.Drawing.Size(75, 13)
         Me.Label11.TabIndex = 105
         Me.Label11.Text = "Cess Amount :"
         '
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(DisPer, 327)
+        Me.Label10.Location = New System.Drawing.Point(13, 327)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(77, DisPer)
+        Me.Label10.Size = New System.Drawing.Size(77, 13)
         Me.Label10.TabIndex = 103
         Me.Label10.Text = "IGST Amount :"
         '
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(DisPer, 269)
+        Me.Label8.Location = New System.Drawing.Point(13, 269)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(81, DisPer)
+        Me.Label8.Size = New System.Drawing.Size(81, 13)
         Me.Label8.TabIndex = 100
         Me.Label8.Text = "SGST Amount :"
         '
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(DisPer, 298)
+        Me.Label5.Location = New System.Drawing.Point(13, 298)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(81, DisPer)
+        Me.Label5.Size = New System.Drawing.Size(81, 13)
         Me.Label5.TabIndex = 98
         Me.Label5.Text = "CGST Amount :"
         '
@@ -952,7 +952,7 @@ Partial Class frmPOS
         Me.lblCessAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblCessAmt.Location = New System.Drawing.Point(9, 351)
         Me.lblCessAmt.Name = "lblCessAmt"
-        Me.lblCessAmt.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblCessAmt.Size = New System.Drawing.Size(150, 25)
         Me.lblCessAmt.TabIndex = 104
         Me.lblCessAmt.Text = "0.00"
         Me.lblCessAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -962,7 +962,7 @@ Partial Class frmPOS
         Me.lblCGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblCGSTAmt.Location = New System.Drawing.Point(9, 292)
         Me.lblCGSTAmt.Name = "lblCGSTAmt"
-        Me.lblCGSTAmt.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblCGSTAmt.Size = New System.Drawing.Size(150, 25)
         Me.lblCGSTAmt.TabIndex = 99
         Me.lblCGSTAmt.Text = "0.00"
         Me.lblCGSTAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -972,7 +972,7 @@ Partial Class frmPOS
         Me.lblSGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblSGSTAmt.Location = New System.Drawing.Point(9, 263)
         Me.lblSGSTAmt.Name = "lblSGSTAmt"
-        Me.lblSGSTAmt.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblSGSTAmt.Size = New System.Drawing.Size(150, 25)
         Me.lblSGSTAmt.TabIndex = 101
         Me.lblSGSTAmt.Text = "0.00"
         Me.lblSGSTAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -982,7 +982,7 @@ Partial Class frmPOS
         Me.lblIGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblIGSTAmt.Location = New System.Drawing.Point(9, 321)
         Me.lblIGSTAmt.Name = "lblIGSTAmt"
-        Me.lblIGSTAmt.Size = New System.Drawing.Size(150, CSAmt)
+        Me.lblIGSTAmt.Size = New System.Drawing.Size(150, 25)
         Me.lblIGSTAmt.TabIndex = 102
         Me.lblIGSTAmt.Text = "0.00"
         Me.lblIGSTAmt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1006,7 +1006,7 @@ Partial Class frmPOS
         Me.plCal.Controls.Add(Me.btn2)
         Me.plCal.Controls.Add(Me.btn1)
         Me.plCal.Enabled = False
-        Me.plCal.Location = New System.Drawing.Point(184, IAmt)
+        Me.plCal.Location = New System.Drawing.Point(184, 23)
         Me.plCal.Name = "plCal"
         Me.plCal.Size = New System.Drawing.Size(211, 228)
         Me.plCal.TabIndex = 86
@@ -1016,8 +1016,8 @@ Partial Class frmPOS
         Me.btnCClose.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnCClose.Location = New System.Drawing.Point(139, 187)
         Me.btnCClose.Name = "btnCClose"
-        Me.btnCClose.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btnCClose.TabIndex = NetAmt
+        Me.btnCClose.Size = New System.Drawing.Size(63, 27)
+        Me.btnCClose.TabIndex = 29
         Me.btnCClose.Text = "Close"
         Me.btnCClose.UseVisualStyleBackColor = True
         '
@@ -1026,8 +1026,8 @@ Partial Class frmPOS
         Me.btnClear.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnClear.Location = New System.Drawing.Point(6, 153)
         Me.btnClear.Name = "btnClear"
-        Me.btnClear.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btnClear.TabIndex = TaxAmt
+        Me.btnClear.Size = New System.Drawing.Size(63, 27)
+        Me.btnClear.TabIndex = 28
         Me.btnClear.Text = "Clear"
         Me.btnClear.UseVisualStyleBackColor = True
         '
@@ -1036,8 +1036,8 @@ Partial Class frmPOS
         Me.btnEnter.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnEnter.Location = New System.Drawing.Point(6, 187)
         Me.btnEnter.Name = "btnEnter"
-        Me.btnEnter.Size = New System.Drawing.Size(129, FCAmt)
-        Me.btnEnter.TabIndex = FCAmt
+        Me.btnEnter.Size = New System.Drawing.Size(129, 27)
+        Me.btnEnter.TabIndex = 27
         Me.btnEnter.Text = "Enter"
         Me.btnEnter.UseVisualStyleBackColor = True
         '
@@ -1045,19 +1045,19 @@ Partial Class frmPOS
         '
         Me.txtCal.BackColor = System.Drawing.Color.White
         Me.txtCal.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtCal.Location = New System.Drawing.Point(6, SPer)
+        Me.txtCal.Location = New System.Drawing.Point(6, 20)
         Me.txtCal.Name = "txtCal"
         Me.txtCal.ReadOnly = True
-        Me.txtCal.Size = New System.Drawing.Size(195, SPer)
-        Me.txtCal.TabIndex = FCPer
+        Me.txtCal.Size = New System.Drawing.Size(195, 20)
+        Me.txtCal.TabIndex = 26
         '
         'btndot
         '
         Me.btndot.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btndot.Location = New System.Drawing.Point(139, 153)
         Me.btndot.Name = "btndot"
-        Me.btndot.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btndot.TabIndex = CSAmt
+        Me.btndot.Size = New System.Drawing.Size(63, 27)
+        Me.btndot.TabIndex = 25
         Me.btndot.Text = "."
         Me.btndot.UseVisualStyleBackColor = True
         '
@@ -1066,8 +1066,8 @@ Partial Class frmPOS
         Me.btn0.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn0.Location = New System.Drawing.Point(72, 153)
         Me.btn0.Name = "btn0"
-        Me.btn0.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn0.TabIndex = CSPer
+        Me.btn0.Size = New System.Drawing.Size(63, 27)
+        Me.btn0.TabIndex = 24
         Me.btn0.Text = "0"
         Me.btn0.UseVisualStyleBackColor = True
         '
@@ -1076,8 +1076,8 @@ Partial Class frmPOS
         Me.btn9.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn9.Location = New System.Drawing.Point(139, 120)
         Me.btn9.Name = "btn9"
-        Me.btn9.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn9.TabIndex = IAmt
+        Me.btn9.Size = New System.Drawing.Size(63, 27)
+        Me.btn9.TabIndex = 23
         Me.btn9.Text = "9"
         Me.btn9.UseVisualStyleBackColor = True
         '
@@ -1086,8 +1086,8 @@ Partial Class frmPOS
         Me.btn8.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn8.Location = New System.Drawing.Point(72, 120)
         Me.btn8.Name = "btn8"
-        Me.btn8.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn8.TabIndex = IPer
+        Me.btn8.Size = New System.Drawing.Size(63, 27)
+        Me.btn8.TabIndex = 22
         Me.btn8.Text = "8"
         Me.btn8.UseVisualStyleBackColor = True
         '
@@ -1096,8 +1096,8 @@ Partial Class frmPOS
         Me.btn7.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn7.Location = New System.Drawing.Point(6, 120)
         Me.btn7.Name = "btn7"
-        Me.btn7.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn7.TabIndex = SAmt
+        Me.btn7.Size = New System.Drawing.Size(63, 27)
+        Me.btn7.TabIndex = 21
         Me.btn7.Text = "7"
         Me.btn7.UseVisualStyleBackColor = True
         '
@@ -1106,8 +1106,8 @@ Partial Class frmPOS
         Me.btn6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn6.Location = New System.Drawing.Point(138, 87)
         Me.btn6.Name = "btn6"
-        Me.btn6.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn6.TabIndex = SPer
+        Me.btn6.Size = New System.Drawing.Size(63, 27)
+        Me.btn6.TabIndex = 20
         Me.btn6.Text = "6"
         Me.btn6.UseVisualStyleBackColor = True
         '
@@ -1116,8 +1116,8 @@ Partial Class frmPOS
         Me.btn5.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn5.Location = New System.Drawing.Point(72, 87)
         Me.btn5.Name = "btn5"
-        Me.btn5.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn5.TabIndex = CAmt
+        Me.btn5.Size = New System.Drawing.Size(63, 27)
+        Me.btn5.TabIndex = 19
         Me.btn5.Text = "5"
         Me.btn5.UseVisualStyleBackColor = True
         '
@@ -1126,8 +1126,8 @@ Partial Class frmPOS
         Me.btn4.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn4.Location = New System.Drawing.Point(6, 87)
         Me.btn4.Name = "btn4"
-        Me.btn4.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn4.TabIndex = CPer
+        Me.btn4.Size = New System.Drawing.Size(63, 27)
+        Me.btn4.TabIndex = 18
         Me.btn4.Text = "4"
         Me.btn4.UseVisualStyleBackColor = True
         '
@@ -1136,8 +1136,8 @@ Partial Class frmPOS
         Me.btn3.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn3.Location = New System.Drawing.Point(138, 54)
         Me.btn3.Name = "btn3"
-        Me.btn3.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn3.TabIndex = Ntxbl
+        Me.btn3.Size = New System.Drawing.Size(63, 27)
+        Me.btn3.TabIndex = 17
         Me.btn3.Text = "3"
         Me.btn3.UseVisualStyleBackColor = True
         '
@@ -1146,7 +1146,7 @@ Partial Class frmPOS
         Me.btn2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn2.Location = New System.Drawing.Point(72, 54)
         Me.btn2.Name = "btn2"
-        Me.btn2.Size = New System.Drawing.Size(63, FCAmt)
+        Me.btn2.Size = New System.Drawing.Size(63, 27)
         Me.btn2.TabIndex = 16
         Me.btn2.Text = "2"
         Me.btn2.UseVisualStyleBackColor = True
@@ -1156,8 +1156,8 @@ Partial Class frmPOS
         Me.btn1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn1.Location = New System.Drawing.Point(6, 54)
         Me.btn1.Name = "btn1"
-        Me.btn1.Size = New System.Drawing.Size(63, FCAmt)
-        Me.btn1.TabIndex = Amt
+        Me.btn1.Size = New System.Drawing.Size(63, 27)
+        Me.btn1.TabIndex = 15
         Me.btn1.Text = "1"
         Me.btn1.UseVisualStyleBackColor = True
         '
@@ -1172,7 +1172,7 @@ Partial Class frmPOS
         Me.tabSettings.Controls.Add(Me.lblCardAmount)
         Me.tabSettings.Controls.Add(Me.lblBankLedger)
         Me.tabSettings.Controls.Add(Me.GroupBox1)
-        Me.tabSettings.Location = New System.Drawing.Point(4, IPer)
+        Me.tabSettings.Location = New System.Drawing.Point(4, 22)
         Me.tabSettings.Name = "tabSettings"
         Me.tabSettings.Padding = New System.Windows.Forms.Padding(3)
         Me.tabSettings.Size = New System.Drawing.Size(490, 425)
@@ -1199,16 +1199,16 @@ Partial Class frmPOS
         Me.Label6.AutoSize = True
         Me.Label6.Location = New System.Drawing.Point(49, 74)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(43, DisPer)
-        Me.Label6.TabIndex = taxInc
+        Me.Label6.Size = New System.Drawing.Size(43, 13)
+        Me.Label6.TabIndex = 30
         Me.Label6.Text = "Printer :"
         '
         'chkKOTAutoPrint
         '
         Me.chkKOTAutoPrint.AutoSize = True
-        Me.chkKOTAutoPrint.Location = New System.Drawing.Point(100, Amt)
+        Me.chkKOTAutoPrint.Location = New System.Drawing.Point(100, 15)
         Me.chkKOTAutoPrint.Name = "chkKOTAutoPrint"
-        Me.chkKOTAutoPrint.Size = New System.Drawing.Size(72, Ntxbl)
+        Me.chkKOTAutoPrint.Size = New System.Drawing.Size(72, 17)
         Me.chkKOTAutoPrint.TabIndex = 2
         Me.chkKOTAutoPrint.Text = "Auto Print"
         Me.chkKOTAutoPrint.UseVisualStyleBackColor = True
@@ -1219,7 +1219,7 @@ Partial Class frmPOS
         Me.cboKOTPrinter.FormattingEnabled = True
         Me.cboKOTPrinter.Location = New System.Drawing.Point(100, 70)
         Me.cboKOTPrinter.Name = "cboKOTPrinter"
-        Me.cboKOTPrinter.Size = New System.Drawing.Size(146, SAmt)
+        Me.cboKOTPrinter.Size = New System.Drawing.Size(146, 21)
         Me.cboKOTPrinter.TabIndex = 2
         '
         'cboKOTPrintScheme
@@ -1229,14 +1229,14 @@ Partial Class frmPOS
         Me.cboKOTPrintScheme.Items.AddRange(New Object() {"Order Print"})
         Me.cboKOTPrintScheme.Location = New System.Drawing.Point(100, 37)
         Me.cboKOTPrintScheme.Name = "cboKOTPrintScheme"
-        Me.cboKOTPrintScheme.Size = New System.Drawing.Size(146, SAmt)
+        Me.cboKOTPrintScheme.Size = New System.Drawing.Size(146, 21)
         Me.cboKOTPrintScheme.TabIndex = 1
         '
         'btnKOTPrintDesign
         '
-        Me.btnKOTPrintDesign.Location = New System.Drawing.Point(DisPer, 37)
+        Me.btnKOTPrintDesign.Location = New System.Drawing.Point(13, 37)
         Me.btnKOTPrintDesign.Name = "btnKOTPrintDesign"
-        Me.btnKOTPrintDesign.Size = New System.Drawing.Size(81, IAmt)
+        Me.btnKOTPrintDesign.Size = New System.Drawing.Size(81, 23)
         Me.btnKOTPrintDesign.TabIndex = 0
         Me.btnKOTPrintDesign.Text = "Print Design"
         Me.btnKOTPrintDesign.UseVisualStyleBackColor = True
@@ -1248,7 +1248,7 @@ Partial Class frmPOS
         Me.chkClosedBill.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chkClosedBill.Location = New System.Drawing.Point(117, 236)
         Me.chkClosedBill.Name = "chkClosedBill"
-        Me.chkClosedBill.Size = New System.Drawing.Size(74, Ntxbl)
+        Me.chkClosedBill.Size = New System.Drawing.Size(74, 17)
         Me.chkClosedBill.TabIndex = 124
         Me.chkClosedBill.Text = "Closed Bill"
         Me.chkClosedBill.UseVisualStyleBackColor = True
@@ -1258,7 +1258,7 @@ Partial Class frmPOS
         Me.Label3.AutoSize = True
         Me.Label3.Location = New System.Drawing.Point(52, 200)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(61, DisPer)
+        Me.Label3.Size = New System.Drawing.Size(61, 13)
         Me.Label3.TabIndex = 123
         Me.Label3.Text = "Tax Type : "
         '
@@ -1270,7 +1270,7 @@ Partial Class frmPOS
         Me.cboTaxType.Items.AddRange(New Object() {"<NONE>", "GST"})
         Me.cboTaxType.Location = New System.Drawing.Point(117, 196)
         Me.cboTaxType.Name = "cboTaxType"
-        Me.cboTaxType.Size = New System.Drawing.Size(146, SAmt)
+        Me.cboTaxType.Size = New System.Drawing.Size(146, 21)
         Me.cboTaxType.TabIndex = 122
         '
         'lblBalance
@@ -1278,7 +1278,7 @@ Partial Class frmPOS
         Me.lblBalance.AutoSize = True
         Me.lblBalance.Location = New System.Drawing.Point(186, 283)
         Me.lblBalance.Name = "lblBalance"
-        Me.lblBalance.Size = New System.Drawing.Size(TaxAmt, DisPer)
+        Me.lblBalance.Size = New System.Drawing.Size(28, 13)
         Me.lblBalance.TabIndex = 114
         Me.lblBalance.Text = "0.00"
         Me.lblBalance.Visible = False
@@ -1288,7 +1288,7 @@ Partial Class frmPOS
         Me.lblCash.AutoSize = True
         Me.lblCash.Location = New System.Drawing.Point(93, 283)
         Me.lblCash.Name = "lblCash"
-        Me.lblCash.Size = New System.Drawing.Size(TaxAmt, DisPer)
+        Me.lblCash.Size = New System.Drawing.Size(28, 13)
         Me.lblCash.TabIndex = 113
         Me.lblCash.Text = "0.00"
         Me.lblCash.Visible = False
@@ -1298,7 +1298,7 @@ Partial Class frmPOS
         Me.lblCardAmount.AutoSize = True
         Me.lblCardAmount.Location = New System.Drawing.Point(142, 283)
         Me.lblCardAmount.Name = "lblCardAmount"
-        Me.lblCardAmount.Size = New System.Drawing.Size(TaxAmt, DisPer)
+        Me.lblCardAmount.Size = New System.Drawing.Size(28, 13)
         Me.lblCardAmount.TabIndex = 112
         Me.lblCardAmount.Text = "0.00"
         Me.lblCardAmount.Visible = False
@@ -1308,7 +1308,7 @@ Partial Class frmPOS
         Me.lblBankLedger.AutoSize = True
         Me.lblBankLedger.Location = New System.Drawing.Point(246, 283)
         Me.lblBankLedger.Name = "lblBankLedger"
-        Me.lblBankLedger.Size = New System.Drawing.Size(TPer, DisPer)
+        Me.lblBankLedger.Size = New System.Drawing.Size(36, 13)
         Me.lblBankLedger.TabIndex = 109
         Me.lblBankLedger.Tag = "4"
         Me.lblBankLedger.Text = "BANK"
@@ -1328,7 +1328,7 @@ Partial Class frmPOS
         '
         Me.txtItemCode.Location = New System.Drawing.Point(76, 448)
         Me.txtItemCode.Name = "txtItemCode"
-        Me.txtItemCode.Size = New System.Drawing.Size(250, SPer)
+        Me.txtItemCode.Size = New System.Drawing.Size(250, 20)
         Me.txtItemCode.TabIndex = 91
         '
         'btnSave
@@ -1353,7 +1353,7 @@ Partial Class frmPOS
         Me.btnPLUS.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnPLUS.Location = New System.Drawing.Point(131, 208)
         Me.btnPLUS.Name = "btnPLUS"
-        Me.btnPLUS.Size = New System.Drawing.Size(85, taxInc)
+        Me.btnPLUS.Size = New System.Drawing.Size(85, 30)
         Me.btnPLUS.TabIndex = 100
         Me.btnPLUS.UseVisualStyleBackColor = True
         '
@@ -1366,7 +1366,7 @@ Partial Class frmPOS
         Me.btnMinus.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnMinus.Location = New System.Drawing.Point(222, 208)
         Me.btnMinus.Name = "btnMinus"
-        Me.btnMinus.Size = New System.Drawing.Size(85, taxInc)
+        Me.btnMinus.Size = New System.Drawing.Size(85, 30)
         Me.btnMinus.TabIndex = 94
         Me.btnMinus.UseVisualStyleBackColor = True
         '
@@ -1379,7 +1379,7 @@ Partial Class frmPOS
         Me.btnRemove.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnRemove.Location = New System.Drawing.Point(313, 208)
         Me.btnRemove.Name = "btnRemove"
-        Me.btnRemove.Size = New System.Drawing.Size(85, taxInc)
+        Me.btnRemove.Size = New System.Drawing.Size(85, 30)
         Me.btnRemove.TabIndex = 95
         Me.btnRemove.UseVisualStyleBackColor = True
         '
@@ -1387,7 +1387,7 @@ Partial Class frmPOS
         '
         Me.txtBatchCode.Location = New System.Drawing.Point(76, 448)
         Me.txtBatchCode.Name = "txtBatchCode"
-        Me.txtBatchCode.Size = New System.Drawing.Size(250, SPer)
+        Me.txtBatchCode.Size = New System.Drawing.Size(250, 20)
         Me.txtBatchCode.TabIndex = 97
         '
         'lblCode
@@ -1395,7 +1395,7 @@ Partial Class frmPOS
         Me.lblCode.AutoSize = True
         Me.lblCode.Location = New System.Drawing.Point(9, 451)
         Me.lblCode.Name = "lblCode"
-        Me.lblCode.Size = New System.Drawing.Size(61, DisPer)
+        Me.lblCode.Size = New System.Drawing.Size(61, 13)
         Me.lblCode.TabIndex = 101
         Me.lblCode.Text = "Item Code :"
         '
@@ -1407,7 +1407,7 @@ Partial Class frmPOS
         Me.cboState.Items.AddRange(New Object() {"Jammu and Kashmir - 1", "Himachal Pradesh - 2", "Punjab - 3", "Chandigarh - 4", "Uttarakhand - 5", "Haryana - 6", "Delhi - 7", "Rajasthan - 8", "Uttar Pradesh - 9", "Bihar - 10", "Sikkim - 11", "Arunachal Pradesh - 12", "Nagaland - 13", "Manipur - 14", "Mizoram - 15", "Tripura - 16", "Meghalaya - 17", "Assam - 18", "West Bengal - 19", "Jharkhand - 20", "Odisha - 21", "Chattisgarh - 22", "Madhya Pradesh - 23", "Gujarat - 24", "Daman and diu - 25", "Dadra and nagar haveli - 26", "Maharashtra - 27", "Andhra pradesh(before division) - 28", "Karnataka" & vbTab & "- 29", "Goa - 30", "Lakshwadeep - 31", "Kerala - 32", "Tamil nadu - 33", "Puducherry - 34", "Andaman and nicobar islands - 35", "Telangana - 36", "Andhra pradesh (new) - 37"})
         Me.cboState.Location = New System.Drawing.Point(395, 0)
         Me.cboState.Name = "cboState"
-        Me.cboState.Size = New System.Drawing.Size(100, IPer)
+        Me.cboState.Size = New System.Drawing.Size(100, 22)
         Me.cboState.TabIndex = 102
         Me.cboState.Visible = False
         '
@@ -1420,7 +1420,7 @@ Partial Class frmPOS
         Me.cboBillType.Items.AddRange(New Object() {"NONE", "GSTR1 B2B", "GSTR1 B2CL", "GSTR1 B2CS"})
         Me.cboBillType.Location = New System.Drawing.Point(515, 0)
         Me.cboBillType.Name = "cboBillType"
-        Me.cboBillType.Size = New System.Drawing.Size(100, SAmt)
+        Me.cboBillType.Size = New System.Drawing.Size(100, 21)
         Me.cboBillType.TabIndex = 103
         Me.cboBillType.Visible = False
         '
@@ -1451,7 +1451,7 @@ Partial Class frmPOS
         Me.lblCounter.AutoSize = True
         Me.lblCounter.Location = New System.Drawing.Point(138, 544)
         Me.lblCounter.Name = "lblCounter"
-        Me.lblCounter.Size = New System.Drawing.Size(50, DisPer)
+        Me.lblCounter.Size = New System.Drawing.Size(50, 13)
         Me.lblCounter.TabIndex = 113
         Me.lblCounter.Text = "Counter :"
         '
@@ -1461,7 +1461,7 @@ Partial Class frmPOS
         Me.cboCounter.FormattingEnabled = True
         Me.cboCounter.Location = New System.Drawing.Point(138, 560)
         Me.cboCounter.Name = "cboCounter"
-        Me.cboCounter.Size = New System.Drawing.Size(100, SAmt)
+        Me.cboCounter.Size = New System.Drawing.Size(100, 21)
         Me.cboCounter.TabIndex = 114
         '
         'cboTable
@@ -1472,15 +1472,15 @@ Partial Class frmPOS
         Me.cboTable.Items.AddRange(New Object() {"<NONE>", "GST"})
         Me.cboTable.Location = New System.Drawing.Point(299, 45)
         Me.cboTable.Name = "cboTable"
-        Me.cboTable.Size = New System.Drawing.Size(100, SAmt)
+        Me.cboTable.Size = New System.Drawing.Size(100, 21)
         Me.cboTable.TabIndex = 117
         '
         'Label9
         '
         Me.Label9.AutoSize = True
-        Me.Label9.Location = New System.Drawing.Point(298, taxInc)
+        Me.Label9.Location = New System.Drawing.Point(298, 30)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(43, DisPer)
+        Me.Label9.Size = New System.Drawing.Size(43, 13)
         Me.Label9.TabIndex = 118
         Me.Label9.Text = "Table : "
         '
@@ -1513,8 +1513,8 @@ Partial Class frmPOS
         Me.bClose.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.bClose.Location = New System.Drawing.Point(139, 187)
         Me.bClose.Name = "bClose"
-        Me.bClose.Size = New System.Drawing.Size(63, FCAmt)
-        Me.bClose.TabIndex = NetAmt
+        Me.bClose.Size = New System.Drawing.Size(63, 27)
+        Me.bClose.TabIndex = 29
         Me.bClose.Text = "Close"
         Me.bClose.UseVisualStyleBackColor = True
         '
@@ -1523,8 +1523,8 @@ Partial Class frmPOS
         Me.bClear.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.bClear.Location = New System.Drawing.Point(6, 153)
         Me.bClear.Name = "bClear"
-        Me.bClear.Size = New System.Drawing.Size(63, FCAmt)
-        Me.bClear.TabIndex = TaxAmt
+        Me.bClear.Size = New System.Drawing.Size(63, 27)
+        Me.bClear.TabIndex = 28
         Me.bClear.Text = "Clear"
         Me.bClear.UseVisualStyleBackColor = True
         '
@@ -1533,8 +1533,8 @@ Partial Class frmPOS
         Me.bEnter.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.bEnter.Location = New System.Drawing.Point(6, 187)
         Me.bEnter.Name = "bEnter"
-        Me.bEnter.Size = New System.Drawing.Size(129, FCAmt)
-        Me.bEnter.TabIndex = FCAmt
+        Me.bEnter.Size = New System.Drawing.Size(129, 27)
+        Me.bEnter.TabIndex = 27
         Me.bEnter.Text = "Enter"
         Me.bEnter.UseVisualStyleBackColor = True
         '
@@ -1542,19 +1542,19 @@ Partial Class frmPOS
         '
         Me.txtCal1.BackColor = System.Drawing.Color.White
         Me.txtCal1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtCal1.Location = New System.Drawing.Point(6, SPer)
+        Me.txtCal1.Location = New System.Drawing.Point(6, 20)
         Me.txtCal1.Name = "txtCal1"
         Me.txtCal1.ReadOnly = True
-        Me.txtCal1.Size = New System.Drawing.Size(195, SPer)
-        Me.txtCal1.TabIndex = FCPer
+        Me.txtCal1.Size = New System.Drawing.Size(195, 20)
+        Me.txtCal1.TabIndex = 26
         '
         'bDot
         '
         Me.bDot.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.bDot.Location = New System.Drawing.Point(139, 153)
         Me.bDot.Name = "bDot"
-        Me.bDot.Size = New System.Drawing.Size(63, FCAmt)
-        Me.bDot.TabIndex = CSAmt
+        Me.bDot.Size = New System.Drawing.Size(63, 27)
+        Me.bDot.TabIndex = 25
         Me.bDot.Text = "."
         Me.bDot.UseVisualStyleBackColor = True
         '
@@ -1563,8 +1563,8 @@ Partial Class frmPOS
         Me.b0.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b0.Location = New System.Drawing.Point(72, 153)
         Me.b0.Name = "b0"
-        Me.b0.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b0.TabIndex = CSPer
+        Me.b0.Size = New System.Drawing.Size(63, 27)
+        Me.b0.TabIndex = 24
         Me.b0.Text = "0"
         Me.b0.UseVisualStyleBackColor = True
         '
@@ -1573,8 +1573,8 @@ Partial Class frmPOS
         Me.b9.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b9.Location = New System.Drawing.Point(139, 120)
         Me.b9.Name = "b9"
-        Me.b9.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b9.TabIndex = IAmt
+        Me.b9.Size = New System.Drawing.Size(63, 27)
+        Me.b9.TabIndex = 23
         Me.b9.Text = "9"
         Me.b9.UseVisualStyleBackColor = True
         '
@@ -1583,8 +1583,8 @@ Partial Class frmPOS
         Me.b8.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b8.Location = New System.Drawing.Point(72, 120)
         Me.b8.Name = "b8"
-        Me.b8.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b8.TabIndex = IPer
+        Me.b8.Size = New System.Drawing.Size(63, 27)
+        Me.b8.TabIndex = 22
         Me.b8.Text = "8"
         Me.b8.UseVisualStyleBackColor = True
         '
@@ -1593,8 +1593,8 @@ Partial Class frmPOS
         Me.b7.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b7.Location = New System.Drawing.Point(6, 120)
         Me.b7.Name = "b7"
-        Me.b7.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b7.TabIndex = SAmt
+        Me.b7.Size = New System.Drawing.Size(63, 27)
+        Me.b7.TabIndex = 21
         Me.b7.Text = "7"
         Me.b7.UseVisualStyleBackColor = True
         '
@@ -1603,8 +1603,8 @@ Partial Class frmPOS
         Me.b6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b6.Location = New System.Drawing.Point(138, 87)
         Me.b6.Name = "b6"
-        Me.b6.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b6.TabIndex = SPer
+        Me.b6.Size = New System.Drawing.Size(63, 27)
+        Me.b6.TabIndex = 20
         Me.b6.Text = "6"
         Me.b6.UseVisualStyleBackColor = True
         '
@@ -1613,8 +1613,8 @@ Partial Class frmPOS
         Me.b5.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b5.Location = New System.Drawing.Point(72, 87)
         Me.b5.Name = "b5"
-        Me.b5.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b5.TabIndex = CAmt
+        Me.b5.Size = New System.Drawing.Size(63, 27)
+        Me.b5.TabIndex = 19
         Me.b5.Text = "5"
         Me.b5.UseVisualStyleBackColor = True
         '
@@ -1623,8 +1623,8 @@ Partial Class frmPOS
         Me.b4.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b4.Location = New System.Drawing.Point(6, 87)
         Me.b4.Name = "b4"
-        Me.b4.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b4.TabIndex = CPer
+        Me.b4.Size = New System.Drawing.Size(63, 27)
+        Me.b4.TabIndex = 18
         Me.b4.Text = "4"
         Me.b4.UseVisualStyleBackColor = True
         '
@@ -1633,8 +1633,8 @@ Partial Class frmPOS
         Me.b3.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b3.Location = New System.Drawing.Point(138, 54)
         Me.b3.Name = "b3"
-        Me.b3.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b3.TabIndex = Ntxbl
+        Me.b3.Size = New System.Drawing.Size(63, 27)
+        Me.b3.TabIndex = 17
         Me.b3.Text = "3"
         Me.b3.UseVisualStyleBackColor = True
         '
@@ -1643,7 +1643,7 @@ Partial Class frmPOS
         Me.b2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b2.Location = New System.Drawing.Point(72, 54)
         Me.b2.Name = "b2"
-        Me.b2.Size = New System.Drawing.Size(63, FCAmt)
+        Me.b2.Size = New System.Drawing.Size(63, 27)
         Me.b2.TabIndex = 16
         Me.b2.Text = "2"
         Me.b2.UseVisualStyleBackColor = True
@@ -1653,8 +1653,8 @@ Partial Class frmPOS
         Me.b1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.b1.Location = New System.Drawing.Point(6, 54)
         Me.b1.Name = "b1"
-        Me.b1.Size = New System.Drawing.Size(63, FCAmt)
-        Me.b1.TabIndex = Amt
+        Me.b1.Size = New System.Drawing.Size(63, 27)
+        Me.b1.TabIndex = 15
         Me.b1.Text = "1"
         Me.b1.UseVisualStyleBackColor = True
         '
@@ -1662,7 +1662,7 @@ Partial Class frmPOS
         '
         Me.btnPendingBill.Location = New System.Drawing.Point(403, 43)
         Me.btnPendingBill.Name = "btnPendingBill"
-        Me.btnPendingBill.Size = New System.Drawing.Size(80, CSAmt)
+        Me.btnPendingBill.Size = New System.Drawing.Size(80, 25)
         Me.btnPendingBill.TabIndex = 122
         Me.btnPendingBill.Text = "Pending Bill"
         Me.btnPendingBill.UseVisualStyleBackColor = True

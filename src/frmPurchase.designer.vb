@@ -100,8 +100,8 @@ Partial Class frmPurchase
         Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.SaveToolStripButton, Me.ToolStripSeparator1, Me.PrintToolStripButton, Me.PrintPreviewToolStripButton, Me.ToolStripSeparator2, Me.HelpToolStripButton})
         Me.ToolStrip.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip.Name = "ToolStrip"
-        Me.ToolStrip.Size = New System.Drawing.Size(1002, CSPer)
-        Me.ToolStrip.TabIndex = Exp
+        Me.ToolStrip.Size = New System.Drawing.Size(1002, 25)
+        Me.ToolStrip.TabIndex = 37
         Me.ToolStrip.Text = "ToolStrip"
         '
         'NewToolStripButton
@@ -110,7 +110,7 @@ Partial Class frmPurchase
         Me.NewToolStripButton.Image = CType(resources.GetObject("NewToolStripButton.Image"), System.Drawing.Image)
         Me.NewToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.NewToolStripButton.Name = "NewToolStripButton"
-        Me.NewToolStripButton.Size = New System.Drawing.Size(IPer, SAmt)
+        Me.NewToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.NewToolStripButton.Text = "New"
         '
         'SaveToolStripButton
@@ -119,14 +119,14 @@ Partial Class frmPurchase
         Me.SaveToolStripButton.Image = CType(resources.GetObject("SaveToolStripButton.Image"), System.Drawing.Image)
         Me.SaveToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.SaveToolStripButton.Name = "SaveToolStripButton"
-        Me.SaveToolStripButton.Size = New System.Drawing.Size(IPer, SAmt)
+        Me.SaveToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.SaveToolStripButton.Text = "Save"
         Me.SaveToolStripButton.ToolTipText = "Save[F2]"
         '
         'ToolStripSeparator1
         '
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
-        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, CSPer)
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 25)
         '
         'PrintToolStripButton
         '
@@ -134,7 +134,7 @@ Partial Class frmPurchase
         Me.PrintToolStripButton.Image = CType(resources.GetObject("PrintToolStripButton.Image"), System.Drawing.Image)
         Me.PrintToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.PrintToolStripButton.Name = "PrintToolStripButton"
-        Me.PrintToolStripButton.Size = New System.Drawing.Size(IPer, SAmt)
+        Me.PrintToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.PrintToolStripButton.Text = "Print"
         '
         'PrintPreviewToolStripButton
@@ -143,13 +143,13 @@ Partial Class frmPurchase
         Me.PrintPreviewToolStripButton.Image = CType(resources.GetObject("PrintPreviewToolStripButton.Image"), System.Drawing.Image)
         Me.PrintPreviewToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.PrintPreviewToolStripButton.Name = "PrintPreviewToolStripButton"
-        Me.PrintPreviewToolStripButton.Size = New System.Drawing.Size(IPer, SAmt)
+        Me.PrintPreviewToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.PrintPreviewToolStripButton.Text = "Print Preview"
         '
         'ToolStripSeparator2
         '
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
-        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, CSPer)
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 25)
         '
         'HelpToolStripButton
         '
@@ -157,7 +157,7 @@ Partial Class frmPurchase
         Me.HelpToolStripButton.Image = CType(resources.GetObject("HelpToolStripButton.Image"), System.Drawing.Image)
         Me.HelpToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.HelpToolStripButton.Name = "HelpToolStripButton"
-        Me.HelpToolStripButton.Size = New System.Drawing.Size(IPer, SAmt)
+        Me.HelpToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.HelpToolStripButton.Text = "Help"
         '
         'lblRoundOff
@@ -165,8 +165,8 @@ Partial Class frmPurchase
         Me.lblRoundOff.AutoSize = True
         Me.lblRoundOff.Location = New System.Drawing.Point(764, 91)
         Me.lblRoundOff.Name = "lblRoundOff"
-        Me.lblRoundOff.Size = New System.Drawing.Size(62, DisPer)
-        Me.lblRoundOff.TabIndex = HSN
+        Me.lblRoundOff.Size = New System.Drawing.Size(62, 13)
+        Me.lblRoundOff.TabIndex = 34
         Me.lblRoundOff.Text = "Round Off :"
         '
         'txtRoundOff
@@ -175,8 +175,8 @@ Partial Class frmPurchase
         Me.txtRoundOff.Location = New System.Drawing.Point(829, 88)
         Me.txtRoundOff.MaxLength = 9
         Me.txtRoundOff.Name = "txtRoundOff"
-        Me.txtRoundOff.Size = New System.Drawing.Size(153, CAmt)
-        Me.txtRoundOff.TabIndex = CCPer
+        Me.txtRoundOff.Size = New System.Drawing.Size(153, 20)
+        Me.txtRoundOff.TabIndex = 35
         Me.txtRoundOff.Text = "0.00"
         Me.txtRoundOff.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -187,8 +187,8 @@ Partial Class frmPurchase
         Me.cboParty.FormattingEnabled = True
         Me.cboParty.Location = New System.Drawing.Point(527, 46)
         Me.cboParty.Name = "cboParty"
-        Me.cboParty.Size = New System.Drawing.Size(466, SPer)
-        Me.cboParty.TabIndex = MRP
+        Me.cboParty.Size = New System.Drawing.Size(466, 21)
+        Me.cboParty.TabIndex = 11
         Me.ToolTip1.SetToolTip(Me.cboParty, "NEW PARTY [F3]")
         '
         'lblTotal
@@ -199,8 +199,8 @@ Partial Class frmPurchase
         Me.lblTotal.ForeColor = System.Drawing.Color.White
         Me.lblTotal.Location = New System.Drawing.Point(335, 53)
         Me.lblTotal.Name = "lblTotal"
-        Me.lblTotal.Size = New System.Drawing.Size(321, BCT)
-        Me.lblTotal.TabIndex = IAmt
+        Me.lblTotal.Size = New System.Drawing.Size(321, 32)
+        Me.lblTotal.TabIndex = 24
         Me.lblTotal.Text = "0.00"
         Me.lblTotal.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -209,27 +209,27 @@ Partial Class frmPurchase
         Me.lblAmount1.AutoSize = True
         Me.lblAmount1.Location = New System.Drawing.Point(380, 7)
         Me.lblAmount1.Name = "lblAmount1"
-        Me.lblAmount1.Size = New System.Drawing.Size(43, DisPer)
-        Me.lblAmount1.TabIndex = SPer
+        Me.lblAmount1.Size = New System.Drawing.Size(43, 13)
+        Me.lblAmount1.TabIndex = 21
         Me.lblAmount1.Text = "Amount"
         '
         'lblAmount
         '
         Me.lblAmount.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblAmount.Location = New System.Drawing.Point(344, DisPer)
+        Me.lblAmount.Location = New System.Drawing.Point(344, 13)
         Me.lblAmount.Name = "lblAmount"
-        Me.lblAmount.Size = New System.Drawing.Size(120, CSPer)
-        Me.lblAmount.TabIndex = SAmt
+        Me.lblAmount.Size = New System.Drawing.Size(120, 25)
+        Me.lblAmount.TabIndex = 22
         Me.lblAmount.Text = "0.00"
         Me.lblAmount.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
         'lblQty1
         '
         Me.lblQty1.AutoSize = True
-        Me.lblQty1.Location = New System.Drawing.Point(CCPer, 7)
+        Me.lblQty1.Location = New System.Drawing.Point(35, 7)
         Me.lblQty1.Name = "lblQty1"
-        Me.lblQty1.Size = New System.Drawing.Size(46, DisPer)
-        Me.lblQty1.TabIndex = CPer
+        Me.lblQty1.Size = New System.Drawing.Size(46, 13)
+        Me.lblQty1.TabIndex = 19
         Me.lblQty1.Text = "Quantity"
         '
         'lblItemDiscount1
@@ -237,8 +237,8 @@ Partial Class frmPurchase
         Me.lblItemDiscount1.AutoSize = True
         Me.lblItemDiscount1.Location = New System.Drawing.Point(247, 7)
         Me.lblItemDiscount1.Name = "lblItemDiscount1"
-        Me.lblItemDiscount1.Size = New System.Drawing.Size(72, DisPer)
-        Me.lblItemDiscount1.TabIndex = txbl
+        Me.lblItemDiscount1.Size = New System.Drawing.Size(72, 13)
+        Me.lblItemDiscount1.TabIndex = 17
         Me.lblItemDiscount1.Text = "Item Discount"
         '
         'lblTaxableAmt1
@@ -246,8 +246,8 @@ Partial Class frmPurchase
         Me.lblTaxableAmt1.AutoSize = True
         Me.lblTaxableAmt1.Location = New System.Drawing.Point(504, 7)
         Me.lblTaxableAmt1.Name = "lblTaxableAmt1"
-        Me.lblTaxableAmt1.Size = New System.Drawing.Size(45, DisPer)
-        Me.lblTaxableAmt1.TabIndex = DisPer
+        Me.lblTaxableAmt1.Size = New System.Drawing.Size(45, 13)
+        Me.lblTaxableAmt1.TabIndex = 13
         Me.lblTaxableAmt1.Text = "Taxable"
         '
         'lblTaxAmt1
@@ -255,8 +255,8 @@ Partial Class frmPurchase
         Me.lblTaxAmt1.AutoSize = True
         Me.lblTaxAmt1.Location = New System.Drawing.Point(613, 7)
         Me.lblTaxAmt1.Name = "lblTaxAmt1"
-        Me.lblTaxAmt1.Size = New System.Drawing.Size(64, DisPer)
-        Me.lblTaxAmt1.TabIndex = EXD
+        Me.lblTaxAmt1.Size = New System.Drawing.Size(64, 13)
+        Me.lblTaxAmt1.TabIndex = 15
         Me.lblTaxAmt1.Text = "Tax Amount"
         '
         'lblOtherExpense
@@ -264,8 +264,8 @@ Partial Class frmPurchase
         Me.lblOtherExpense.AutoSize = True
         Me.lblOtherExpense.Location = New System.Drawing.Point(743, 47)
         Me.lblOtherExpense.Name = "lblOtherExpense"
-        Me.lblOtherExpense.Size = New System.Drawing.Size(83, DisPer)
-        Me.lblOtherExpense.TabIndex = TaxAmt
+        Me.lblOtherExpense.Size = New System.Drawing.Size(83, 13)
+        Me.lblOtherExpense.TabIndex = 29
         Me.lblOtherExpense.Text = "Other Expense :"
         '
         'txtOtherExpense
@@ -274,8 +274,8 @@ Partial Class frmPurchase
         Me.txtOtherExpense.Location = New System.Drawing.Point(829, 44)
         Me.txtOtherExpense.MaxLength = 9
         Me.txtOtherExpense.Name = "txtOtherExpense"
-        Me.txtOtherExpense.Size = New System.Drawing.Size(153, CAmt)
-        Me.txtOtherExpense.TabIndex = NetAmt
+        Me.txtOtherExpense.Size = New System.Drawing.Size(153, 20)
+        Me.txtOtherExpense.TabIndex = 30
         Me.txtOtherExpense.Text = "0.00"
         Me.txtOtherExpense.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -284,8 +284,8 @@ Partial Class frmPurchase
         Me.lblDiscount.AutoSize = True
         Me.lblDiscount.Location = New System.Drawing.Point(771, 69)
         Me.lblDiscount.Name = "lblDiscount"
-        Me.lblDiscount.Size = New System.Drawing.Size(55, DisPer)
-        Me.lblDiscount.TabIndex = PInc
+        Me.lblDiscount.Size = New System.Drawing.Size(55, 13)
+        Me.lblDiscount.TabIndex = 31
         Me.lblDiscount.Text = "Discount :"
         '
         'txtDiscount
@@ -294,8 +294,8 @@ Partial Class frmPurchase
         Me.txtDiscount.Location = New System.Drawing.Point(882, 66)
         Me.txtDiscount.MaxLength = 9
         Me.txtDiscount.Name = "txtDiscount"
-        Me.txtDiscount.Size = New System.Drawing.Size(100, CAmt)
-        Me.txtDiscount.TabIndex = NBc
+        Me.txtDiscount.Size = New System.Drawing.Size(100, 20)
+        Me.txtDiscount.TabIndex = 33
         Me.txtDiscount.Text = "0.00"
         Me.txtDiscount.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -304,8 +304,8 @@ Partial Class frmPurchase
         Me.lblSalesMan.AutoSize = True
         Me.lblSalesMan.Location = New System.Drawing.Point(0, 57)
         Me.lblSalesMan.Name = "lblSalesMan"
-        Me.lblSalesMan.Size = New System.Drawing.Size(60, DisPer)
-        Me.lblSalesMan.TabIndex = CSPer
+        Me.lblSalesMan.Size = New System.Drawing.Size(60, 13)
+        Me.lblSalesMan.TabIndex = 25
         Me.lblSalesMan.Text = "SalesMan :"
         '
         'lblNarration
@@ -313,7 +313,7 @@ Partial Class frmPurchase
         Me.lblNarration.AutoSize = True
         Me.lblNarration.Location = New System.Drawing.Point(461, 577)
         Me.lblNarration.Name = "lblNarration"
-        Me.lblNarration.Size = New System.Drawing.Size(80, DisPer)
+        Me.lblNarration.Size = New System.Drawing.Size(80, 13)
         Me.lblNarration.TabIndex = 68
         Me.lblNarration.Text = "<< Narration >>"
         '
@@ -322,8 +322,8 @@ Partial Class frmPurchase
         Me.txtNarration.Location = New System.Drawing.Point(7, 594)
         Me.txtNarration.MaxLength = 150
         Me.txtNarration.Name = "txtNarration"
-        Me.txtNarration.Size = New System.Drawing.Size(985, CAmt)
-        Me.txtNarration.TabIndex = CCAmt
+        Me.txtNarration.Size = New System.Drawing.Size(985, 20)
+        Me.txtNarration.TabIndex = 36
         Me.txtNarration.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'cboSalesMan
@@ -331,8 +331,8 @@ Partial Class frmPurchase
         Me.cboSalesMan.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboSalesMan.Location = New System.Drawing.Point(2, 73)
         Me.cboSalesMan.Name = "cboSalesMan"
-        Me.cboSalesMan.Size = New System.Drawing.Size(131, SPer)
-        Me.cboSalesMan.TabIndex = CSAmt
+        Me.cboSalesMan.Size = New System.Drawing.Size(131, 21)
+        Me.cboSalesMan.TabIndex = 26
         '
         'lblTotal1
         '
@@ -341,25 +341,25 @@ Partial Class frmPurchase
         Me.lblTotal1.ForeColor = System.Drawing.Color.White
         Me.lblTotal1.Location = New System.Drawing.Point(332, 49)
         Me.lblTotal1.Name = "lblTotal1"
-        Me.lblTotal1.Size = New System.Drawing.Size(327, TPer)
-        Me.lblTotal1.TabIndex = IPer
+        Me.lblTotal1.Size = New System.Drawing.Size(327, 38)
+        Me.lblTotal1.TabIndex = 23
         '
         'lblItemDiscount
         '
         Me.lblItemDiscount.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblItemDiscount.Location = New System.Drawing.Point(223, DisPer)
+        Me.lblItemDiscount.Location = New System.Drawing.Point(223, 13)
         Me.lblItemDiscount.Name = "lblItemDiscount"
-        Me.lblItemDiscount.Size = New System.Drawing.Size(120, CSPer)
-        Me.lblItemDiscount.TabIndex = Ntxbl
+        Me.lblItemDiscount.Size = New System.Drawing.Size(120, 25)
+        Me.lblItemDiscount.TabIndex = 18
         Me.lblItemDiscount.Text = "0.00"
         Me.lblItemDiscount.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
         'lblTaxAmt
         '
         Me.lblTaxAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblTaxAmt.Location = New System.Drawing.Point(586, DisPer)
+        Me.lblTaxAmt.Location = New System.Drawing.Point(586, 13)
         Me.lblTaxAmt.Name = "lblTaxAmt"
-        Me.lblTaxAmt.Size = New System.Drawing.Size(120, CSPer)
+        Me.lblTaxAmt.Size = New System.Drawing.Size(120, 25)
         Me.lblTaxAmt.TabIndex = 16
         Me.lblTaxAmt.Text = "0.00"
         Me.lblTaxAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -367,65 +367,65 @@ Partial Class frmPurchase
         'lblTaxableAmt
         '
         Me.lblTaxableAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblTaxableAmt.Location = New System.Drawing.Point(465, DisPer)
+        Me.lblTaxableAmt.Location = New System.Drawing.Point(465, 13)
         Me.lblTaxableAmt.Name = "lblTaxableAmt"
-        Me.lblTaxableAmt.Size = New System.Drawing.Size(120, CSPer)
-        Me.lblTaxableAmt.TabIndex = DisAmt
+        Me.lblTaxableAmt.Size = New System.Drawing.Size(120, 25)
+        Me.lblTaxableAmt.TabIndex = 14
         Me.lblTaxableAmt.Text = "0.00"
         Me.lblTaxableAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
         'lblQty
         '
         Me.lblQty.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblQty.Location = New System.Drawing.Point(1, DisPer)
+        Me.lblQty.Location = New System.Drawing.Point(1, 13)
         Me.lblQty.Name = "lblQty"
-        Me.lblQty.Size = New System.Drawing.Size(110, CSPer)
-        Me.lblQty.TabIndex = CAmt
+        Me.lblQty.Size = New System.Drawing.Size(110, 25)
+        Me.lblQty.TabIndex = 20
         Me.lblQty.Text = "0.00"
         Me.lblQty.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
         'lblParty
         '
         Me.lblParty.AutoSize = True
-        Me.lblParty.Location = New System.Drawing.Point(529, PInc)
+        Me.lblParty.Location = New System.Drawing.Point(529, 31)
         Me.lblParty.Name = "lblParty"
-        Me.lblParty.Size = New System.Drawing.Size(51, DisPer)
-        Me.lblParty.TabIndex = Rat
+        Me.lblParty.Size = New System.Drawing.Size(51, 13)
+        Me.lblParty.TabIndex = 10
         Me.lblParty.Text = "Supplier :"
         '
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(210, PInc)
+        Me.Label4.Location = New System.Drawing.Point(210, 31)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(Exp, DisPer)
+        Me.Label4.Size = New System.Drawing.Size(37, 13)
         Me.Label4.TabIndex = 4
         Me.Label4.Text = "MOP :"
         '
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(315, PInc)
+        Me.Label3.Location = New System.Drawing.Point(315, 31)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(58, DisPer)
+        Me.Label3.Size = New System.Drawing.Size(58, 13)
         Me.Label3.TabIndex = 6
         Me.Label3.Text = "Tax Type :"
         '
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(112, PInc)
+        Me.Label2.Location = New System.Drawing.Point(112, 31)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(CCAmt, DisPer)
+        Me.Label2.Size = New System.Drawing.Size(36, 13)
         Me.Label2.TabIndex = 2
         Me.Label2.Text = "Date :"
         '
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(5, PInc)
+        Me.Label1.Location = New System.Drawing.Point(5, 31)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(42, DisPer)
+        Me.Label1.Size = New System.Drawing.Size(42, 13)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "InvNo :"
         '
@@ -436,7 +436,7 @@ Partial Class frmPurchase
         Me.cboTaxType.Items.AddRange(New Object() {"<NONE>", "GST"})
         Me.cboTaxType.Location = New System.Drawing.Point(318, 46)
         Me.cboTaxType.Name = "cboTaxType"
-        Me.cboTaxType.Size = New System.Drawing.Size(100, SPer)
+        Me.cboTaxType.Size = New System.Drawing.Size(100, 21)
         Me.cboTaxType.TabIndex = 7
         '
         'cboMOP
@@ -446,14 +446,14 @@ Partial Class frmPurchase
         Me.cboMOP.Items.AddRange(New Object() {"Cash", "Credit"})
         Me.cboMOP.Location = New System.Drawing.Point(212, 46)
         Me.cboMOP.Name = "cboMOP"
-        Me.cboMOP.Size = New System.Drawing.Size(100, SPer)
+        Me.cboMOP.Size = New System.Drawing.Size(100, 21)
         Me.cboMOP.TabIndex = 5
         '
         'txtInvNo
         '
         Me.txtInvNo.Location = New System.Drawing.Point(8, 47)
         Me.txtInvNo.Name = "txtInvNo"
-        Me.txtInvNo.Size = New System.Drawing.Size(100, CAmt)
+        Me.txtInvNo.Size = New System.Drawing.Size(100, 20)
         Me.txtInvNo.TabIndex = 1
         '
         'dtpDate
@@ -462,9 +462,9 @@ Partial Class frmPurchase
         Me.dtpDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpDate.Location = New System.Drawing.Point(114, 46)
         Me.dtpDate.Name = "dtpDate"
-        Me.dtpDate.Size = New System.Drawing.Size(92, CAmt)
+        Me.dtpDate.Size = New System.Drawing.Size(92, 20)
         Me.dtpDate.TabIndex = 3
-        Me.dtpDate.Value = New Date(2009, GroAmt, SAmt, 0, 0, 0, 0)
+        Me.dtpDate.Value = New Date(2009, 12, 22, 0, 0, 0, 0)
         '
         'grd
         '
@@ -473,7 +473,7 @@ Partial Class frmPurchase
         Me.grd.CheckedImage = CType(resources.GetObject("grd.CheckedImage"), System.Drawing.Bitmap)
         Me.grd.Cols = 42
         Me.grd.DefaultFont = New System.Drawing.Font("Tahoma", 9.0!)
-        Me.grd.DefaultRowHeight = SPer
+        Me.grd.DefaultRowHeight = 21
         Me.grd.DisplayRowNumber = True
         Me.grd.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd.GridColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
@@ -483,7 +483,7 @@ Partial Class frmPurchase
         Me.grd.NullText = ""
         Me.grd.Rows = 2
         Me.grd.Size = New System.Drawing.Size(986, 361)
-        Me.grd.TabIndex = GroAmt
+        Me.grd.TabIndex = 12
         Me.grd.UncheckedImage = CType(resources.GetObject("grd.UncheckedImage"), System.Drawing.Bitmap)
         '
         'txtDiscountPer
@@ -492,8 +492,8 @@ Partial Class frmPurchase
         Me.txtDiscountPer.Location = New System.Drawing.Point(829, 66)
         Me.txtDiscountPer.MaxLength = 5
         Me.txtDiscountPer.Name = "txtDiscountPer"
-        Me.txtDiscountPer.Size = New System.Drawing.Size(50, CAmt)
-        Me.txtDiscountPer.TabIndex = BCT
+        Me.txtDiscountPer.Size = New System.Drawing.Size(50, 20)
+        Me.txtDiscountPer.TabIndex = 32
         Me.txtDiscountPer.Text = "0.00"
         Me.txtDiscountPer.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -502,16 +502,16 @@ Partial Class frmPurchase
         Me.lblGrossAmt1.AutoSize = True
         Me.lblGrossAmt1.Location = New System.Drawing.Point(247, 7)
         Me.lblGrossAmt1.Name = "lblGrossAmt1"
-        Me.lblGrossAmt1.Size = New System.Drawing.Size(73, DisPer)
+        Me.lblGrossAmt1.Size = New System.Drawing.Size(73, 13)
         Me.lblGrossAmt1.TabIndex = 69
         Me.lblGrossAmt1.Text = "Gross Amount"
         '
         'lblGrossAmt
         '
         Me.lblGrossAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblGrossAmt.Location = New System.Drawing.Point(223, DisPer)
+        Me.lblGrossAmt.Location = New System.Drawing.Point(223, 13)
         Me.lblGrossAmt.Name = "lblGrossAmt"
-        Me.lblGrossAmt.Size = New System.Drawing.Size(120, CSPer)
+        Me.lblGrossAmt.Size = New System.Drawing.Size(120, 25)
         Me.lblGrossAmt.TabIndex = 70
         Me.lblGrossAmt.Text = "0.00"
         Me.lblGrossAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -521,16 +521,16 @@ Partial Class frmPurchase
         Me.lblNonTaxAmt1.AutoSize = True
         Me.lblNonTaxAmt1.Location = New System.Drawing.Point(370, 6)
         Me.lblNonTaxAmt1.Name = "lblNonTaxAmt1"
-        Me.lblNonTaxAmt1.Size = New System.Drawing.Size(68, DisPer)
+        Me.lblNonTaxAmt1.Size = New System.Drawing.Size(68, 13)
         Me.lblNonTaxAmt1.TabIndex = 71
         Me.lblNonTaxAmt1.Text = "Non Taxable"
         '
         'lblNonTaxAmt
         '
         Me.lblNonTaxAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblNonTaxAmt.Location = New System.Drawing.Point(344, DisPer)
+        Me.lblNonTaxAmt.Location = New System.Drawing.Point(344, 13)
         Me.lblNonTaxAmt.Name = "lblNonTaxAmt"
-        Me.lblNonTaxAmt.Size = New System.Drawing.Size(120, CSPer)
+        Me.lblNonTaxAmt.Size = New System.Drawing.Size(120, 25)
         Me.lblNonTaxAmt.TabIndex = 72
         Me.lblNonTaxAmt.Text = "0.00"
         Me.lblNonTaxAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -540,16 +540,16 @@ Partial Class frmPurchase
         Me.lblNetAmt1.AutoSize = True
         Me.lblNetAmt1.Location = New System.Drawing.Point(736, 6)
         Me.lblNetAmt1.Name = "lblNetAmt1"
-        Me.lblNetAmt1.Size = New System.Drawing.Size(63, DisPer)
+        Me.lblNetAmt1.Size = New System.Drawing.Size(63, 13)
         Me.lblNetAmt1.TabIndex = 73
         Me.lblNetAmt1.Text = "Net Amount"
         '
         'lblNetAmt
         '
         Me.lblNetAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblNetAmt.Location = New System.Drawing.Point(707, DisPer)
+        Me.lblNetAmt.Location = New System.Drawing.Point(707, 13)
         Me.lblNetAmt.Name = "lblNetAmt"
-        Me.lblNetAmt.Size = New System.Drawing.Size(120, CSPer)
+        Me.lblNetAmt.Size = New System.Drawing.Size(120, 25)
         Me.lblNetAmt.TabIndex = 74
         Me.lblNetAmt.Text = "0.00"
         Me.lblNetAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -559,16 +559,16 @@ Partial Class frmPurchase
         Me.lblFree1.AutoSize = True
         Me.lblFree1.Location = New System.Drawing.Point(152, 7)
         Me.lblFree1.Name = "lblFree1"
-        Me.lblFree1.Size = New System.Drawing.Size(FCAmt, DisPer)
+        Me.lblFree1.Size = New System.Drawing.Size(28, 13)
         Me.lblFree1.TabIndex = 75
         Me.lblFree1.Text = "Free"
         '
         'lblFree
         '
         Me.lblFree.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblFree.Location = New System.Drawing.Point(112, DisPer)
+        Me.lblFree.Location = New System.Drawing.Point(112, 13)
         Me.lblFree.Name = "lblFree"
-        Me.lblFree.Size = New System.Drawing.Size(110, CSPer)
+        Me.lblFree.Size = New System.Drawing.Size(110, 25)
         Me.lblFree.TabIndex = 76
         Me.lblFree.Text = "0.00"
         Me.lblFree.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -579,9 +579,9 @@ Partial Class frmPurchase
         Me.lblSOH1.BackColor = System.Drawing.Color.Black
         Me.lblSOH1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSOH1.ForeColor = System.Drawing.Color.White
-        Me.lblSOH1.Location = New System.Drawing.Point(834, Ntxbl)
+        Me.lblSOH1.Location = New System.Drawing.Point(834, 18)
         Me.lblSOH1.Name = "lblSOH1"
-        Me.lblSOH1.Size = New System.Drawing.Size(Mnf, DisAmt)
+        Me.lblSOH1.Size = New System.Drawing.Size(41, 14)
         Me.lblSOH1.TabIndex = 86
         Me.lblSOH1.Text = "SOH :"
         '
@@ -591,9 +591,9 @@ Partial Class frmPurchase
         Me.lblSOH.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.lblSOH.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSOH.ForeColor = System.Drawing.Color.White
-        Me.lblSOH.Location = New System.Drawing.Point(829, DisPer)
+        Me.lblSOH.Location = New System.Drawing.Point(829, 13)
         Me.lblSOH.Name = "lblSOH"
-        Me.lblSOH.Size = New System.Drawing.Size(150, CSPer)
+        Me.lblSOH.Size = New System.Drawing.Size(150, 25)
         Me.lblSOH.TabIndex = 85
         Me.lblSOH.Text = "0.00"
         Me.lblSOH.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -604,7 +604,7 @@ Partial Class frmPurchase
         Me.txtCustomsDuty.Location = New System.Drawing.Point(141, 73)
         Me.txtCustomsDuty.MaxLength = 9
         Me.txtCustomsDuty.Name = "txtCustomsDuty"
-        Me.txtCustomsDuty.Size = New System.Drawing.Size(100, CAmt)
+        Me.txtCustomsDuty.Size = New System.Drawing.Size(100, 20)
         Me.txtCustomsDuty.TabIndex = 91
         Me.txtCustomsDuty.Text = "0.00"
         Me.txtCustomsDuty.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -615,7 +615,7 @@ Partial Class frmPurchase
         Me.txtFreightCharge.Location = New System.Drawing.Point(141, 73)
         Me.txtFreightCharge.MaxLength = 9
         Me.txtFreightCharge.Name = "txtFreightCharge"
-        Me.txtFreightCharge.Size = New System.Drawing.Size(100, CAmt)
+        Me.txtFreightCharge.Size = New System.Drawing.Size(100, 20)
         Me.txtFreightCharge.TabIndex = 92
         Me.txtFreightCharge.Text = "0.00"
         Me.txtFreightCharge.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -625,7 +625,7 @@ Partial Class frmPurchase
         Me.Label6.AutoSize = True
         Me.Label6.Location = New System.Drawing.Point(139, 57)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(82, DisPer)
+        Me.Label6.Size = New System.Drawing.Size(82, 13)
         Me.Label6.TabIndex = 93
         Me.Label6.Text = "Freight Charge :"
         '
@@ -633,7 +633,7 @@ Partial Class frmPurchase
         '
         Me.txt.Location = New System.Drawing.Point(182, 3)
         Me.txt.Name = "txt"
-        Me.txt.Size = New System.Drawing.Size(50, CAmt)
+        Me.txt.Size = New System.Drawing.Size(50, 20)
         Me.txt.TabIndex = 96
         Me.txt.TabStop = False
         Me.txt.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -644,7 +644,7 @@ Partial Class frmPurchase
         Me.btnPrev.ForeColor = System.Drawing.Color.DimGray
         Me.btnPrev.Location = New System.Drawing.Point(151, 3)
         Me.btnPrev.Name = "btnPrev"
-        Me.btnPrev.Size = New System.Drawing.Size(NetAmt, CAmt)
+        Me.btnPrev.Size = New System.Drawing.Size(30, 20)
         Me.btnPrev.TabIndex = 95
         Me.btnPrev.TabStop = False
         Me.btnPrev.Text = "<"
@@ -657,7 +657,7 @@ Partial Class frmPurchase
         Me.btnNext.ForeColor = System.Drawing.Color.DimGray
         Me.btnNext.Location = New System.Drawing.Point(233, 3)
         Me.btnNext.Name = "btnNext"
-        Me.btnNext.Size = New System.Drawing.Size(NetAmt, CAmt)
+        Me.btnNext.Size = New System.Drawing.Size(30, 20)
         Me.btnNext.TabIndex = 94
         Me.btnNext.TabStop = False
         Me.btnNext.Text = ">"
@@ -669,25 +669,25 @@ Partial Class frmPurchase
         Me.Label9.AutoSize = True
         Me.Label9.Location = New System.Drawing.Point(141, 73)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(78, DisPer)
+        Me.Label9.Size = New System.Drawing.Size(78, 13)
         Me.Label9.TabIndex = 97
         Me.Label9.Text = "Customs Duty :"
         '
         'Label11
         '
         Me.Label11.AutoSize = True
-        Me.Label11.Location = New System.Drawing.Point(375, GroAmt)
+        Me.Label11.Location = New System.Drawing.Point(375, 12)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(51, DisPer)
+        Me.Label11.Size = New System.Drawing.Size(51, 13)
         Me.Label11.TabIndex = 105
         Me.Label11.Text = "Cess Amt"
         '
         'lblCessAmt
         '
         Me.lblCessAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblCessAmt.Location = New System.Drawing.Point(349, Ntxbl)
+        Me.lblCessAmt.Location = New System.Drawing.Point(349, 18)
         Me.lblCessAmt.Name = "lblCessAmt"
-        Me.lblCessAmt.Size = New System.Drawing.Size(110, CSPer)
+        Me.lblCessAmt.Size = New System.Drawing.Size(110, 25)
         Me.lblCessAmt.TabIndex = 104
         Me.lblCessAmt.Text = "0.00"
         Me.lblCessAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -695,18 +695,18 @@ Partial Class frmPurchase
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(Mnf, DisPer)
+        Me.Label10.Location = New System.Drawing.Point(41, 13)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(53, DisPer)
+        Me.Label10.Size = New System.Drawing.Size(53, 13)
         Me.Label10.TabIndex = 103
         Me.Label10.Text = "IGST Amt"
         '
         'lblIGSTAmt
         '
         Me.lblIGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblIGSTAmt.Location = New System.Drawing.Point(9, Ntxbl)
+        Me.lblIGSTAmt.Location = New System.Drawing.Point(9, 18)
         Me.lblIGSTAmt.Name = "lblIGSTAmt"
-        Me.lblIGSTAmt.Size = New System.Drawing.Size(110, CSPer)
+        Me.lblIGSTAmt.Size = New System.Drawing.Size(110, 25)
         Me.lblIGSTAmt.TabIndex = 102
         Me.lblIGSTAmt.Text = "0.00"
         Me.lblIGSTAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -714,18 +714,18 @@ Partial Class frmPurchase
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(265, MRP)
+        Me.Label8.Location = New System.Drawing.Point(265, 11)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(57, DisPer)
+        Me.Label8.Size = New System.Drawing.Size(57, 13)
         Me.Label8.TabIndex = 100
         Me.Label8.Text = "SGST Amt"
         '
         'lblSGSTAmt
         '
         Me.lblSGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblSGSTAmt.Location = New System.Drawing.Point(235, Ntxbl)
+        Me.lblSGSTAmt.Location = New System.Drawing.Point(235, 18)
         Me.lblSGSTAmt.Name = "lblSGSTAmt"
-        Me.lblSGSTAmt.Size = New System.Drawing.Size(110, CSPer)
+        Me.lblSGSTAmt.Size = New System.Drawing.Size(110, 25)
         Me.lblSGSTAmt.TabIndex = 101
         Me.lblSGSTAmt.Text = "0.00"
         Me.lblSGSTAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -733,18 +733,18 @@ Partial Class frmPurchase
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(153, MRP)
+        Me.Label7.Location = New System.Drawing.Point(153, 11)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(57, DisPer)
+        Me.Label7.Size = New System.Drawing.Size(57, 13)
         Me.Label7.TabIndex = 98
         Me.Label7.Text = "CGST Amt"
         '
         'lblCGSTAmt
         '
         Me.lblCGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblCGSTAmt.Location = New System.Drawing.Point(123, Ntxbl)
+        Me.lblCGSTAmt.Location = New System.Drawing.Point(123, 18)
         Me.lblCGSTAmt.Name = "lblCGSTAmt"
-        Me.lblCGSTAmt.Size = New System.Drawing.Size(110, CSPer)
+        Me.lblCGSTAmt.Size = New System.Drawing.Size(110, 25)
         Me.lblCGSTAmt.TabIndex = 99
         Me.lblCGSTAmt.Text = "0.00"
         Me.lblCGSTAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -757,16 +757,16 @@ Partial Class frmPurchase
         Me.cboState.Items.AddRange(New Object() {"Jammu and Kashmir - 1", "Himachal Pradesh - 2", "Punjab - 3", "Chandigarh - 4", "Uttarakhand - 5", "Haryana - 6", "Delhi - 7", "Rajasthan - 8", "Uttar Pradesh - 9", "Bihar - 10", "Sikkim - 11", "Arunachal Pradesh - 12", "Nagaland - 13", "Manipur - 14", "Mizoram - 15", "Tripura - 16", "Meghalaya - 17", "Assam - 18", "West Bengal - 19", "Jharkhand - 20", "Odisha - 21", "Chattisgarh - 22", "Madhya Pradesh - 23", "Gujarat - 24", "Daman and diu - 25", "Dadra and nagar haveli - 26", "Maharashtra - 27", "Andhra pradesh(before division) - 28", "Karnataka" & Global.Microsoft.VisualBasic.ChrW(9) & "- 29", "Goa - 30", "Lakshwadeep - 31", "Kerala - 32", "Tamil nadu - 33", "Puducherry - 34", "Andaman and nicobar islands - 35", "Telangana - 36", "Andhra pradesh (new) - 37"})
         Me.cboState.Location = New System.Drawing.Point(329, 3)
         Me.cboState.Name = "cboState"
-        Me.cboState.Size = New System.Drawing.Size(100, SAmt)
+        Me.cboState.Size = New System.Drawing.Size(100, 22)
         Me.cboState.TabIndex = 106
         Me.cboState.Visible = False
         '
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(421, NetAmt)
+        Me.Label5.Location = New System.Drawing.Point(421, 30)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(56, DisPer)
+        Me.Label5.Size = New System.Drawing.Size(56, 13)
         Me.Label5.TabIndex = 108
         Me.Label5.Text = "Bill Type : "
         '
@@ -779,7 +779,7 @@ Partial Class frmPurchase
         Me.cboBillType.Items.AddRange(New Object() {"NONE", "GSTR1 B2B", "GSTR1 B2CL", "GSTR1 B2CS"})
         Me.cboBillType.Location = New System.Drawing.Point(422, 46)
         Me.cboBillType.Name = "cboBillType"
-        Me.cboBillType.Size = New System.Drawing.Size(100, SAmt)
+        Me.cboBillType.Size = New System.Drawing.Size(100, 22)
         Me.cboBillType.TabIndex = 107
         '
         'tabFooter
@@ -830,7 +830,7 @@ Partial Class frmPurchase
         Me.tabGeneral.Controls.Add(Me.lblAmount1)
         Me.tabGeneral.Controls.Add(Me.lblGrossAmt1)
         Me.tabGeneral.Controls.Add(Me.txtCustomsDuty)
-        Me.tabGeneral.Location = New System.Drawing.Point(4, SAmt)
+        Me.tabGeneral.Location = New System.Drawing.Point(4, 22)
         Me.tabGeneral.Name = "tabGeneral"
         Me.tabGeneral.Padding = New System.Windows.Forms.Padding(3)
         Me.tabGeneral.Size = New System.Drawing.Size(987, 110)
@@ -850,7 +850,7 @@ Partial Class frmPurchase
         Me.tabTax.Controls.Add(Me.Label11)
         Me.tabTax.Controls.Add(Me.lblIGSTAmt)
         Me.tabTax.Controls.Add(Me.lblCessAmt)
-        Me.tabTax.Location = New System.Drawing.Point(4, SAmt)
+        Me.tabTax.Location = New System.Drawing.Point(4, 22)
         Me.tabTax.Name = "tabTax"
         Me.tabTax.Padding = New System.Windows.Forms.Padding(3)
         Me.tabTax.Size = New System.Drawing.Size(987, 110)
@@ -861,9 +861,9 @@ Partial Class frmPurchase
         'Label13
         '
         Me.Label13.AutoSize = True
-        Me.Label13.Location = New System.Drawing.Point(475, MRP)
+        Me.Label13.Location = New System.Drawing.Point(475, 11)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(77, DisPer)
+        Me.Label13.Size = New System.Drawing.Size(77, 13)
         Me.Label13.TabIndex = 107
         Me.Label13.Text = "Flood CessAmt"
         Me.Label13.Visible = False
@@ -871,9 +871,9 @@ Partial Class frmPurchase
         'lblFloodCessAmt
         '
         Me.lblFloodCessAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblFloodCessAmt.Location = New System.Drawing.Point(461, Ntxbl)
+        Me.lblFloodCessAmt.Location = New System.Drawing.Point(461, 18)
         Me.lblFloodCessAmt.Name = "lblFloodCessAmt"
-        Me.lblFloodCessAmt.Size = New System.Drawing.Size(110, CSPer)
+        Me.lblFloodCessAmt.Size = New System.Drawing.Size(110, 25)
         Me.lblFloodCessAmt.TabIndex = 106
         Me.lblFloodCessAmt.Text = "0.00"
         Me.lblFloodCessAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -884,7 +884,7 @@ Partial Class frmPurchase
         Me.tabSettings.Controls.Add(Me.chkAutoPrint)
         Me.tabSettings.Controls.Add(Me.lblPrinter)
         Me.tabSettings.Controls.Add(Me.cboPrinter)
-        Me.tabSettings.Location = New System.Drawing.Point(4, SAmt)
+        Me.tabSettings.Location = New System.Drawing.Point(4, 22)
         Me.tabSettings.Name = "tabSettings"
         Me.tabSettings.Padding = New System.Windows.Forms.Padding(3)
         Me.tabSettings.Size = New System.Drawing.Size(987, 110)
@@ -897,7 +897,7 @@ Partial Class frmPurchase
         Me.chkAutoPrint.AutoSize = True
         Me.chkAutoPrint.Location = New System.Drawing.Point(107, 66)
         Me.chkAutoPrint.Name = "chkAutoPrint"
-        Me.chkAutoPrint.Size = New System.Drawing.Size(72, txbl)
+        Me.chkAutoPrint.Size = New System.Drawing.Size(72, 17)
         Me.chkAutoPrint.TabIndex = 91
         Me.chkAutoPrint.Text = "Auto Print"
         Me.chkAutoPrint.UseVisualStyleBackColor = True
@@ -907,17 +907,17 @@ Partial Class frmPurchase
         Me.lblPrinter.AutoSize = True
         Me.lblPrinter.Location = New System.Drawing.Point(59, 43)
         Me.lblPrinter.Name = "lblPrinter"
-        Me.lblPrinter.Size = New System.Drawing.Size(43, DisPer)
-        Me.lblPrinter.TabIndex = PInc
+        Me.lblPrinter.Size = New System.Drawing.Size(43, 13)
+        Me.lblPrinter.TabIndex = 31
         Me.lblPrinter.Text = "Printer :"
         '
         'cboPrinter
         '
         Me.cboPrinter.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPrinter.FormattingEnabled = True
-        Me.cboPrinter.Location = New System.Drawing.Point(107, BBD)
+        Me.cboPrinter.Location = New System.Drawing.Point(107, 39)
         Me.cboPrinter.Name = "cboPrinter"
-        Me.cboPrinter.Size = New System.Drawing.Size(146, SPer)
+        Me.cboPrinter.Size = New System.Drawing.Size(146, 21)
         Me.cboPrinter.TabIndex = 3
         '
         'frmPurchase

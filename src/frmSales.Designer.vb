@@ -131,12 +131,12 @@ Partial Class frmSales
         '
         Me.grdMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ResetMenuItem})
         Me.grdMenu.Name = "grdMenu"
-        Me.grdMenu.Size = New System.Drawing.Size(103, CSPer)
+        Me.grdMenu.Size = New System.Drawing.Size(103, 26)
         '
         'ResetMenuItem
         '
         Me.ResetMenuItem.Name = "ResetMenuItem"
-        Me.ResetMenuItem.Size = New System.Drawing.Size(102, SPer)
+        Me.ResetMenuItem.Size = New System.Drawing.Size(102, 22)
         Me.ResetMenuItem.Text = "Reset"
         '
         'dtpDate
@@ -145,17 +145,17 @@ Partial Class frmSales
         Me.dtpDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpDate.Location = New System.Drawing.Point(111, 46)
         Me.dtpDate.Name = "dtpDate"
-        Me.dtpDate.Size = New System.Drawing.Size(100, CPer)
+        Me.dtpDate.Size = New System.Drawing.Size(100, 20)
         Me.dtpDate.TabIndex = 3
         Me.ToolTip.SetToolTip(Me.dtpDate, "Invoice Date [Bill Date]")
-        Me.dtpDate.Value = New Date(2009, groAmt, SPer, 0, 0, 0, 0)
+        Me.dtpDate.Value = New Date(2009, 12, 22, 0, 0, 0, 0)
         '
         'txtInvNo
         '
         Me.txtInvNo.Location = New System.Drawing.Point(7, 46)
         Me.txtInvNo.Name = "txtInvNo"
         Me.txtInvNo.ReadOnly = True
-        Me.txtInvNo.Size = New System.Drawing.Size(100, CPer)
+        Me.txtInvNo.Size = New System.Drawing.Size(100, 20)
         Me.txtInvNo.TabIndex = 1
         '
         'cboMOP
@@ -165,103 +165,103 @@ Partial Class frmSales
         Me.cboMOP.Items.AddRange(New Object() {"Cash", "Credit", "Mixed"})
         Me.cboMOP.Location = New System.Drawing.Point(216, 46)
         Me.cboMOP.Name = "cboMOP"
-        Me.cboMOP.Size = New System.Drawing.Size(100, CAmt)
+        Me.cboMOP.Size = New System.Drawing.Size(100, 21)
         Me.cboMOP.TabIndex = 5
         Me.ToolTip.SetToolTip(Me.cboMOP, "Mode of Payment [Cash/Credit]")
         '
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(7, TaxAmt)
+        Me.Label1.Location = New System.Drawing.Point(7, 30)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(42, DisPer)
+        Me.Label1.Size = New System.Drawing.Size(42, 13)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "InvNo :"
         '
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(110, TaxAmt)
+        Me.Label2.Location = New System.Drawing.Point(110, 30)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(CCAmt, DisPer)
+        Me.Label2.Size = New System.Drawing.Size(36, 13)
         Me.Label2.TabIndex = 2
         Me.Label2.Text = "Date :"
         '
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(217, TaxAmt)
+        Me.Label4.Location = New System.Drawing.Point(217, 30)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(Exp, DisPer)
+        Me.Label4.Size = New System.Drawing.Size(37, 13)
         Me.Label4.TabIndex = 4
         Me.Label4.Text = "MOP :"
         '
         'lblParty
         '
         Me.lblParty.AutoSize = True
-        Me.lblParty.Location = New System.Drawing.Point(542, TaxAmt)
+        Me.lblParty.Location = New System.Drawing.Point(542, 30)
         Me.lblParty.Name = "lblParty"
-        Me.lblParty.Size = New System.Drawing.Size(57, DisPer)
-        Me.lblParty.TabIndex = CRat
+        Me.lblParty.Size = New System.Drawing.Size(57, 13)
+        Me.lblParty.TabIndex = 10
         Me.lblParty.Text = "Customer :"
         '
         'lblTaxAmt
         '
         Me.lblTaxAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblTaxAmt.Location = New System.Drawing.Point(593, DisPer)
+        Me.lblTaxAmt.Location = New System.Drawing.Point(593, 13)
         Me.lblTaxAmt.Name = "lblTaxAmt"
-        Me.lblTaxAmt.Size = New System.Drawing.Size(110, IAmt)
-        Me.lblTaxAmt.TabIndex = DisAmt
+        Me.lblTaxAmt.Size = New System.Drawing.Size(110, 25)
+        Me.lblTaxAmt.TabIndex = 14
         Me.lblTaxAmt.Text = "0.00"
         Me.lblTaxAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
         'lblQty
         '
         Me.lblQty.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblQty.Location = New System.Drawing.Point(7, DisPer)
+        Me.lblQty.Location = New System.Drawing.Point(7, 13)
         Me.lblQty.Name = "lblQty"
-        Me.lblQty.Size = New System.Drawing.Size(110, IAmt)
-        Me.lblQty.TabIndex = CSPer
+        Me.lblQty.Size = New System.Drawing.Size(110, 25)
+        Me.lblQty.TabIndex = 26
         Me.lblQty.Text = "0.00"
         Me.lblQty.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
         'lblTaxableAmt
         '
         Me.lblTaxableAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblTaxableAmt.Location = New System.Drawing.Point(471, DisPer)
+        Me.lblTaxableAmt.Location = New System.Drawing.Point(471, 13)
         Me.lblTaxableAmt.Name = "lblTaxableAmt"
-        Me.lblTaxableAmt.Size = New System.Drawing.Size(120, IAmt)
-        Me.lblTaxableAmt.TabIndex = txbl
+        Me.lblTaxableAmt.Size = New System.Drawing.Size(120, 25)
+        Me.lblTaxableAmt.TabIndex = 18
         Me.lblTaxableAmt.Text = "0.00"
         Me.lblTaxableAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
         'lblNonTaxAmt
         '
         Me.lblNonTaxAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblNonTaxAmt.Location = New System.Drawing.Point(350, DisPer)
+        Me.lblNonTaxAmt.Location = New System.Drawing.Point(350, 13)
         Me.lblNonTaxAmt.Name = "lblNonTaxAmt"
-        Me.lblNonTaxAmt.Size = New System.Drawing.Size(120, IAmt)
-        Me.lblNonTaxAmt.TabIndex = CPer
+        Me.lblNonTaxAmt.Size = New System.Drawing.Size(120, 25)
+        Me.lblNonTaxAmt.TabIndex = 20
         Me.lblNonTaxAmt.Text = "0.00"
         Me.lblNonTaxAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
         'lblItemDiscount
         '
         Me.lblItemDiscount.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblItemDiscount.Location = New System.Drawing.Point(229, DisPer)
+        Me.lblItemDiscount.Location = New System.Drawing.Point(229, 13)
         Me.lblItemDiscount.Name = "lblItemDiscount"
-        Me.lblItemDiscount.Size = New System.Drawing.Size(120, IAmt)
-        Me.lblItemDiscount.TabIndex = SPer
+        Me.lblItemDiscount.Size = New System.Drawing.Size(120, 25)
+        Me.lblItemDiscount.TabIndex = 22
         Me.lblItemDiscount.Text = "0.00"
         Me.lblItemDiscount.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
         'lblGrossAmt
         '
         Me.lblGrossAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblGrossAmt.Location = New System.Drawing.Point(229, DisPer)
+        Me.lblGrossAmt.Location = New System.Drawing.Point(229, 13)
         Me.lblGrossAmt.Name = "lblGrossAmt"
-        Me.lblGrossAmt.Size = New System.Drawing.Size(120, IAmt)
-        Me.lblGrossAmt.TabIndex = IPer
+        Me.lblGrossAmt.Size = New System.Drawing.Size(120, 25)
+        Me.lblGrossAmt.TabIndex = 24
         Me.lblGrossAmt.Text = "0.00"
         Me.lblGrossAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
@@ -272,32 +272,32 @@ Partial Class frmSales
         Me.lblTotal1.ForeColor = System.Drawing.Color.White
         Me.lblTotal1.Location = New System.Drawing.Point(299, 58)
         Me.lblTotal1.Name = "lblTotal1"
-        Me.lblTotal1.Size = New System.Drawing.Size(382, TPer)
-        Me.lblTotal1.TabIndex = NetAmt
+        Me.lblTotal1.Size = New System.Drawing.Size(382, 39)
+        Me.lblTotal1.TabIndex = 31
         '
         'cboSalesMan
         '
         Me.cboSalesMan.FormattingEnabled = True
         Me.cboSalesMan.Location = New System.Drawing.Point(7, 84)
         Me.cboSalesMan.Name = "cboSalesMan"
-        Me.cboSalesMan.Size = New System.Drawing.Size(131, CAmt)
-        Me.cboSalesMan.TabIndex = TaxAmt
+        Me.cboSalesMan.Size = New System.Drawing.Size(131, 21)
+        Me.cboSalesMan.TabIndex = 30
         '
         'txtNarration
         '
         Me.txtNarration.Location = New System.Drawing.Point(7, 593)
         Me.txtNarration.MaxLength = 150
         Me.txtNarration.Name = "txtNarration"
-        Me.txtNarration.Size = New System.Drawing.Size(986, CPer)
-        Me.txtNarration.TabIndex = KOT
+        Me.txtNarration.Size = New System.Drawing.Size(986, 20)
+        Me.txtNarration.TabIndex = 38
         '
         'lblNarration
         '
         Me.lblNarration.AutoSize = True
         Me.lblNarration.Location = New System.Drawing.Point(461, 576)
         Me.lblNarration.Name = "lblNarration"
-        Me.lblNarration.Size = New System.Drawing.Size(80, DisPer)
-        Me.lblNarration.TabIndex = TPer
+        Me.lblNarration.Size = New System.Drawing.Size(80, 13)
+        Me.lblNarration.TabIndex = 39
         Me.lblNarration.Text = "<< Narration >>"
         '
         'lblSalesMan
@@ -305,8 +305,8 @@ Partial Class frmSales
         Me.lblSalesMan.AutoSize = True
         Me.lblSalesMan.Location = New System.Drawing.Point(5, 67)
         Me.lblSalesMan.Name = "lblSalesMan"
-        Me.lblSalesMan.Size = New System.Drawing.Size(60, DisPer)
-        Me.lblSalesMan.TabIndex = FCAmt
+        Me.lblSalesMan.Size = New System.Drawing.Size(60, 13)
+        Me.lblSalesMan.TabIndex = 29
         Me.lblSalesMan.Text = "SalesMan :"
         '
         'txtDiscount
@@ -315,8 +315,8 @@ Partial Class frmSales
         Me.txtDiscount.Location = New System.Drawing.Point(881, 63)
         Me.txtDiscount.MaxLength = 9
         Me.txtDiscount.Name = "txtDiscount"
-        Me.txtDiscount.Size = New System.Drawing.Size(96, CPer)
-        Me.txtDiscount.TabIndex = CCPer
+        Me.txtDiscount.Size = New System.Drawing.Size(96, 20)
+        Me.txtDiscount.TabIndex = 35
         Me.txtDiscount.Text = "0.00"
         Me.txtDiscount.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -325,8 +325,8 @@ Partial Class frmSales
         Me.lblDiscount.AutoSize = True
         Me.lblDiscount.Location = New System.Drawing.Point(774, 67)
         Me.lblDiscount.Name = "lblDiscount"
-        Me.lblDiscount.Size = New System.Drawing.Size(55, DisPer)
-        Me.lblDiscount.TabIndex = BCT
+        Me.lblDiscount.Size = New System.Drawing.Size(55, 13)
+        Me.lblDiscount.TabIndex = 33
         Me.lblDiscount.Text = "Discount :"
         '
         'txtOtherExpense
@@ -335,8 +335,8 @@ Partial Class frmSales
         Me.txtOtherExpense.Location = New System.Drawing.Point(833, 42)
         Me.txtOtherExpense.MaxLength = 9
         Me.txtOtherExpense.Name = "txtOtherExpense"
-        Me.txtOtherExpense.Size = New System.Drawing.Size(144, CPer)
-        Me.txtOtherExpense.TabIndex = taxInc
+        Me.txtOtherExpense.Size = New System.Drawing.Size(144, 20)
+        Me.txtOtherExpense.TabIndex = 32
         Me.txtOtherExpense.Text = "0.00"
         Me.txtOtherExpense.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -345,8 +345,8 @@ Partial Class frmSales
         Me.lblOtherExpense.AutoSize = True
         Me.lblOtherExpense.Location = New System.Drawing.Point(746, 45)
         Me.lblOtherExpense.Name = "lblOtherExpense"
-        Me.lblOtherExpense.Size = New System.Drawing.Size(83, DisPer)
-        Me.lblOtherExpense.TabIndex = NetAmt
+        Me.lblOtherExpense.Size = New System.Drawing.Size(83, 13)
+        Me.lblOtherExpense.TabIndex = 31
         Me.lblOtherExpense.Text = "Other Expense :"
         '
         'lblFree1
@@ -354,8 +354,8 @@ Partial Class frmSales
         Me.lblFree1.AutoSize = True
         Me.lblFree1.Location = New System.Drawing.Point(158, 6)
         Me.lblFree1.Name = "lblFree1"
-        Me.lblFree1.Size = New System.Drawing.Size(FCPer, DisPer)
-        Me.lblFree1.TabIndex = Des
+        Me.lblFree1.Size = New System.Drawing.Size(28, 13)
+        Me.lblFree1.TabIndex = 15
         Me.lblFree1.Text = "Free"
         '
         'lblNonTaxAmt1
@@ -363,8 +363,8 @@ Partial Class frmSales
         Me.lblNonTaxAmt1.AutoSize = True
         Me.lblNonTaxAmt1.Location = New System.Drawing.Point(377, 7)
         Me.lblNonTaxAmt1.Name = "lblNonTaxAmt1"
-        Me.lblNonTaxAmt1.Size = New System.Drawing.Size(68, DisPer)
-        Me.lblNonTaxAmt1.TabIndex = Ntxbl
+        Me.lblNonTaxAmt1.Size = New System.Drawing.Size(68, 13)
+        Me.lblNonTaxAmt1.TabIndex = 19
         Me.lblNonTaxAmt1.Text = "Non Taxable"
         '
         'lblTaxableAmt1
@@ -372,8 +372,8 @@ Partial Class frmSales
         Me.lblTaxableAmt1.AutoSize = True
         Me.lblTaxableAmt1.Location = New System.Drawing.Point(509, 7)
         Me.lblTaxableAmt1.Name = "lblTaxableAmt1"
-        Me.lblTaxableAmt1.Size = New System.Drawing.Size(45, DisPer)
-        Me.lblTaxableAmt1.TabIndex = Amt
+        Me.lblTaxableAmt1.Size = New System.Drawing.Size(45, 13)
+        Me.lblTaxableAmt1.TabIndex = 17
         Me.lblTaxableAmt1.Text = "Taxable"
         '
         'lblItemDiscount1
@@ -381,8 +381,8 @@ Partial Class frmSales
         Me.lblItemDiscount1.AutoSize = True
         Me.lblItemDiscount1.Location = New System.Drawing.Point(252, 6)
         Me.lblItemDiscount1.Name = "lblItemDiscount1"
-        Me.lblItemDiscount1.Size = New System.Drawing.Size(72, DisPer)
-        Me.lblItemDiscount1.TabIndex = CAmt
+        Me.lblItemDiscount1.Size = New System.Drawing.Size(72, 13)
+        Me.lblItemDiscount1.TabIndex = 21
         Me.lblItemDiscount1.Text = "Item Discount"
         '
         'lblGrossAmt1
@@ -390,8 +390,8 @@ Partial Class frmSales
         Me.lblGrossAmt1.AutoSize = True
         Me.lblGrossAmt1.Location = New System.Drawing.Point(252, 6)
         Me.lblGrossAmt1.Name = "lblGrossAmt1"
-        Me.lblGrossAmt1.Size = New System.Drawing.Size(73, DisPer)
-        Me.lblGrossAmt1.TabIndex = SAmt
+        Me.lblGrossAmt1.Size = New System.Drawing.Size(73, 13)
+        Me.lblGrossAmt1.TabIndex = 23
         Me.lblGrossAmt1.Text = "Gross Amount"
         '
         'lblTaxAmt1
@@ -399,8 +399,8 @@ Partial Class frmSales
         Me.lblTaxAmt1.AutoSize = True
         Me.lblTaxAmt1.Location = New System.Drawing.Point(617, 6)
         Me.lblTaxAmt1.Name = "lblTaxAmt1"
-        Me.lblTaxAmt1.Size = New System.Drawing.Size(64, DisPer)
-        Me.lblTaxAmt1.TabIndex = DisPer
+        Me.lblTaxAmt1.Size = New System.Drawing.Size(64, 13)
+        Me.lblTaxAmt1.TabIndex = 13
         Me.lblTaxAmt1.Text = "Tax Amount"
         '
         'lblQty1
@@ -408,17 +408,17 @@ Partial Class frmSales
         Me.lblQty1.AutoSize = True
         Me.lblQty1.Location = New System.Drawing.Point(40, 7)
         Me.lblQty1.Name = "lblQty1"
-        Me.lblQty1.Size = New System.Drawing.Size(46, DisPer)
-        Me.lblQty1.TabIndex = IAmt
+        Me.lblQty1.Size = New System.Drawing.Size(46, 13)
+        Me.lblQty1.TabIndex = 25
         Me.lblQty1.Text = "Quantity"
         '
         'lblNetAmt
         '
         Me.lblNetAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblNetAmt.Location = New System.Drawing.Point(704, DisPer)
+        Me.lblNetAmt.Location = New System.Drawing.Point(704, 13)
         Me.lblNetAmt.Name = "lblNetAmt"
-        Me.lblNetAmt.Size = New System.Drawing.Size(120, IAmt)
-        Me.lblNetAmt.TabIndex = FCPer
+        Me.lblNetAmt.Size = New System.Drawing.Size(120, 25)
+        Me.lblNetAmt.TabIndex = 28
         Me.lblNetAmt.Text = "0.00"
         Me.lblNetAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
@@ -427,8 +427,8 @@ Partial Class frmSales
         Me.lblNetAmt1.AutoSize = True
         Me.lblNetAmt1.Location = New System.Drawing.Point(730, 6)
         Me.lblNetAmt1.Name = "lblNetAmt1"
-        Me.lblNetAmt1.Size = New System.Drawing.Size(63, DisPer)
-        Me.lblNetAmt1.TabIndex = CSAmt
+        Me.lblNetAmt1.Size = New System.Drawing.Size(63, 13)
+        Me.lblNetAmt1.TabIndex = 27
         Me.lblNetAmt1.Text = "Net Amount"
         '
         'lblTotal
@@ -439,7 +439,7 @@ Partial Class frmSales
         Me.lblTotal.ForeColor = System.Drawing.Color.White
         Me.lblTotal.Location = New System.Drawing.Point(303, 62)
         Me.lblTotal.Name = "lblTotal"
-        Me.lblTotal.Size = New System.Drawing.Size(375, BCT)
+        Me.lblTotal.Size = New System.Drawing.Size(375, 33)
         Me.lblTotal.TabIndex = 0
         Me.lblTotal.Text = "0.00"
         Me.lblTotal.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -452,8 +452,8 @@ Partial Class frmSales
         Me.cboParty.FormattingEnabled = True
         Me.cboParty.Location = New System.Drawing.Point(541, 46)
         Me.cboParty.Name = "cboParty"
-        Me.cboParty.Size = New System.Drawing.Size(330, CAmt)
-        Me.cboParty.TabIndex = Rat
+        Me.cboParty.Size = New System.Drawing.Size(330, 21)
+        Me.cboParty.TabIndex = 11
         Me.ToolTip.SetToolTip(Me.cboParty, "NEW PARTY [F3]")
         '
         'txtRoundOff
@@ -462,8 +462,8 @@ Partial Class frmSales
         Me.txtRoundOff.Location = New System.Drawing.Point(833, 84)
         Me.txtRoundOff.MaxLength = 9
         Me.txtRoundOff.Name = "txtRoundOff"
-        Me.txtRoundOff.Size = New System.Drawing.Size(144, CPer)
-        Me.txtRoundOff.TabIndex = Exp
+        Me.txtRoundOff.Size = New System.Drawing.Size(144, 20)
+        Me.txtRoundOff.TabIndex = 37
         Me.txtRoundOff.Text = "0.00"
         Me.txtRoundOff.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -472,8 +472,8 @@ Partial Class frmSales
         Me.lblRoundOff.AutoSize = True
         Me.lblRoundOff.Location = New System.Drawing.Point(767, 88)
         Me.lblRoundOff.Name = "lblRoundOff"
-        Me.lblRoundOff.Size = New System.Drawing.Size(62, DisPer)
-        Me.lblRoundOff.TabIndex = CCAmt
+        Me.lblRoundOff.Size = New System.Drawing.Size(62, 13)
+        Me.lblRoundOff.TabIndex = 36
         Me.lblRoundOff.Text = "Round Off :"
         '
         'txtDisPer
@@ -482,8 +482,8 @@ Partial Class frmSales
         Me.txtDisPer.Location = New System.Drawing.Point(833, 63)
         Me.txtDisPer.MaxLength = 5
         Me.txtDisPer.Name = "txtDisPer"
-        Me.txtDisPer.Size = New System.Drawing.Size(47, CPer)
-        Me.txtDisPer.TabIndex = HSN
+        Me.txtDisPer.Size = New System.Drawing.Size(47, 20)
+        Me.txtDisPer.TabIndex = 34
         Me.txtDisPer.Text = "0.00"
         Me.txtDisPer.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
@@ -504,7 +504,7 @@ Partial Class frmSales
         Me.grd.Cols = 40
         Me.grd.ContextMenuStrip = Me.grdMenu
         Me.grd.DefaultFont = New System.Drawing.Font("Tahoma", 9.0!)
-        Me.grd.DefaultRowHeight = CType(CAmt, Short)
+        Me.grd.DefaultRowHeight = CType(21, Short)
         Me.grd.DisplayRowArrow = True
         Me.grd.DisplayRowNumber = True
         Me.grd.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -515,7 +515,7 @@ Partial Class frmSales
         Me.grd.NullText = ""
         Me.grd.Rows = 2
         Me.grd.Size = New System.Drawing.Size(986, 359)
-        Me.grd.TabIndex = groAmt
+        Me.grd.TabIndex = 12
         Me.ToolTip.SetToolTip(Me.grd, "NEW ITEM [F3],ROW DELETE [F8]")
         Me.grd.UncheckedImage = CType(resources.GetObject("grd.UncheckedImage"), System.Drawing.Bitmap)
         '
@@ -524,7 +524,7 @@ Partial Class frmSales
         Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.SaveToolStripButton, Me.ToolStripSeparator1, Me.PrintToolStripButton, Me.PrintPreviewToolStripButton, Me.ToolStripSeparator2, Me.HelpToolStripButton})
         Me.ToolStrip.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip.Name = "ToolStrip"
-        Me.ToolStrip.Size = New System.Drawing.Size(1002, IAmt)
+        Me.ToolStrip.Size = New System.Drawing.Size(1002, 25)
         Me.ToolStrip.TabIndex = 40
         Me.ToolStrip.Text = "ToolStrip"
         '
@@ -534,7 +534,7 @@ Partial Class frmSales
         Me.NewToolStripButton.Image = CType(resources.GetObject("NewToolStripButton.Image"), System.Drawing.Image)
         Me.NewToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.NewToolStripButton.Name = "NewToolStripButton"
-        Me.NewToolStripButton.Size = New System.Drawing.Size(SAmt, SPer)
+        Me.NewToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.NewToolStripButton.Text = "New"
         '
         'SaveToolStripButton
@@ -543,14 +543,14 @@ Partial Class frmSales
         Me.SaveToolStripButton.Image = CType(resources.GetObject("SaveToolStripButton.Image"), System.Drawing.Image)
         Me.SaveToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.SaveToolStripButton.Name = "SaveToolStripButton"
-        Me.SaveToolStripButton.Size = New System.Drawing.Size(SAmt, SPer)
+        Me.SaveToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.SaveToolStripButton.Text = "Save"
         Me.SaveToolStripButton.ToolTipText = "Save [F2]"
         '
         'ToolStripSeparator1
         '
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
-        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, IAmt)
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 25)
         '
         'PrintToolStripButton
         '
@@ -558,7 +558,7 @@ Partial Class frmSales
         Me.PrintToolStripButton.Image = CType(resources.GetObject("PrintToolStripButton.Image"), System.Drawing.Image)
         Me.PrintToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.PrintToolStripButton.Name = "PrintToolStripButton"
-        Me.PrintToolStripButton.Size = New System.Drawing.Size(SAmt, SPer)
+        Me.PrintToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.PrintToolStripButton.Text = "Print"
         '
         'PrintPreviewToolStripButton
@@ -567,13 +567,13 @@ Partial Class frmSales
         Me.PrintPreviewToolStripButton.Image = CType(resources.GetObject("PrintPreviewToolStripButton.Image"), System.Drawing.Image)
         Me.PrintPreviewToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.PrintPreviewToolStripButton.Name = "PrintPreviewToolStripButton"
-        Me.PrintPreviewToolStripButton.Size = New System.Drawing.Size(SAmt, SPer)
+        Me.PrintPreviewToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.PrintPreviewToolStripButton.Text = "Print Preview"
         '
         'ToolStripSeparator2
         '
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
-        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, IAmt)
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 25)
         '
         'HelpToolStripButton
         '
@@ -581,7 +581,7 @@ Partial Class frmSales
         Me.HelpToolStripButton.Image = CType(resources.GetObject("HelpToolStripButton.Image"), System.Drawing.Image)
         Me.HelpToolStripButton.ImageTransparentColor = System.Drawing.Color.Black
         Me.HelpToolStripButton.Name = "HelpToolStripButton"
-        Me.HelpToolStripButton.Size = New System.Drawing.Size(SAmt, SPer)
+        Me.HelpToolStripButton.Size = New System.Drawing.Size(23, 22)
         Me.HelpToolStripButton.Text = "Help"
         '
         'chkAutoPrint
@@ -589,9 +589,9 @@ Partial Class frmSales
         Me.chkAutoPrint.AutoSize = True
         Me.chkAutoPrint.Checked = True
         Me.chkAutoPrint.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkAutoPrint.Location = New System.Drawing.Point(102, DisAmt)
+        Me.chkAutoPrint.Location = New System.Drawing.Point(102, 14)
         Me.chkAutoPrint.Name = "chkAutoPrint"
-        Me.chkAutoPrint.Size = New System.Drawing.Size(47, Amt)
+        Me.chkAutoPrint.Size = New System.Drawing.Size(47, 17)
         Me.chkAutoPrint.TabIndex = 2
         Me.chkAutoPrint.Text = "Print"
         Me.chkAutoPrint.UseVisualStyleBackColor = True
@@ -599,9 +599,9 @@ Partial Class frmSales
         'chkPrintPreview
         '
         Me.chkPrintPreview.AutoSize = True
-        Me.chkPrintPreview.Location = New System.Drawing.Point(158, DisAmt)
+        Me.chkPrintPreview.Location = New System.Drawing.Point(158, 14)
         Me.chkPrintPreview.Name = "chkPrintPreview"
-        Me.chkPrintPreview.Size = New System.Drawing.Size(64, Amt)
+        Me.chkPrintPreview.Size = New System.Drawing.Size(64, 17)
         Me.chkPrintPreview.TabIndex = 1
         Me.chkPrintPreview.Text = "Preview"
         Me.chkPrintPreview.UseVisualStyleBackColor = True
@@ -614,7 +614,7 @@ Partial Class frmSales
         Me.gbxPrintDesign.Controls.Add(Me.cboPrinter)
         Me.gbxPrintDesign.Controls.Add(Me.cboPrintScheme)
         Me.gbxPrintDesign.Controls.Add(Me.btnPrintDesign)
-        Me.gbxPrintDesign.Location = New System.Drawing.Point(CAmt, 4)
+        Me.gbxPrintDesign.Location = New System.Drawing.Point(21, 4)
         Me.gbxPrintDesign.Name = "gbxPrintDesign"
         Me.gbxPrintDesign.Size = New System.Drawing.Size(265, 96)
         Me.gbxPrintDesign.TabIndex = 42
@@ -625,8 +625,8 @@ Partial Class frmSales
         Me.lblPrinter.AutoSize = True
         Me.lblPrinter.Location = New System.Drawing.Point(55, 67)
         Me.lblPrinter.Name = "lblPrinter"
-        Me.lblPrinter.Size = New System.Drawing.Size(43, DisPer)
-        Me.lblPrinter.TabIndex = TaxAmt
+        Me.lblPrinter.Size = New System.Drawing.Size(43, 13)
+        Me.lblPrinter.TabIndex = 30
         Me.lblPrinter.Text = "Printer :"
         '
         'cboPrinter
@@ -634,7 +634,7 @@ Partial Class frmSales
         Me.cboPrinter.FormattingEnabled = True
         Me.cboPrinter.Location = New System.Drawing.Point(102, 63)
         Me.cboPrinter.Name = "cboPrinter"
-        Me.cboPrinter.Size = New System.Drawing.Size(146, CAmt)
+        Me.cboPrinter.Size = New System.Drawing.Size(146, 21)
         Me.cboPrinter.TabIndex = 2
         '
         'cboPrintScheme
@@ -642,16 +642,16 @@ Partial Class frmSales
         Me.cboPrintScheme.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPrintScheme.FormattingEnabled = True
         Me.cboPrintScheme.Items.AddRange(New Object() {"Thermal Print", "STANDARD", "Line Print"})
-        Me.cboPrintScheme.Location = New System.Drawing.Point(102, CCPer)
+        Me.cboPrintScheme.Location = New System.Drawing.Point(102, 35)
         Me.cboPrintScheme.Name = "cboPrintScheme"
-        Me.cboPrintScheme.Size = New System.Drawing.Size(146, CAmt)
+        Me.cboPrintScheme.Size = New System.Drawing.Size(146, 21)
         Me.cboPrintScheme.TabIndex = 1
         '
         'btnPrintDesign
         '
-        Me.btnPrintDesign.Location = New System.Drawing.Point(16, HSN)
+        Me.btnPrintDesign.Location = New System.Drawing.Point(16, 34)
         Me.btnPrintDesign.Name = "btnPrintDesign"
-        Me.btnPrintDesign.Size = New System.Drawing.Size(81, SAmt)
+        Me.btnPrintDesign.Size = New System.Drawing.Size(81, 23)
         Me.btnPrintDesign.TabIndex = 0
         Me.btnPrintDesign.Text = "Print Design"
         Me.btnPrintDesign.UseVisualStyleBackColor = True
@@ -659,9 +659,9 @@ Partial Class frmSales
         'lblFree
         '
         Me.lblFree.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblFree.Location = New System.Drawing.Point(118, DisPer)
+        Me.lblFree.Location = New System.Drawing.Point(118, 13)
         Me.lblFree.Name = "lblFree"
-        Me.lblFree.Size = New System.Drawing.Size(110, IAmt)
+        Me.lblFree.Size = New System.Drawing.Size(110, 25)
         Me.lblFree.TabIndex = 16
         Me.lblFree.Text = "0.00"
         Me.lblFree.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -669,9 +669,9 @@ Partial Class frmSales
         'lblAmount
         '
         Me.lblAmount.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblAmount.Location = New System.Drawing.Point(350, DisPer)
+        Me.lblAmount.Location = New System.Drawing.Point(350, 13)
         Me.lblAmount.Name = "lblAmount"
-        Me.lblAmount.Size = New System.Drawing.Size(120, IAmt)
+        Me.lblAmount.Size = New System.Drawing.Size(120, 25)
         Me.lblAmount.TabIndex = 43
         Me.lblAmount.Text = "0.00"
         Me.lblAmount.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -681,7 +681,7 @@ Partial Class frmSales
         Me.lblAmount1.AutoSize = True
         Me.lblAmount1.Location = New System.Drawing.Point(388, 6)
         Me.lblAmount1.Name = "lblAmount1"
-        Me.lblAmount1.Size = New System.Drawing.Size(43, DisPer)
+        Me.lblAmount1.Size = New System.Drawing.Size(43, 13)
         Me.lblAmount1.TabIndex = 44
         Me.lblAmount1.Text = "Amount"
         '
@@ -691,9 +691,9 @@ Partial Class frmSales
         Me.lblSOH.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.lblSOH.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSOH.ForeColor = System.Drawing.Color.White
-        Me.lblSOH.Location = New System.Drawing.Point(826, DisPer)
+        Me.lblSOH.Location = New System.Drawing.Point(826, 13)
         Me.lblSOH.Name = "lblSOH"
-        Me.lblSOH.Size = New System.Drawing.Size(150, IAmt)
+        Me.lblSOH.Size = New System.Drawing.Size(150, 25)
         Me.lblSOH.TabIndex = 83
         Me.lblSOH.Text = "0.00"
         Me.lblSOH.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -704,9 +704,9 @@ Partial Class frmSales
         Me.lblSOH1.BackColor = System.Drawing.Color.Black
         Me.lblSOH1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSOH1.ForeColor = System.Drawing.Color.White
-        Me.lblSOH1.Location = New System.Drawing.Point(830, txbl)
+        Me.lblSOH1.Location = New System.Drawing.Point(830, 18)
         Me.lblSOH1.Name = "lblSOH1"
-        Me.lblSOH1.Size = New System.Drawing.Size(41, DisAmt)
+        Me.lblSOH1.Size = New System.Drawing.Size(41, 14)
         Me.lblSOH1.TabIndex = 84
         Me.lblSOH1.Text = "SOH :"
         '
@@ -715,14 +715,14 @@ Partial Class frmSales
         Me.txtEVchID.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtEVchID.Location = New System.Drawing.Point(209, 5)
         Me.txtEVchID.Name = "txtEVchID"
-        Me.txtEVchID.Size = New System.Drawing.Size(50, CPer)
+        Me.txtEVchID.Size = New System.Drawing.Size(50, 20)
         Me.txtEVchID.TabIndex = 86
         '
         'txt
         '
         Me.txt.Location = New System.Drawing.Point(180, 3)
         Me.txt.Name = "txt"
-        Me.txt.Size = New System.Drawing.Size(50, CPer)
+        Me.txt.Size = New System.Drawing.Size(50, 20)
         Me.txt.TabIndex = 89
         Me.txt.TabStop = False
         Me.txt.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -730,18 +730,18 @@ Partial Class frmSales
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(152, Ntxbl)
+        Me.Label7.Location = New System.Drawing.Point(152, 19)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(57, DisPer)
+        Me.Label7.Size = New System.Drawing.Size(57, 13)
         Me.Label7.TabIndex = 90
         Me.Label7.Text = "CGST Amt"
         '
         'lblCGSTAmt
         '
         Me.lblCGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblCGSTAmt.Location = New System.Drawing.Point(122, CSPer)
+        Me.lblCGSTAmt.Location = New System.Drawing.Point(122, 26)
         Me.lblCGSTAmt.Name = "lblCGSTAmt"
-        Me.lblCGSTAmt.Size = New System.Drawing.Size(110, IAmt)
+        Me.lblCGSTAmt.Size = New System.Drawing.Size(110, 25)
         Me.lblCGSTAmt.TabIndex = 91
         Me.lblCGSTAmt.Text = "0.00"
         Me.lblCGSTAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -749,18 +749,18 @@ Partial Class frmSales
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(264, Ntxbl)
+        Me.Label8.Location = New System.Drawing.Point(264, 19)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(57, DisPer)
+        Me.Label8.Size = New System.Drawing.Size(57, 13)
         Me.Label8.TabIndex = 92
         Me.Label8.Text = "SGST Amt"
         '
         'lblSGSTAmt
         '
         Me.lblSGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblSGSTAmt.Location = New System.Drawing.Point(235, CSPer)
+        Me.lblSGSTAmt.Location = New System.Drawing.Point(235, 26)
         Me.lblSGSTAmt.Name = "lblSGSTAmt"
-        Me.lblSGSTAmt.Size = New System.Drawing.Size(110, IAmt)
+        Me.lblSGSTAmt.Size = New System.Drawing.Size(110, 25)
         Me.lblSGSTAmt.TabIndex = 93
         Me.lblSGSTAmt.Text = "0.00"
         Me.lblSGSTAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -768,9 +768,9 @@ Partial Class frmSales
         'lblIGSTAmt
         '
         Me.lblIGSTAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblIGSTAmt.Location = New System.Drawing.Point(9, CSPer)
+        Me.lblIGSTAmt.Location = New System.Drawing.Point(9, 26)
         Me.lblIGSTAmt.Name = "lblIGSTAmt"
-        Me.lblIGSTAmt.Size = New System.Drawing.Size(110, IAmt)
+        Me.lblIGSTAmt.Size = New System.Drawing.Size(110, 25)
         Me.lblIGSTAmt.TabIndex = 94
         Me.lblIGSTAmt.Text = "0.00"
         Me.lblIGSTAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -778,18 +778,18 @@ Partial Class frmSales
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(TPer, CAmt)
+        Me.Label10.Location = New System.Drawing.Point(39, 21)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(53, DisPer)
+        Me.Label10.Size = New System.Drawing.Size(53, 13)
         Me.Label10.TabIndex = 95
         Me.Label10.Text = "IGST Amt"
         '
         'lblCessAmt
         '
         Me.lblCessAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblCessAmt.Location = New System.Drawing.Point(348, CSPer)
+        Me.lblCessAmt.Location = New System.Drawing.Point(348, 26)
         Me.lblCessAmt.Name = "lblCessAmt"
-        Me.lblCessAmt.Size = New System.Drawing.Size(110, IAmt)
+        Me.lblCessAmt.Size = New System.Drawing.Size(110, 25)
         Me.lblCessAmt.TabIndex = 96
         Me.lblCessAmt.Text = "0.00"
         Me.lblCessAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -797,9 +797,9 @@ Partial Class frmSales
         'Label11
         '
         Me.Label11.AutoSize = True
-        Me.Label11.Location = New System.Drawing.Point(374, CPer)
+        Me.Label11.Location = New System.Drawing.Point(374, 20)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(51, DisPer)
+        Me.Label11.Size = New System.Drawing.Size(51, 13)
         Me.Label11.TabIndex = 97
         Me.Label11.Text = "Cess Amt"
         '
@@ -811,7 +811,7 @@ Partial Class frmSales
         Me.cboState.Items.AddRange(New Object() {"Jammu and Kashmir - 1", "Himachal Pradesh - 2", "Punjab - 3", "Chandigarh - 4", "Uttarakhand - 5", "Haryana - 6", "Delhi - 7", "Rajasthan - 8", "Uttar Pradesh - 9", "Bihar - 10", "Sikkim - 11", "Arunachal Pradesh - 12", "Nagaland - 13", "Manipur - 14", "Mizoram - 15", "Tripura - 16", "Meghalaya - 17", "Assam - 18", "West Bengal - 19", "Jharkhand - 20", "Odisha - 21", "Chattisgarh - 22", "Madhya Pradesh - 23", "Gujarat - 24", "Daman and diu - 25", "Dadra and nagar haveli - 26", "Maharashtra - 27", "Andhra pradesh(before division) - 28", "Karnataka" & vbTab & "- 29", "Goa - 30", "Lakshwadeep - 31", "Kerala - 32", "Tamil nadu - 33", "Puducherry - 34", "Andaman and nicobar islands - 35", "Telangana - 36", "Andhra pradesh (new) - 37"})
         Me.cboState.Location = New System.Drawing.Point(345, 2)
         Me.cboState.Name = "cboState"
-        Me.cboState.Size = New System.Drawing.Size(100, SPer)
+        Me.cboState.Size = New System.Drawing.Size(100, 22)
         Me.cboState.TabIndex = 98
         Me.cboState.Visible = False
         '
@@ -861,7 +861,7 @@ Partial Class frmSales
         Me.tabGeneral.Controls.Add(Me.txtOtherExpense)
         Me.tabGeneral.Controls.Add(Me.lblOtherExpense)
         Me.tabGeneral.Controls.Add(Me.lblGrossAmt1)
-        Me.tabGeneral.Location = New System.Drawing.Point(4, SPer)
+        Me.tabGeneral.Location = New System.Drawing.Point(4, 22)
         Me.tabGeneral.Name = "tabGeneral"
         Me.tabGeneral.Padding = New System.Windows.Forms.Padding(3)
         Me.tabGeneral.Size = New System.Drawing.Size(980, 110)
@@ -874,7 +874,7 @@ Partial Class frmSales
         Me.cboCounter.FormattingEnabled = True
         Me.cboCounter.Location = New System.Drawing.Point(7, 43)
         Me.cboCounter.Name = "cboCounter"
-        Me.cboCounter.Size = New System.Drawing.Size(131, CAmt)
+        Me.cboCounter.Size = New System.Drawing.Size(131, 21)
         Me.cboCounter.TabIndex = 86
         '
         'tabDetails
@@ -900,7 +900,7 @@ Partial Class frmSales
         Me.tabDetails.Controls.Add(Me.lblCGSTAmt)
         Me.tabDetails.Controls.Add(Me.lblSGSTAmt)
         Me.tabDetails.Controls.Add(Me.lblIGSTAmt)
-        Me.tabDetails.Location = New System.Drawing.Point(4, SPer)
+        Me.tabDetails.Location = New System.Drawing.Point(4, 22)
         Me.tabDetails.Name = "tabDetails"
         Me.tabDetails.Padding = New System.Windows.Forms.Padding(3)
         Me.tabDetails.Size = New System.Drawing.Size(980, 110)
@@ -913,40 +913,40 @@ Partial Class frmSales
         Me.chkTakeAway.AutoSize = True
         Me.chkTakeAway.Location = New System.Drawing.Point(399, 72)
         Me.chkTakeAway.Name = "chkTakeAway"
-        Me.chkTakeAway.Size = New System.Drawing.Size(80, Amt)
+        Me.chkTakeAway.Size = New System.Drawing.Size(80, 17)
         Me.chkTakeAway.TabIndex = 153
         Me.chkTakeAway.Text = "Take Away"
         Me.chkTakeAway.UseVisualStyleBackColor = True
         '
         'txtPartyGSTIN
         '
-        Me.txtPartyGSTIN.Location = New System.Drawing.Point(737, Exp)
+        Me.txtPartyGSTIN.Location = New System.Drawing.Point(737, 37)
         Me.txtPartyGSTIN.Name = "txtPartyGSTIN"
-        Me.txtPartyGSTIN.Size = New System.Drawing.Size(100, CPer)
+        Me.txtPartyGSTIN.Size = New System.Drawing.Size(100, 20)
         Me.txtPartyGSTIN.TabIndex = 152
         Me.txtPartyGSTIN.Visible = False
         '
         'txtOrderList
         '
-        Me.txtOrderList.Location = New System.Drawing.Point(737, DisAmt)
+        Me.txtOrderList.Location = New System.Drawing.Point(737, 14)
         Me.txtOrderList.Name = "txtOrderList"
-        Me.txtOrderList.Size = New System.Drawing.Size(100, CPer)
+        Me.txtOrderList.Size = New System.Drawing.Size(100, 20)
         Me.txtOrderList.TabIndex = 151
         Me.txtOrderList.Visible = False
         '
         'txtAddress
         '
-        Me.txtAddress.Location = New System.Drawing.Point(858, Exp)
+        Me.txtAddress.Location = New System.Drawing.Point(858, 37)
         Me.txtAddress.Name = "txtAddress"
-        Me.txtAddress.Size = New System.Drawing.Size(100, CPer)
+        Me.txtAddress.Size = New System.Drawing.Size(100, 20)
         Me.txtAddress.TabIndex = 150
         Me.txtAddress.Visible = False
         '
         'txtTableList
         '
-        Me.txtTableList.Location = New System.Drawing.Point(858, DisAmt)
+        Me.txtTableList.Location = New System.Drawing.Point(858, 14)
         Me.txtTableList.Name = "txtTableList"
-        Me.txtTableList.Size = New System.Drawing.Size(100, CPer)
+        Me.txtTableList.Size = New System.Drawing.Size(100, 20)
         Me.txtTableList.TabIndex = 149
         Me.txtTableList.Visible = False
         '
@@ -955,7 +955,7 @@ Partial Class frmSales
         Me.lblPayMethod.AutoSize = True
         Me.lblPayMethod.Location = New System.Drawing.Point(322, 73)
         Me.lblPayMethod.Name = "lblPayMethod"
-        Me.lblPayMethod.Size = New System.Drawing.Size(NetAmt, DisPer)
+        Me.lblPayMethod.Size = New System.Drawing.Size(31, 13)
         Me.lblPayMethod.TabIndex = 148
         Me.lblPayMethod.Text = "Cash"
         Me.lblPayMethod.Visible = False
@@ -965,7 +965,7 @@ Partial Class frmSales
         Me.lblUPIAmount.AutoSize = True
         Me.lblUPIAmount.Location = New System.Drawing.Point(287, 73)
         Me.lblUPIAmount.Name = "lblUPIAmount"
-        Me.lblUPIAmount.Size = New System.Drawing.Size(FCPer, DisPer)
+        Me.lblUPIAmount.Size = New System.Drawing.Size(28, 13)
         Me.lblUPIAmount.TabIndex = 147
         Me.lblUPIAmount.Text = "0.00"
         Me.lblUPIAmount.Visible = False
@@ -973,9 +973,9 @@ Partial Class frmSales
         'Label13
         '
         Me.Label13.AutoSize = True
-        Me.Label13.Location = New System.Drawing.Point(478, CPer)
+        Me.Label13.Location = New System.Drawing.Point(478, 20)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(77, DisPer)
+        Me.Label13.Size = New System.Drawing.Size(77, 13)
         Me.Label13.TabIndex = 110
         Me.Label13.Text = "Flood CessAmt"
         Me.Label13.Visible = False
@@ -983,9 +983,9 @@ Partial Class frmSales
         'lblFloodCessAmt
         '
         Me.lblFloodCessAmt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblFloodCessAmt.Location = New System.Drawing.Point(461, CSPer)
+        Me.lblFloodCessAmt.Location = New System.Drawing.Point(461, 26)
         Me.lblFloodCessAmt.Name = "lblFloodCessAmt"
-        Me.lblFloodCessAmt.Size = New System.Drawing.Size(110, IAmt)
+        Me.lblFloodCessAmt.Size = New System.Drawing.Size(110, 25)
         Me.lblFloodCessAmt.TabIndex = 109
         Me.lblFloodCessAmt.Text = "0.00"
         Me.lblFloodCessAmt.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -996,7 +996,7 @@ Partial Class frmSales
         Me.lblCardAmount.AutoSize = True
         Me.lblCardAmount.Location = New System.Drawing.Point(81, 73)
         Me.lblCardAmount.Name = "lblCardAmount"
-        Me.lblCardAmount.Size = New System.Drawing.Size(FCPer, DisPer)
+        Me.lblCardAmount.Size = New System.Drawing.Size(28, 13)
         Me.lblCardAmount.TabIndex = 108
         Me.lblCardAmount.Text = "0.00"
         Me.lblCardAmount.Visible = False
@@ -1006,7 +1006,7 @@ Partial Class frmSales
         Me.lblBalance.AutoSize = True
         Me.lblBalance.Location = New System.Drawing.Point(138, 73)
         Me.lblBalance.Name = "lblBalance"
-        Me.lblBalance.Size = New System.Drawing.Size(FCPer, DisPer)
+        Me.lblBalance.Size = New System.Drawing.Size(28, 13)
         Me.lblBalance.TabIndex = 107
         Me.lblBalance.Text = "0.00"
         Me.lblBalance.Visible = False
@@ -1014,9 +1014,9 @@ Partial Class frmSales
         'lblCash
         '
         Me.lblCash.AutoSize = True
-        Me.lblCash.Location = New System.Drawing.Point(Ntxbl, 73)
+        Me.lblCash.Location = New System.Drawing.Point(19, 73)
         Me.lblCash.Name = "lblCash"
-        Me.lblCash.Size = New System.Drawing.Size(FCPer, DisPer)
+        Me.lblCash.Size = New System.Drawing.Size(28, 13)
         Me.lblCash.TabIndex = 106
         Me.lblCash.Text = "0.00"
         Me.lblCash.Visible = False
@@ -1026,7 +1026,7 @@ Partial Class frmSales
         Me.lblBankLedger.AutoSize = True
         Me.lblBankLedger.Location = New System.Drawing.Point(217, 73)
         Me.lblBankLedger.Name = "lblBankLedger"
-        Me.lblBankLedger.Size = New System.Drawing.Size(CCAmt, DisPer)
+        Me.lblBankLedger.Size = New System.Drawing.Size(36, 13)
         Me.lblBankLedger.TabIndex = 98
         Me.lblBankLedger.Tag = "4"
         Me.lblBankLedger.Text = "BANK"
@@ -1038,7 +1038,7 @@ Partial Class frmSales
         Me.tabAdvanced.Controls.Add(Me.Label12)
         Me.tabAdvanced.Controls.Add(Me.cboDeliveryNote)
         Me.tabAdvanced.Controls.Add(Me.Label5)
-        Me.tabAdvanced.Location = New System.Drawing.Point(4, SPer)
+        Me.tabAdvanced.Location = New System.Drawing.Point(4, 22)
         Me.tabAdvanced.Name = "tabAdvanced"
         Me.tabAdvanced.Padding = New System.Windows.Forms.Padding(3)
         Me.tabAdvanced.Size = New System.Drawing.Size(980, 110)
@@ -1051,9 +1051,9 @@ Partial Class frmSales
         Me.cboSalesOrder.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboSalesOrder.FormattingEnabled = True
         Me.cboSalesOrder.Items.AddRange(New Object() {"<NONE>"})
-        Me.cboSalesOrder.Location = New System.Drawing.Point(453, TPer)
+        Me.cboSalesOrder.Location = New System.Drawing.Point(453, 39)
         Me.cboSalesOrder.Name = "cboSalesOrder"
-        Me.cboSalesOrder.Size = New System.Drawing.Size(200, CAmt)
+        Me.cboSalesOrder.Size = New System.Drawing.Size(200, 21)
         Me.cboSalesOrder.TabIndex = 3
         '
         'Label12
@@ -1061,7 +1061,7 @@ Partial Class frmSales
         Me.Label12.AutoSize = True
         Me.Label12.Location = New System.Drawing.Point(381, 43)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(68, DisPer)
+        Me.Label12.Size = New System.Drawing.Size(68, 13)
         Me.Label12.TabIndex = 2
         Me.Label12.Text = "Sales Order :"
         '
@@ -1070,9 +1070,9 @@ Partial Class frmSales
         Me.cboDeliveryNote.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboDeliveryNote.FormattingEnabled = True
         Me.cboDeliveryNote.Items.AddRange(New Object() {"<NONE>"})
-        Me.cboDeliveryNote.Location = New System.Drawing.Point(143, TPer)
+        Me.cboDeliveryNote.Location = New System.Drawing.Point(143, 39)
         Me.cboDeliveryNote.Name = "cboDeliveryNote"
-        Me.cboDeliveryNote.Size = New System.Drawing.Size(200, CAmt)
+        Me.cboDeliveryNote.Size = New System.Drawing.Size(200, 21)
         Me.cboDeliveryNote.TabIndex = 1
         '
         'Label5
@@ -1080,14 +1080,14 @@ Partial Class frmSales
         Me.Label5.AutoSize = True
         Me.Label5.Location = New System.Drawing.Point(62, 43)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(77, DisPer)
+        Me.Label5.Size = New System.Drawing.Size(77, 13)
         Me.Label5.TabIndex = 0
         Me.Label5.Text = "Delivery Note :"
         '
         'tabSettings
         '
         Me.tabSettings.Controls.Add(Me.gbxPrintDesign)
-        Me.tabSettings.Location = New System.Drawing.Point(4, SPer)
+        Me.tabSettings.Location = New System.Drawing.Point(4, 22)
         Me.tabSettings.Name = "tabSettings"
         Me.tabSettings.Padding = New System.Windows.Forms.Padding(3)
         Me.tabSettings.Size = New System.Drawing.Size(980, 110)
@@ -1102,15 +1102,15 @@ Partial Class frmSales
         Me.cboTaxType.Items.AddRange(New Object() {"<NONE>", "GST"})
         Me.cboTaxType.Location = New System.Drawing.Point(321, 46)
         Me.cboTaxType.Name = "cboTaxType"
-        Me.cboTaxType.Size = New System.Drawing.Size(100, CAmt)
+        Me.cboTaxType.Size = New System.Drawing.Size(100, 21)
         Me.cboTaxType.TabIndex = 44
         '
         'lblTaxType
         '
         Me.lblTaxType.AutoSize = True
-        Me.lblTaxType.Location = New System.Drawing.Point(319, TaxAmt)
+        Me.lblTaxType.Location = New System.Drawing.Point(319, 30)
         Me.lblTaxType.Name = "lblTaxType"
-        Me.lblTaxType.Size = New System.Drawing.Size(61, DisPer)
+        Me.lblTaxType.Size = New System.Drawing.Size(61, 13)
         Me.lblTaxType.TabIndex = 43
         Me.lblTaxType.Text = "Tax Type : "
         '
@@ -1123,7 +1123,7 @@ Partial Class frmSales
         Me.cboBillType.Items.AddRange(New Object() {"NONE", "GSTR1 B2B", "GSTR1 B2CL", "GSTR1 B2CS"})
         Me.cboBillType.Location = New System.Drawing.Point(426, 46)
         Me.cboBillType.Name = "cboBillType"
-        Me.cboBillType.Size = New System.Drawing.Size(110, CAmt)
+        Me.cboBillType.Size = New System.Drawing.Size(110, 21)
         Me.cboBillType.TabIndex = 104
         '
         'cboPriceList
@@ -1133,15 +1133,15 @@ Partial Class frmSales
         Me.cboPriceList.FormattingEnabled = True
         Me.cboPriceList.Location = New System.Drawing.Point(542, 46)
         Me.cboPriceList.Name = "cboPriceList"
-        Me.cboPriceList.Size = New System.Drawing.Size(100, CAmt)
+        Me.cboPriceList.Size = New System.Drawing.Size(100, 21)
         Me.cboPriceList.TabIndex = 105
         '
         'lblPriceList
         '
         Me.lblPriceList.AutoSize = True
-        Me.lblPriceList.Location = New System.Drawing.Point(541, TaxAmt)
+        Me.lblPriceList.Location = New System.Drawing.Point(541, 30)
         Me.lblPriceList.Name = "lblPriceList"
-        Me.lblPriceList.Size = New System.Drawing.Size(56, DisPer)
+        Me.lblPriceList.Size = New System.Drawing.Size(56, 13)
         Me.lblPriceList.TabIndex = 106
         Me.lblPriceList.Text = "Price List :"
         '
@@ -1151,15 +1151,15 @@ Partial Class frmSales
         Me.cboTable.FormattingEnabled = True
         Me.cboTable.Location = New System.Drawing.Point(426, 46)
         Me.cboTable.Name = "cboTable"
-        Me.cboTable.Size = New System.Drawing.Size(110, CAmt)
+        Me.cboTable.Size = New System.Drawing.Size(110, 21)
         Me.cboTable.TabIndex = 107
         '
         'lblTable
         '
         Me.lblTable.AutoSize = True
-        Me.lblTable.Location = New System.Drawing.Point(424, TaxAmt)
+        Me.lblTable.Location = New System.Drawing.Point(424, 30)
         Me.lblTable.Name = "lblTable"
-        Me.lblTable.Size = New System.Drawing.Size(43, DisPer)
+        Me.lblTable.Size = New System.Drawing.Size(43, 13)
         Me.lblTable.TabIndex = 108
         Me.lblTable.Text = "Table : "
         '
@@ -1178,9 +1178,9 @@ Partial Class frmSales
         'lblBillType
         '
         Me.lblBillType.AutoSize = True
-        Me.lblBillType.Location = New System.Drawing.Point(424, TaxAmt)
+        Me.lblBillType.Location = New System.Drawing.Point(424, 30)
         Me.lblBillType.Name = "lblBillType"
-        Me.lblBillType.Size = New System.Drawing.Size(53, DisPer)
+        Me.lblBillType.Size = New System.Drawing.Size(53, 13)
         Me.lblBillType.TabIndex = 110
         Me.lblBillType.Text = "Bill Type :"
         '
@@ -1193,7 +1193,7 @@ Partial Class frmSales
         Me.btnPrev.ForeColor = System.Drawing.Color.DimGray
         Me.btnPrev.Location = New System.Drawing.Point(149, 3)
         Me.btnPrev.Name = "btnPrev"
-        Me.btnPrev.Size = New System.Drawing.Size(TaxAmt, CPer)
+        Me.btnPrev.Size = New System.Drawing.Size(30, 20)
         Me.btnPrev.TabIndex = 88
         Me.btnPrev.TabStop = False
         Me.btnPrev.TextAlign = System.Drawing.ContentAlignment.TopLeft
@@ -1208,7 +1208,7 @@ Partial Class frmSales
         Me.btnNext.ForeColor = System.Drawing.Color.DimGray
         Me.btnNext.Location = New System.Drawing.Point(231, 3)
         Me.btnNext.Name = "btnNext"
-        Me.btnNext.Size = New System.Drawing.Size(TaxAmt, CPer)
+        Me.btnNext.Size = New System.Drawing.Size(30, 20)
         Me.btnNext.TabIndex = 87
         Me.btnNext.TabStop = False
         Me.btnNext.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -1218,15 +1218,15 @@ Partial Class frmSales
         '
         Me.txtMobileNo.Location = New System.Drawing.Point(874, 46)
         Me.txtMobileNo.Name = "txtMobileNo"
-        Me.txtMobileNo.Size = New System.Drawing.Size(120, CPer)
+        Me.txtMobileNo.Size = New System.Drawing.Size(120, 20)
         Me.txtMobileNo.TabIndex = 111
         '
         'lblMobileNo
         '
         Me.lblMobileNo.AutoSize = True
-        Me.lblMobileNo.Location = New System.Drawing.Point(872, TaxAmt)
+        Me.lblMobileNo.Location = New System.Drawing.Point(872, 30)
         Me.lblMobileNo.Name = "lblMobileNo"
-        Me.lblMobileNo.Size = New System.Drawing.Size(61, DisPer)
+        Me.lblMobileNo.Size = New System.Drawing.Size(61, 13)
         Me.lblMobileNo.TabIndex = 112
         Me.lblMobileNo.Text = "Mobile No :"
         '
@@ -1235,7 +1235,7 @@ Partial Class frmSales
         Me.lblTokenNo.AutoSize = True
         Me.lblTokenNo.Location = New System.Drawing.Point(286, 7)
         Me.lblTokenNo.Name = "lblTokenNo"
-        Me.lblTokenNo.Size = New System.Drawing.Size(DisPer, DisPer)
+        Me.lblTokenNo.Size = New System.Drawing.Size(13, 13)
         Me.lblTokenNo.TabIndex = 143
         Me.lblTokenNo.Text = "0"
         Me.lblTokenNo.Visible = False
