@@ -98,31 +98,31 @@ Partial Public Class frmFullPOS
                 .Column(TaxAmt).Locked = True
                 .Column(NetAmt).Locked = True
                 .Column(Amt).Locked = True
-                .Column(7).MaxLength = CRat
+                .Column(7).MaxLength = 10
                 .Column(7).Mask = 6
                 .Column(7).DecimalLength = GQtyRound
-                .Column(8).MaxLength = CRat
+                .Column(8).MaxLength = 10
                 .Column(8).Mask = 6
                 .Column(8).DecimalLength = GQtyRound
-                .Column(Rat).MaxLength = CRat
+                .Column(Rat).MaxLength = 10
                 .Column(Rat).Mask = 6
                 .Column(Rat).DecimalLength = GPriceRound
-                .Column(DisPer).MaxLength = CRat
+                .Column(DisPer).MaxLength = 10
                 .Column(DisPer).Mask = 6
                 .Column(DisPer).DecimalLength = GCurrencyRound
-                .Column(DisAmt).MaxLength = CRat
+                .Column(DisAmt).MaxLength = 10
                 .Column(DisAmt).Mask = 6
                 .Column(DisAmt).DecimalLength = GCurrencyRound
-                .Column(7).Alignment = CRat
-                .Column(8).Alignment = CRat
-                .Column(Rat).Alignment = CRat
-                .Column(6).Alignment = CRat
-                .Column(TaxAmt).Alignment = CRat
-                .Column(DisPer).Alignment = CRat
-                .Column(DisAmt).Alignment = CRat
-                .Column(16).Alignment = CRat
-                .Column(NetAmt).Alignment = CRat
-                .Column(Amt).Alignment = CRat
+                .Column(7).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(8).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Rat).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(6).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(TaxAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(DisPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(DisAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(16).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(NetAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Amt).Alignment = FlexCell.AlignmentEnum.RightCenter
             End With
             With grdKOT
                 .Cell(0, 0).Text = "SlNo"
@@ -149,16 +149,16 @@ Partial Public Class frmFullPOS
                 .Column(3).Locked = True
                 .Column(6).Locked = True
 
-                .Column(4).MaxLength = CRat
+                .Column(4).MaxLength = 10
                 .Column(4).Mask = 6
                 .Column(4).DecimalLength = GQtyRound
-                .Column(5).MaxLength = CRat
+                .Column(5).MaxLength = 10
                 .Column(5).Mask = 6
                 .Column(5).DecimalLength = GPriceRound
 
-                .Column(4).Alignment = CRat
-                .Column(5).Alignment = CRat
-                .Column(6).Alignment = CRat
+                .Column(4).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(5).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(6).Alignment = FlexCell.AlignmentEnum.RightCenter
             End With
 
             cboCounter.Visible = GCounter

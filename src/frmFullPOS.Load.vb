@@ -97,7 +97,7 @@ Partial Public Class frmFullPOS
             btnTable.Text = r.Item("Table").ToString
             btnTable.Tag = r.Item("TableId").ToString
             btnTable.Width = 110
-            btnTable.Height = taxInc
+            btnTable.Height = 30
             btnTable.BackgroundImage = My.Resources.Goldenebtn
             btnTable.BackgroundImageLayout = ImageLayout.Stretch
             btnTable.ForeColor = Color.White
@@ -130,7 +130,7 @@ Partial Public Class frmFullPOS
                 Dim btnMod As New Button
                 btnMod.Text = r.Item("Modifier").ToString
                 btnMod.Width = 100
-                btnMod.Height = taxInc
+                btnMod.Height = 30
                 btnMod.BackgroundImage = My.Resources.DarkBlueBtn
                 btnMod.BackgroundImageLayout = ImageLayout.Stretch
                 btnMod.ForeColor = Color.White
@@ -347,7 +347,7 @@ Partial Public Class frmFullPOS
             btnFloor.Text = r.Item("Table").ToString
             btnFloor.Tag = r.Item("TableId").ToString
             btnFloor.Width = 110
-            btnFloor.Height = taxInc
+            btnFloor.Height = 30
             btnFloor.BackgroundImage = My.Resources.Goldenebtn
             btnFloor.BackgroundImageLayout = ImageLayout.Stretch
             btnFloor.ForeColor = Color.White
@@ -374,7 +374,7 @@ Partial Public Class frmFullPOS
     Sub FloorButton(ByVal Name As String, ByVal Text As String)
         Dim btnFloor As New Button
         btnFloor.Width = 110
-        btnFloor.Height = taxInc
+        btnFloor.Height = 30
         btnFloor.BackgroundImage = My.Resources.Goldenebtn
         btnFloor.BackgroundImageLayout = ImageLayout.Stretch
         btnFloor.ForeColor = Color.White
@@ -436,7 +436,7 @@ Partial Public Class frmFullPOS
             btn.Text = r("InvNo").ToString
             btn.Tag = r("InvId").ToString
             btn.Width = 75
-            btn.Height = taxInc
+            btn.Height = 30
             btn.BackColor = Color.Gray
             btn.ForeColor = Color.White
             btn.FlatStyle = FlatStyle.Flat

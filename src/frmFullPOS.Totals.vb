@@ -108,27 +108,27 @@ Partial Public Class frmFullPOS
             Me.Size = New Size(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height)
             Me.Location = New Drawing.Point(My.Computer.Screen.Bounds.Left, My.Computer.Screen.Bounds.Top)
             If My.Computer.Screen.Bounds.Width > 1024 Then
-                grd.Width += CRat : grdKOT.Width += CRat : txtBatchCode.Width += CRat : txtItemCode.Width += CRat : txtNarration.Width += CRat : clbKOT.Width += CRat : plKOT.Width += CRat : flpFloor.Width += CRat
+                grd.Width += 10 : grdKOT.Width += 10 : txtBatchCode.Width += 10 : txtItemCode.Width += 10 : txtNarration.Width += 10 : clbKOT.Width += 10 : plKOT.Width += 10 : flpFloor.Width += 10
             End If
-            Dim x As Int16 = CShort(grd.Width + CRat)
-            btnSave1.Left = x - btnSave1.Width - CRat : btnPrint.Left = x - btnPrint.Width - CRat
-            lblTotal.Left = CInt(x / 2 - lblTotal.Width / 2) : gbMOP.Left = CInt(x / 2 - gbMOP.Width / 2) : lblTotal.Left -= FCAmt : gbMOP.Left -= FCAmt
-            btnKOT.Left = x - btnKOT.Width - CRat
-            btnPendingBill.Left = x - btnKOT.Width - btnPendingBill.Width - Amt
-            flpTable.Left = x : flpTable.Width = Me.Width - CRat - x : flpCategory.Width = Me.Width - Amt
-            flpItem.Width = Me.Width - x - SPer + 3 : tabDetails.Width = Me.Width - 5 - x : tabDetails.Left = x
+            Dim x As Int16 = CShort(grd.Width + 10)
+            btnSave1.Left = x - btnSave1.Width - 10 : btnPrint.Left = x - btnPrint.Width - 10
+            lblTotal.Left = CInt(x / 2 - lblTotal.Width / 2) : gbMOP.Left = CInt(x / 2 - gbMOP.Width / 2) : lblTotal.Left -= 27 : gbMOP.Left -= 27
+            btnKOT.Left = x - btnKOT.Width - 10
+            btnPendingBill.Left = x - btnKOT.Width - btnPendingBill.Width - 15
+            flpTable.Left = x : flpTable.Width = Me.Width - 10 - x : flpCategory.Width = Me.Width - 15
+            flpItem.Width = Me.Width - x - 20 + 3 : tabDetails.Width = Me.Width - 5 - x : tabDetails.Left = x
             cboParty.Left = x : lblCustomer.Left = x
-            btnClose.Left = Me.Width - btnClose.Width - CRat : btnCustAdd.Left = btnClose.Left - btnCustAdd.Width - 1
-            cboParty.Width = Me.Width - DisAmt - x - btnClose.Width - txtMobileNo.Width - btnCustAdd.Width
-            txtMobileNo.Left = Me.Width - txtMobileNo.Width - btnClose.Width - DisPer - btnCustAdd.Width : lblMobleNo.Left = Me.Width - txtMobileNo.Width - btnClose.Width - DisPer - btnCustAdd.Width
+            btnClose.Left = Me.Width - btnClose.Width - 10 : btnCustAdd.Left = btnClose.Left - btnCustAdd.Width - 1
+            cboParty.Width = Me.Width - 14 - x - btnClose.Width - txtMobileNo.Width - btnCustAdd.Width
+            txtMobileNo.Left = Me.Width - txtMobileNo.Width - btnClose.Width - 13 - btnCustAdd.Width : lblMobleNo.Left = Me.Width - txtMobileNo.Width - btnClose.Width - 13 - btnCustAdd.Width
 
             btnRemove.Left = x - btnRemove.Width - 5
             btnMinus.Left = btnRemove.Left - btnMinus.Width
             btnPLUS.Left = btnMinus.Left - btnPLUS.Width
-            txtItemCode.Width = btnPLUS.Left - CRat
-            txtBatchCode.Width = btnPLUS.Left - CRat
+            txtItemCode.Width = btnPLUS.Left - 10
+            txtBatchCode.Width = btnPLUS.Left - 10
             flp.Left = cboSalesMan.Left : flp.Width = btnClose.Left - cboSalesMan.Left - 5
-            tabDetails.Height = My.Computer.Screen.Bounds.Height - tabDetails.Location.Y - CRat
+            tabDetails.Height = My.Computer.Screen.Bounds.Height - tabDetails.Location.Y - 10
             flpItem.Height = tabDetails.Height - 40
             grd.Height = Me.Height - (grd.Location.Y) - 160
             grdKOT.Height = Me.Height - (grdKOT.Location.Y) - 160
@@ -142,8 +142,8 @@ Partial Public Class frmFullPOS
 
             lblTotal.Location = New Drawing.Point(lblTotal.Location.X, Me.Height - 148)
             gbMOP.Location = New Drawing.Point(gbMOP.Location.X, Me.Height - 105)
-            txtNarration.Location = New Drawing.Point(txtNarration.Location.X, Me.Height - CCAmt)
-            txtNOP.Location = New Drawing.Point(txtNOP.Location.X, Me.Height - CCAmt)
+            txtNarration.Location = New Drawing.Point(txtNarration.Location.X, Me.Height - 34)
+            txtNOP.Location = New Drawing.Point(txtNOP.Location.X, Me.Height - 34)
             lblNOP.Location = New Drawing.Point(lblNOP.Location.X, Me.Height - 50)
             If GFloor = True Then
                 flpCategory.Location = New Drawing.Point(flpCategory.Location.X, flpCategory.Location.Y + 5)
@@ -216,7 +216,7 @@ Partial Public Class frmFullPOS
                     Else
                         Narration1 = cboParty.Text
                     End If
-                    III = IPer
+                    III = 22
                     strSql &= "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) " &
                                    "VALUES(" & AccId & ",'" & txtInvNo.Text.Replace("'", "''") & "','POS','" & dtpDate.Value.Date & "'," & IID & ",'Dr'," & III & ",'" & Particulars & "','" & Narration1.Replace("'", "''") & "'," & Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "'," & ID & "," & Int & ")" & vbCrLf
                     AccId += 1
@@ -227,7 +227,7 @@ Partial Public Class frmFullPOS
             End If
 
             If Val(txtOtherExpense.Text) > 0 Then
-                III = CSAmt
+                III = 25
                 Narration = "OTHER EXPENSE"
                 If cboMOP.Text = "Cash" Or cboMOP.Text = "Mixed" Then
                     Narration1 = Narration

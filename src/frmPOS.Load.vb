@@ -68,7 +68,7 @@ Partial Public Class frmPOS
             btnCategory.Text = dr("Category").ToString
             btnCategory.Tag = dr("CategoryID").ToString
             btnCategory.Width = 110
-            btnCategory.Height = taxInc
+            btnCategory.Height = 30
             btnCategory.BackgroundImage = My.Resources.LightBlueBtn
             btnCategory.BackgroundImageLayout = ImageLayout.Stretch
             btnCategory.ForeColor = Color.White
@@ -87,7 +87,7 @@ Partial Public Class frmPOS
             btnTable.Text = dr("Table").ToString
             btnTable.Tag = dr("TableId").ToString
             btnTable.Width = 110
-            btnTable.Height = taxInc
+            btnTable.Height = 30
             btnTable.BackgroundImage = My.Resources.Goldenebtn
             btnTable.BackgroundImageLayout = ImageLayout.Stretch
             btnTable.ForeColor = Color.White

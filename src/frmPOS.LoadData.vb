@@ -228,51 +228,51 @@ Partial Public Class frmPOS
 
                 ' MaxLength receives the value of CRat, 10 characters, not a column index.
                 ' Changing CRat changes every MaxLength and Alignment below as well.
-                .Column(Qty).MaxLength = CRat
+                .Column(Qty).MaxLength = 10
                 ' Qty and Free take GQtyRound decimals, Rate takes GPriceRound, and the discount
                 ' columns take GCurrencyRound.
                 .Column(Qty).Mask = FlexCell.MaskEnum.Custom
                 .Column(Qty).DecimalLength = GQtyRound
 
-                .Column(Free).MaxLength = CRat
+                .Column(Free).MaxLength = 10
                 .Column(Free).Mask = FlexCell.MaskEnum.Custom
                 .Column(Free).DecimalLength = GQtyRound
-                .Column(Rat).MaxLength = CRat
+                .Column(Rat).MaxLength = 10
                 .Column(Rat).Mask = FlexCell.MaskEnum.Custom
                 .Column(Rat).DecimalLength = GPriceRound
 
-                .Column(DisPer).MaxLength = CRat
+                .Column(DisPer).MaxLength = 10
                 .Column(DisPer).Mask = FlexCell.MaskEnum.Custom
                 .Column(DisPer).DecimalLength = GCurrencyRound
-                .Column(DisAmt).MaxLength = CRat
+                .Column(DisAmt).MaxLength = 10
                 .Column(DisAmt).Mask = FlexCell.MaskEnum.Custom
                 .Column(DisAmt).DecimalLength = GCurrencyRound
 
 
                 ' Alignment also receives CRat's value of 10. Renumbering the CRat column would
                 ' therefore change how all these columns align.
-                .Column(Qty).Alignment = CRat
-                .Column(Free).Alignment = CRat
-                .Column(Rat).Alignment = CRat
-                .Column(MRP).Alignment = CRat
-                .Column(groAmt).Alignment = CRat
-                .Column(CPer).Alignment = CRat
-                .Column(CAmt).Alignment = CRat
-                .Column(SPer).Alignment = CRat
-                .Column(SAmt).Alignment = CRat
-                .Column(IPer).Alignment = CRat
-                .Column(IAmt).Alignment = CRat
-                .Column(CSPer).Alignment = CRat
-                .Column(CSAmt).Alignment = CRat
-                .Column(FCPer).Alignment = CRat
-                .Column(FCAmt).Alignment = CRat
-                .Column(TaxAmt).Alignment = CRat
-                .Column(Amt).Alignment = CRat
-                .Column(DisPer).Alignment = CRat
-                .Column(DisAmt).Alignment = CRat
-                .Column(16).Alignment = CRat
-                .Column(Ntxbl).Alignment = CRat
-                .Column(NetAmt).Alignment = CRat
+                .Column(Qty).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Free).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Rat).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(MRP).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(groAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(SPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(SAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(IPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(IAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CSPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CSAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(FCPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(FCAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(TaxAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Amt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(DisPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(DisAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(16).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Ntxbl).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(NetAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
                 ' The counter picker and its label show only when GCounter is True.
                 cboCounter.Visible = GCounter
                 lblCounter.Visible = GCounter

@@ -127,21 +127,21 @@ Partial Public Class frmPOS
             ' Above 1024 pixels the form is the screen width less 130 (taxInc + 100). Otherwise it
             ' is the screen width less 15 (Amt).
             If My.Computer.Screen.Bounds.Width > 1024 Then
-                Me.Size = New Size(My.Computer.Screen.Bounds.Width - taxInc - 100, Me.Height)
+                Me.Size = New Size(My.Computer.Screen.Bounds.Width - 30 - 100, Me.Height)
             Else
-                Me.Size = New Size(My.Computer.Screen.Bounds.Width - Amt, Me.Height)
+                Me.Size = New Size(My.Computer.Screen.Bounds.Width - 15, Me.Height)
             End If
             ' Everything right of the grid is placed from cWidth, the grid width plus 10.
-            Dim cWidth As Short = grd.Width + CRat
+            Dim cWidth As Short = grd.Width + 10
             clbKOT.Left = cWidth
-            clbKOT.Width = Me.Width - CRat - cWidth
-            flpCategory.Width = Me.Width - cWidth - SPer + 3
-            flpItem.Width = Me.Width - cWidth - SPer + 3
+            clbKOT.Width = Me.Width - 10 - cWidth
+            flpCategory.Width = Me.Width - cWidth - 20 + 3
+            flpItem.Width = Me.Width - cWidth - 20 + 3
             tabDetails.Width = Me.Width - 5 - cWidth
             tabDetails.Left = cWidth
 
             cboParty.Left = cWidth
-            cboParty.Width = Me.Width - CRat - cWidth
+            cboParty.Width = Me.Width - 10 - cWidth
 
             If My.Computer.Screen.Bounds.Width > 1024 Then
                 ' Centers the form on frmMain, shifted left by 60 or 10 and up by 45.
@@ -213,7 +213,7 @@ Partial Public Class frmPOS
                     If cboMOP.Text = "Cash" Or cboMOP.Text = "Mixed" Then Particular1 = Particular Else Particular1 = Replace(cboParty.Text, "'", "''")
                     ' IPer doubles as the ledger ID for GST, so changing the grid constant moves
                     ' the tax posting too.
-                    sales = IPer
+                    sales = 22
                     MaxID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                     ' The tax pair is posted only when the tax type is GST and the tax amount is
                     ' above zero.
@@ -228,7 +228,7 @@ Partial Public Class frmPOS
             ' nothing.
             If Val(txtOtherExpense.Text) > 0 Then
                 ' CSAmt doubles as the ledger ID for other expense.
-                sales = CSAmt
+                sales = 25
                 Particular = "OTHER EXPENSE"
                 If cboMOP.Text = "Cash" Or cboMOP.Text = "Mixed" Then Particular1 = Particular Else Particular1 = Replace(cboParty.Text, "'", "''")
                 MaxID = obj.GetMaxID("[AccountID]", "[tblAccounts]")

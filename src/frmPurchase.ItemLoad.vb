@@ -134,27 +134,27 @@ Partial Public Class frmPurchase
                 .Column(27).Locked = True
                 .Column(28).Locked = True
 
-                .Column(6).MaxLength = Rat
+                .Column(6).MaxLength = 10
                 .Column(6).Mask = CType(6, MaskEnum)
                 .Column(6).DecimalLength = GQtyRound
 
-                .Column(7).MaxLength = Rat
+                .Column(7).MaxLength = 10
                 .Column(7).Mask = CType(6, MaskEnum)
                 .Column(7).DecimalLength = GQtyRound
 
-                .Column(8).MaxLength = Rat
+                .Column(8).MaxLength = 10
                 .Column(8).Mask = CType(6, MaskEnum)
                 .Column(8).DecimalLength = GPriceRound
 
-                .Column(10).MaxLength = Rat
+                .Column(10).MaxLength = 10
                 .Column(10).Mask = CType(6, MaskEnum)
                 .Column(10).DecimalLength = GPriceRound
 
-                .Column(13).MaxLength = Rat
+                .Column(13).MaxLength = 10
                 .Column(13).Mask = CType(6, MaskEnum)
                 .Column(13).DecimalLength = GCurrencyRound
 
-                .Column(14).MaxLength = Rat
+                .Column(14).MaxLength = 10
                 .Column(14).Mask = CType(6, MaskEnum)
                 .Column(14).DecimalLength = GCurrencyRound
 
@@ -271,7 +271,7 @@ Partial Public Class frmPurchase
             End If
             ' Stock on hand is always placed after the last visible total label.
             lblSOH.Location = New Point(X, Y)
-            lblSOH1.Location = New Point(X + 5, Ntxbl)
+            lblSOH1.Location = New Point(X + 5, 18)
             lblGrossAmt1.BringToFront()
             lblAmount1.BringToFront()
         End With

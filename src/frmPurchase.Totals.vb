@@ -151,25 +151,25 @@ Partial Public Class frmPurchase
             If My.Computer.Screen.Bounds.Width > 1024 Then
                 ' EXD, Ntxbl, CAmt and NetAmt serve here as pixel offsets. For example, a
                 ' 1366-wide screen gives a form width of 1366 - 30 - 100 = 1236.
-                Me.Size = New Size(My.Computer.Screen.Bounds.Width - NetAmt - 100, Me.Height)
+                Me.Size = New Size(My.Computer.Screen.Bounds.Width - 30 - 100, Me.Height)
             Else
-                Me.Size = New Size(My.Computer.Screen.Bounds.Width - EXD, Me.Height)
+                Me.Size = New Size(My.Computer.Screen.Bounds.Width - 15, Me.Height)
             End If
 
-            grd.Size = New Size(Me.Width - CAmt, grd.Size.Height)
-            cboParty.Width = Me.Width - cboParty.Location.X - EXD
-            tabFooter.Size = New Size(Me.Width - Ntxbl, tabFooter.Height)
-            txtNarration.Width = Me.Width - txtNarration.Location.X - EXD
+            grd.Size = New Size(Me.Width - 20, grd.Size.Height)
+            cboParty.Width = Me.Width - cboParty.Location.X - 15
+            tabFooter.Size = New Size(Me.Width - 18, tabFooter.Height)
+            txtNarration.Width = Me.Width - txtNarration.Location.X - 15
 
             ' The footer boxes are aligned to the right edge, NetAmt pixels in from it. The labels
             ' sit to their left.
-            txtOtherExpense.Left = Me.Width - txtOtherExpense.Width - NetAmt
-            txtRoundOff.Left = Me.Width - txtRoundOff.Width - NetAmt
-            txtDiscount.Left = Me.Width - txtDiscount.Width - NetAmt
-            txtDiscountPer.Left = Me.Width - txtDiscount.Width - txtDiscountPer.Width - NetAmt - 3
-            lblOtherExpense.Left = Me.Width - lblOtherExpense.Width - txtOtherExpense.Width - NetAmt
-            lblDiscount.Left = Me.Width - lblDiscount.Width - txtOtherExpense.Width - NetAmt
-            lblRoundOff.Left = Me.Width - lblRoundOff.Width - txtOtherExpense.Width - NetAmt
+            txtOtherExpense.Left = Me.Width - txtOtherExpense.Width - 30
+            txtRoundOff.Left = Me.Width - txtRoundOff.Width - 30
+            txtDiscount.Left = Me.Width - txtDiscount.Width - 30
+            txtDiscountPer.Left = Me.Width - txtDiscount.Width - txtDiscountPer.Width - 30 - 3
+            lblOtherExpense.Left = Me.Width - lblOtherExpense.Width - txtOtherExpense.Width - 30
+            lblDiscount.Left = Me.Width - lblDiscount.Width - txtOtherExpense.Width - 30
+            lblRoundOff.Left = Me.Width - lblRoundOff.Width - txtOtherExpense.Width - 30
             lblNarration.Left = (Me.Width / 2) - (lblNarration.Width / 2)
             lblTotal.Left = (Me.Width / 2) - (lblTotal.Width / 2)
             lblTotal1.Left = (Me.Width / 2) - (lblTotal1.Width / 2)
@@ -261,7 +261,7 @@ Partial Public Class frmPurchase
                     If cboMOP.Text = "Cash" Then AccountID = 3 Else AccountID = CInt(CType(cboParty.SelectedItem, ValueDescriptionPair).Value)
                     ' IPer, PInc and NBc appear in this file only as the DrLID for the GST,
                     ' freight and customs rows.
-                    AccountName = IPer
+                    AccountName = 23
                 End If
                 AccountHead = "GST PAID"
                 If cboMOP.Text = "Cash" Then AccountNameC = AccountHead Else AccountNameC = cboParty.Text
@@ -294,7 +294,7 @@ Partial Public Class frmPurchase
                 If VchType = "Purchase" Then
                     '------------FRIEGHT CHARGES Amount Dr---------------
                     If cboMOP.Text = "Cash" Then AccountID = 3 Else AccountID = CInt(CType(cboParty.SelectedItem, ValueDescriptionPair).Value)
-                    AccountName = PInc
+                    AccountName = 31
                 End If
                 AccountHead = "FREIGHT CHARGES"
                 If cboMOP.Text = "Cash" Then AccountNameC = AccountHead Else AccountNameC = cboParty.Text
@@ -328,7 +328,7 @@ Partial Public Class frmPurchase
                 If VchType = "Purchase" Then
                     '------------CUSTOMS DUTY Amount Dr---------------
                     If cboMOP.Text = "Cash" Then AccountID = 3 Else AccountID = CInt(CType(cboParty.SelectedItem, ValueDescriptionPair).Value)
-                    AccountName = NBc
+                    AccountName = 33
                 End If
                 AccountHead = "CUSTOMS DUTY"
                 If cboMOP.Text = "Cash" Then AccountNameC = AccountHead Else AccountNameC = cboParty.Text

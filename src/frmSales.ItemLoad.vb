@@ -135,42 +135,42 @@ Partial Public Class frmSales
                 .Column(TaxAmt).Locked = True
                 .Column(NetAmt).Locked = True
 
-                .Column(Qty).MaxLength = CRat
+                .Column(Qty).MaxLength = 10
                 .Column(Qty).Mask = MaskEnum.Numeric
                 .Column(Qty).DecimalLength = GQtyRound
-                .Column(Free).MaxLength = CRat
+                .Column(Free).MaxLength = 10
                 .Column(Free).Mask = MaskEnum.Numeric
                 .Column(Free).DecimalLength = GQtyRound
-                .Column(Rat).MaxLength = CRat
+                .Column(Rat).MaxLength = 10
                 .Column(Rat).Mask = MaskEnum.Numeric
                 .Column(Rat).DecimalLength = GPriceRound
-                .Column(DisPer).MaxLength = CRat
+                .Column(DisPer).MaxLength = 10
                 .Column(DisPer).Mask = MaskEnum.Numeric
                 .Column(DisPer).DecimalLength = GCurrencyRound
-                .Column(DisAmt).MaxLength = CRat
+                .Column(DisAmt).MaxLength = 10
                 .Column(DisAmt).Mask = MaskEnum.Numeric
                 .Column(DisAmt).DecimalLength = GCurrencyRound
 
-                .Column(Qty).Alignment = CRat
-                .Column(Free).Alignment = CRat
-                .Column(Rat).Alignment = CRat
-                .Column(MRP).Alignment = CRat
-                .Column(groAmt).Alignment = CRat
-                .Column(CPer).Alignment = CRat
-                .Column(CAmt).Alignment = CRat
-                .Column(SPer).Alignment = CRat
-                .Column(SAmt).Alignment = CRat
-                .Column(IPer).Alignment = CRat
-                .Column(IAmt).Alignment = CRat
-                .Column(CSPer).Alignment = CRat
-                .Column(CSAmt).Alignment = CRat
-                .Column(TaxAmt).Alignment = CRat
-                .Column(Amt).Alignment = CRat
-                .Column(DisPer).Alignment = CRat
-                .Column(DisAmt).Alignment = CRat
-                .Column(txbl).Alignment = CRat
-                .Column(Ntxbl).Alignment = CRat
-                .Column(NetAmt).Alignment = CRat
+                .Column(Qty).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Free).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Rat).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(MRP).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(groAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(SPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(SAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(IPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(IAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CSPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CSAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(TaxAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Amt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(DisPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(DisAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(txbl).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Ntxbl).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(NetAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
             End With
 
             lblPriceList.Visible = GPriceList
@@ -284,7 +284,7 @@ Partial Public Class frmSales
         End If
 
         lblSOH.Location = New System.Drawing.Point(intX, intY)
-        lblSOH1.Location = New System.Drawing.Point(intX + 5, txbl)
+        lblSOH1.Location = New System.Drawing.Point(intX + 5, 18)
         lblGrossAmt1.BringToFront()
         lblAmount1.BringToFront()
     End Sub

@@ -138,30 +138,30 @@ Partial Public Class frmSales
         ' The form size comes from the screen bounds, with a different margin on screens over 1024
         ' pixels wide.
         If My.Computer.Screen.Bounds.Width > 1024 Then
-            Me.Size = New Size(My.Computer.Screen.Bounds.Width - TaxAmt - 100, My.Computer.Screen.Bounds.Height - 120)
+            Me.Size = New Size(My.Computer.Screen.Bounds.Width - 30 - 100, My.Computer.Screen.Bounds.Height - 120)
         Else
-            Me.Size = New Size(My.Computer.Screen.Bounds.Width - CRat, My.Computer.Screen.Bounds.Height - 120)
+            Me.Size = New Size(My.Computer.Screen.Bounds.Width - 10, My.Computer.Screen.Bounds.Height - 120)
         End If
-        clbKOT.Width = Me.Width - clbKOT.Location.X - Des
-        grd.Size = New Size(Me.Width - CPer, grd.Size.Height)
-        cboParty.Width = Me.Width - cboParty.Location.X - txbl - txtMobileNo.Width
+        clbKOT.Width = Me.Width - clbKOT.Location.X - 15
+        grd.Size = New Size(Me.Width - 20, grd.Size.Height)
+        cboParty.Width = Me.Width - cboParty.Location.X - 18 - txtMobileNo.Width
         ' The mobile number box and label follow the party box's new width, 3 pixels to its right.
         txtMobileNo.Location = New Point(cboParty.Location.X + cboParty.Width + 3, txtMobileNo.Location.Y)
         lblMobileNo.Location = New Point(cboParty.Location.X + cboParty.Width + 3, lblMobileNo.Location.Y)
 
-        If GPriceList Then cboParty.Width = Me.Width - cboParty.Location.X - txbl - txtMobileNo.Width
+        If GPriceList Then cboParty.Width = Me.Width - cboParty.Location.X - 18 - txtMobileNo.Width
 
-        tabFooter.Size = New Size(Me.Width - txbl, tabFooter.Height)
-        txtNarration.Width = Me.Width - txtNarration.Location.X - Des
+        tabFooter.Size = New Size(Me.Width - 18, tabFooter.Height)
+        txtNarration.Width = Me.Width - txtNarration.Location.X - 15
 
-        txtOtherExpense.Left = Me.Width - txtOtherExpense.Width - TaxAmt
-        txtRoundOff.Left = Me.Width - txtRoundOff.Width - TaxAmt
-        txtDiscount.Left = Me.Width - txtDiscount.Width - TaxAmt
-        txtDisPer.Left = Me.Width - txtDiscount.Width - txtDisPer.Width - TaxAmt - 1
+        txtOtherExpense.Left = Me.Width - txtOtherExpense.Width - 30
+        txtRoundOff.Left = Me.Width - txtRoundOff.Width - 30
+        txtDiscount.Left = Me.Width - txtDiscount.Width - 30
+        txtDisPer.Left = Me.Width - txtDiscount.Width - txtDisPer.Width - 30 - 1
 
-        lblOtherExpense.Left = Me.Width - lblOtherExpense.Width - txtOtherExpense.Width - TaxAmt
-        lblDiscount.Left = Me.Width - lblDiscount.Width - txtOtherExpense.Width - TaxAmt
-        lblRoundOff.Left = Me.Width - lblRoundOff.Width - txtOtherExpense.Width - TaxAmt
+        lblOtherExpense.Left = Me.Width - lblOtherExpense.Width - txtOtherExpense.Width - 30
+        lblDiscount.Left = Me.Width - lblDiscount.Width - txtOtherExpense.Width - 30
+        lblRoundOff.Left = Me.Width - lblRoundOff.Width - txtOtherExpense.Width - 30
 
         lblNarration.Left = ((Me.Width / 2) - (lblNarration.Width / 2))
         lblTotal.Left = ((Me.Width / 2) - (lblTotal.Width / 2))
@@ -170,7 +170,7 @@ Partial Public Class frmSales
         ' The footer is laid out bottom up: narration from the form's bottom, its label above it,
         ' the tab above the label, then the grid stretches down to the tab. Each step uses the one
         ' before, so the order matters.
-        txtNarration.Top = Me.Height - txtNarration.Height - CCPer
+        txtNarration.Top = Me.Height - txtNarration.Height - 35
         lblNarration.Top = txtNarration.Top - lblNarration.Height - 2
 
         tabFooter.Top = lblNarration.Top - tabFooter.Height - 2
@@ -316,7 +316,7 @@ Partial Public Class frmSales
                         Part = Replace(cboParty.Text, "'", "''")
                     End If
 
-                    CrLID = SPer
+                    CrLID = 22
 
                     strTmp1 = "INSERT INTO [tblAccounts] " & _
                         "([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) " & _
@@ -342,7 +342,7 @@ Partial Public Class frmSales
 
             ' A zero or negative other expense posts nothing.
             If Val(txtOtherExpense.Text) > 0 Then
-                CrLID = IAmt
+                CrLID = 25
                 LName = "OTHER EXPENSE"
 
                 If cboMOP.Text = "Cash" Or cboMOP.Text = "Mixed" Then

@@ -161,8 +161,8 @@ Partial Public Class frmStockJournal
                 .Column(CPer).Width = 60
                 .Column(SPer).Width = 60
                 .Column(CSPer).Width = 60
-                .Column(SRP).Width = CCAmt
-                .Column(MEP).Width = CCAmt
+                .Column(SRP).Width = 40
+                .Column(MEP).Width = 40
                 .Column(FCPer).Width = 90
                 .Column(FCAmt).Width = 90
                 ' With barcodes, the batch code column is shown and the item code cell is locked.
@@ -216,63 +216,63 @@ Partial Public Class frmStockJournal
                 .Column(TaxAmt).Locked = True
                 .Column(NetAmt).Locked = True
 
-                .Column(6).MaxLength = PRate
+                .Column(6).MaxLength = 10
                 .Column(6).Mask = MaskEnum.Numeric
                 .Column(6).DecimalLength = GQtyRound
-                .Column(7).MaxLength = PRate
+                .Column(7).MaxLength = 10
                 .Column(7).Mask = MaskEnum.Numeric
                 .Column(7).DecimalLength = GQtyRound
-                .Column(DisPer).MaxLength = PRate
+                .Column(DisPer).MaxLength = 10
                 .Column(DisPer).Mask = MaskEnum.Numeric
                 .Column(DisPer).DecimalLength = GCurrencyRound
-                .Column(DisAmt).MaxLength = PRate
+                .Column(DisAmt).MaxLength = 10
                 .Column(DisAmt).Mask = MaskEnum.Numeric
                 .Column(DisAmt).DecimalLength = GCurrencyRound
-                .Column(8).MaxLength = PRate
+                .Column(8).MaxLength = 10
                 .Column(8).Mask = MaskEnum.Numeric
                 .Column(8).DecimalLength = GQtyRound
-                .Column(9).MaxLength = PRate
+                .Column(9).MaxLength = 10
                 .Column(9).Mask = MaskEnum.Numeric
                 .Column(9).DecimalLength = GQtyRound
-                .Column(PRate).MaxLength = PRate
+                .Column(PRate).MaxLength = 10
                 .Column(PRate).Mask = MaskEnum.Numeric
                 .Column(PRate).DecimalLength = GPriceRound
-                .Column(SRate).MaxLength = PRate
+                .Column(SRate).MaxLength = 10
                 .Column(SRate).Mask = MaskEnum.Numeric
                 .Column(SRate).DecimalLength = GPriceRound
-                .Column(SRP).MaxLength = PRate
+                .Column(SRP).MaxLength = 10
                 .Column(SRP).Mask = MaskEnum.Numeric
                 .Column(SRP).DecimalLength = GPriceRound
-                .Column(MEP).MaxLength = PRate
+                .Column(MEP).MaxLength = 10
                 .Column(MEP).Mask = MaskEnum.Numeric
                 .Column(MEP).DecimalLength = GPriceRound
 
-                .Column(6).Alignment = PRate
-                .Column(7).Alignment = PRate
-                .Column(8).Alignment = PRate
-                .Column(9).Alignment = PRate
-                .Column(PRate).Alignment = PRate
-                .Column(SRate).Alignment = PRate
-                .Column(MRP).Alignment = PRate
-                .Column(16).Alignment = PRate
-                .Column(txbl).Alignment = PRate
-                .Column(Ntxbl).Alignment = PRate
-                .Column(Amt).Alignment = PRate
-                .Column(DisPer).Alignment = PRate
-                .Column(DisAmt).Alignment = PRate
-                .Column(CPer).Alignment = PRate
-                .Column(SPer).Alignment = PRate
-                .Column(IPer).Alignment = PRate
-                .Column(CSPer).Alignment = PRate
-                .Column(CAmt).Alignment = PRate
-                .Column(SAmt).Alignment = PRate
-                .Column(IAmt).Alignment = PRate
-                .Column(CSAmt).Alignment = PRate
-                .Column(FCPer).Alignment = PRate
-                .Column(FCAmt).Alignment = PRate
-                .Column(SRP).Alignment = PRate
-                .Column(MEP).Alignment = PRate
-                .Column(NetAmt).Alignment = PRate
+                .Column(6).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(7).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(8).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(9).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(PRate).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(SRate).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(MRP).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(16).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(txbl).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Ntxbl).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Amt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(DisPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(DisAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(SPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(IPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CSPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(SAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(IAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(CSAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(FCPer).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(FCAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(SRP).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(MEP).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(NetAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
                 ' A sales return brings goods back in, so quantity and free go to the In columns
                 ' (6, 8), priced at S.Rate with the sales tax-inclusive flag. A purchase return
                 ' uses the Out columns (7, 9) with P.Rate.
@@ -410,7 +410,7 @@ Partial Public Class frmStockJournal
         ' tmplf is the running x position. Captions sit at y = tmplt and value labels at y =
         ' tmplf1.
         Dim tmplf As Integer = 7
-        Dim tmplt As Integer = SRate
+        Dim tmplt As Integer = 13
         Dim tmplf1 As Integer = 6
 
         If lblQtyIn.Visible = True Then
@@ -485,7 +485,7 @@ Partial Public Class frmStockJournal
         ' Stock on hand is placed after whichever pair came last, so its position shifts with the
         ' voucher type and settings.
         lblSOH.Location = New Point(tmplf, tmplt)
-        lblSOH1.Location = New Point(tmplf + 5, DisAmt)
+        lblSOH1.Location = New Point(tmplf + 5, 18)
         lblGrossAmt1.BringToFront()
         lblAmount1.BringToFront()
 

@@ -102,7 +102,7 @@ Partial Public Class frmStockJournal
     Private Sub frmStockJournal_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Not WindowState = FormWindowState.Minimized Then
             If My.Computer.Screen.Bounds.Width > 1024 Then
-                Me.Size = New Drawing.Size(My.Computer.Screen.Bounds.Width - CSAmt - 100, Me.Height)
+                Me.Size = New Drawing.Size(My.Computer.Screen.Bounds.Width - 30 - 100, Me.Height)
             Else
                 Me.Size = New Drawing.Size(My.Computer.Screen.Bounds.Width - 15, Me.Height)
             End If
@@ -110,13 +110,13 @@ Partial Public Class frmStockJournal
             cboParty.Width = Me.Width - cboParty.Location.X - 15
             tabFooter.Size = New Size(Me.Width - 18, tabFooter.Height)
             txtNarration.Width = Me.Width - txtNarration.Location.X - 15
-            txtOtherExpense.Left = Me.Width - txtOtherExpense.Width - CSAmt
-            txtRoundOff.Left = Me.Width - txtRoundOff.Width - CSAmt
-            txtDiscount.Left = Me.Width - txtDiscount.Width - CSAmt
-            txtDiscountPer.Left = Me.Width - txtDiscount.Width - txtDiscountPer.Width - CSAmt - 3
-            lblOtherExpense.Left = Me.Width - lblOtherExpense.Width - txtOtherExpense.Width - CSAmt
-            lblDiscount.Left = Me.Width - lblDiscount.Width - txtOtherExpense.Width - CSAmt
-            lblRoundOff.Left = Me.Width - lblRoundOff.Width - txtOtherExpense.Width - CSAmt
+            txtOtherExpense.Left = Me.Width - txtOtherExpense.Width - 30
+            txtRoundOff.Left = Me.Width - txtRoundOff.Width - 30
+            txtDiscount.Left = Me.Width - txtDiscount.Width - 30
+            txtDiscountPer.Left = Me.Width - txtDiscount.Width - txtDiscountPer.Width - 30 - 3
+            lblOtherExpense.Left = Me.Width - lblOtherExpense.Width - txtOtherExpense.Width - 30
+            lblDiscount.Left = Me.Width - lblDiscount.Width - txtOtherExpense.Width - 30
+            lblRoundOff.Left = Me.Width - lblRoundOff.Width - txtOtherExpense.Width - 30
             lblNarration.Left = (Me.Width / 2) - (lblNarration.Width / 2)
             lblTotal.Left = (Me.Width / 2) - (lblTotal.Width / 2)
             lblTotal1.Left = (Me.Width / 2) - (lblTotal1.Width / 2)
@@ -207,7 +207,7 @@ Partial Public Class frmStockJournal
                     Else
                         Particulars1 = cboParty.Text
                     End If
-                    DrLID = Ntxbl
+                    DrLID = 22
                 ElseIf VchType = "PurchaseReturn" Then
                     If cboMOP.Text = "Cash" Then
                         DrLID = 3
@@ -219,7 +219,7 @@ Partial Public Class frmStockJournal
                     Else
                         Particulars1 = cboParty.Text
                     End If
-                    CrLID = CPer
+                    CrLID = 23
                 End If
                 If VchType = "PurchaseReturn" Then
                     Particulars = "GST PAID"
@@ -252,7 +252,7 @@ Partial Public Class frmStockJournal
                     Else
                         Particulars1 = cboParty.Text
                     End If
-                    DrLID = SPer
+                    DrLID = 25
                 ElseIf VchType = "PurchaseReturn" Then
                     If cboMOP.Text = "Cash" Then
                         DrLID = 3
@@ -264,7 +264,7 @@ Partial Public Class frmStockJournal
                     Else
                         Particulars1 = cboParty.Text
                     End If
-                    CrLID = SPer
+                    CrLID = 25
                 End If
                 Particulars = "OTHER EXPENSE"
 
