@@ -176,9 +176,9 @@ Partial Public Class frmFullPOS
             Dim blnZeroBCode As Boolean
             Dim blnZeroQty As Boolean
             For I As Integer = 1 To intC
-                If BarCode = True Then If grd.Cell(I, 2).Text = "" Then blnZeroBCode = True
-                If Val(grd.Cell(I, 7).Text) = 0 Then bln = True
-                If Val(grd.Cell(I, 3).Text) = 0 Then blnZeroQty = True
+                If BarCode = True Then If grd.Cell(I, BCo).Text = "" Then blnZeroBCode = True
+                If Val(grd.Cell(I, Qty).Text) = 0 Then bln = True
+                If Val(grd.Cell(I, IId).Text) = 0 Then blnZeroQty = True
             Next
             If blnZeroBCode = True Then MsgBox("You should enter Batch Code") : Savings = False : Exit Sub
             If bln = True Then MsgBox("Qty should be greater than zero") : Savings = False : Exit Sub
@@ -320,11 +320,11 @@ Partial Public Class frmFullPOS
 
                 For I As Integer = 1 To grd.Rows - 2
                     '''''''''''''***********SalesDetail**********'
-                    Dim sSql As String = "INSERT INTO [tblSalesDetails]  ([InvId],[SlNo],[BatchId],[BatchType],[BatchCode],[ItemId],[ItemCode],[ItemName],[HSNCode],[Qty],[Free],[Rate],[PRate],[CRate],[MRP],[GrossAmt],[ItemDiscountPer],[ItemDiscount],[ExpDate],[CGSTPer],[CGSTAmt],[SGSTPer],[SGSTAmt],[IGSTPer],[IGSTAmt],[CessPer],[CessAmt],[CCessPer],[CCessAmt],[FloodCessPer],[FloodCessAmt],[TaxPer],[TaxAmount],[NetAmt],[Amount],[TaxableAmt],[NonTaxable],[blnTaxInc],[blnExp],[Description]) VALUES(" & InvId & "," & I & "," & Val(grd.Cell(I, 1).Text) & ",'" & grd.Cell(I, BCT).Text & "','" & grd.Cell(I, 2).Text & "'," & Val(grd.Cell(I, 3).Text) & ",N'" & Replace(grd.Cell(I, 4).Text, "'", "''") & "',N'" & Replace(grd.Cell(I, 5).Text, "'", "''") & "','" & grd.Cell(I, HSN).Text & "'," & Val(grd.Cell(I, 7).Text) & "," & Val(grd.Cell(I, 8).Text) & "," & Val(grd.Cell(I, Rat).Text) & "," & Val(grd.Cell(I, 9).Text) & "," & Val(grd.Cell(I, CRat).Text) & "," & Val(grd.Cell(I, 6).Text) & "," & Val(grd.Cell(I, GroAmt).Text) & "," & Val(grd.Cell(I, DisPer).Text) & "," & Val(grd.Cell(I, DisAmt).Text) & ",'" & "" & "'," & Val(grd.Cell(I, CPer).Text) & "," & Val(grd.Cell(I, CAmt).Text) & "," & Val(grd.Cell(I, SPer).Text) & "," & Val(grd.Cell(I, SAmt).Text) & "," & Val(grd.Cell(I, IPer).Text) & "," & Val(grd.Cell(I, IAmt).Text) & "," & Val(grd.Cell(I, CSPer).Text) & "," & Val(grd.Cell(I, CSAmt).Text) & "," & Val(grd.Cell(I, CCPer).Text) & "," & Val(grd.Cell(I, CCAmt).Text) & "," & Val(grd.Cell(I, FCPer).Text) & "," & Val(grd.Cell(I, FCAmt).Text) & "," & Val(grd.Cell(I, TPer).Text) & "," & Val(grd.Cell(I, TaxAmt).Text) & "," & Val(grd.Cell(I, NetAmt).Text) & "," & Val(grd.Cell(I, Amt).Text) & "," & Val(grd.Cell(I, 16).Text) & "," & Val(grd.Cell(I, Ntxbl).Text) & ",'" & grd.Cell(I, taxInc).Text & "','False',N'" & Replace(grd.Cell(I, Des).Text, "'", "''") & "')"
+                    Dim sSql As String = "INSERT INTO [tblSalesDetails]  ([InvId],[SlNo],[BatchId],[BatchType],[BatchCode],[ItemId],[ItemCode],[ItemName],[HSNCode],[Qty],[Free],[Rate],[PRate],[CRate],[MRP],[GrossAmt],[ItemDiscountPer],[ItemDiscount],[ExpDate],[CGSTPer],[CGSTAmt],[SGSTPer],[SGSTAmt],[IGSTPer],[IGSTAmt],[CessPer],[CessAmt],[CCessPer],[CCessAmt],[FloodCessPer],[FloodCessAmt],[TaxPer],[TaxAmount],[NetAmt],[Amount],[TaxableAmt],[NonTaxable],[blnTaxInc],[blnExp],[Description]) VALUES(" & InvId & "," & I & "," & Val(grd.Cell(I, BId).Text) & ",'" & grd.Cell(I, BCT).Text & "','" & grd.Cell(I, BCo).Text & "'," & Val(grd.Cell(I, IId).Text) & ",N'" & Replace(grd.Cell(I, ICo).Text, "'", "''") & "',N'" & Replace(grd.Cell(I, INa).Text, "'", "''") & "','" & grd.Cell(I, HSN).Text & "'," & Val(grd.Cell(I, Qty).Text) & "," & Val(grd.Cell(I, Free).Text) & "," & Val(grd.Cell(I, Rat).Text) & "," & Val(grd.Cell(I, prt).Text) & "," & Val(grd.Cell(I, CRat).Text) & "," & Val(grd.Cell(I, MRP).Text) & "," & Val(grd.Cell(I, GroAmt).Text) & "," & Val(grd.Cell(I, DisPer).Text) & "," & Val(grd.Cell(I, DisAmt).Text) & ",'" & "" & "'," & Val(grd.Cell(I, CPer).Text) & "," & Val(grd.Cell(I, CAmt).Text) & "," & Val(grd.Cell(I, SPer).Text) & "," & Val(grd.Cell(I, SAmt).Text) & "," & Val(grd.Cell(I, IPer).Text) & "," & Val(grd.Cell(I, IAmt).Text) & "," & Val(grd.Cell(I, CSPer).Text) & "," & Val(grd.Cell(I, CSAmt).Text) & "," & Val(grd.Cell(I, CCPer).Text) & "," & Val(grd.Cell(I, CCAmt).Text) & "," & Val(grd.Cell(I, FCPer).Text) & "," & Val(grd.Cell(I, FCAmt).Text) & "," & Val(grd.Cell(I, TPer).Text) & "," & Val(grd.Cell(I, TaxAmt).Text) & "," & Val(grd.Cell(I, NetAmt).Text) & "," & Val(grd.Cell(I, Amt).Text) & "," & Val(grd.Cell(I, txbl).Text) & "," & Val(grd.Cell(I, Ntxbl).Text) & ",'" & grd.Cell(I, taxInc).Text & "','False',N'" & Replace(grd.Cell(I, Des).Text, "'", "''") & "')"
                     strSql &= sSql & vbNewLine
 
                     If GUpdateItemRate = True Then
-                        sSql = "UPDATE [tblItemMaster] SET [MRP] =" & Val(grd.Cell(I, 6).Text) & ",[SRate] =" & Val(grd.Cell(I, Rat).Text) & " WHERE  [ItemID] = " & Val(grd.Cell(I, 3).Text)
+                        sSql = "UPDATE [tblItemMaster] SET [MRP] =" & Val(grd.Cell(I, MRP).Text) & ",[SRate] =" & Val(grd.Cell(I, Rat).Text) & " WHERE  [ItemID] = " & Val(grd.Cell(I, IId).Text)
                         strSql &= sSql & vbNewLine
                     End If
                 Next
@@ -334,8 +334,8 @@ Partial Public Class frmFullPOS
                 If StockHisId = 0 Then Savings = False : Me.Cursor = Cursors.Default : Exit Sub
 
                 For I As Integer = 1 To grd.Rows - 2
-                    Dim sSql As String = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[ExpDate],[QtyOut],[FreeQtyOut],[PRate],[SRate],[CRate],[MRP])VALUES (" & StockHisId & ",'POS','" & dtpDate.Value.Date & "'," & InvId & "," & Val(grd.Cell(I, 3).Text) & "," & Val(grd.Cell(I, 1).Text) & ",'" & grd.Cell(I, BCT).Text & "','" & grd.Cell(I, 2).Text & "','',"
-                    sSql &= Val(grd.Cell(I, 7).Text) & "," & Val(grd.Cell(I, 8).Text) & "," & Val(grd.Cell(I, 9).Text) & "," & Val(grd.Cell(I, Rat).Text) & "," & Val(grd.Cell(I, CRat).Text) & "," & Val(grd.Cell(I, 6).Text) & ")"
+                    Dim sSql As String = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[ExpDate],[QtyOut],[FreeQtyOut],[PRate],[SRate],[CRate],[MRP])VALUES (" & StockHisId & ",'POS','" & dtpDate.Value.Date & "'," & InvId & "," & Val(grd.Cell(I, IId).Text) & "," & Val(grd.Cell(I, BId).Text) & ",'" & grd.Cell(I, BCT).Text & "','" & grd.Cell(I, BCo).Text & "','',"
+                    sSql &= Val(grd.Cell(I, Qty).Text) & "," & Val(grd.Cell(I, Free).Text) & "," & Val(grd.Cell(I, prt).Text) & "," & Val(grd.Cell(I, Rat).Text) & "," & Val(grd.Cell(I, CRat).Text) & "," & Val(grd.Cell(I, MRP).Text) & ")"
                     strSql &= sSql & vbNewLine
                     StockHisId += 1
                 Next

@@ -14,7 +14,7 @@ Partial Public Class frmFullPOS
             ' SQL literal.
             Dim pID As Integer = obj.GetID("SELECT [ItemID] FROM [tblItemMaster] WHERE [ItemCode]='" & Replace(DisplayMember, "'", "''") & "'")
             grd.ComboBox(4).Items.Add(New ValueDescriptionPair(pID, DisplayMember))
-            grd.Cell(grd.ActiveCell.Row, 4).Text = DisplayMember
+            grd.Cell(grd.ActiveCell.Row, ICo).Text = DisplayMember
             ItemLoad(pID)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
@@ -30,7 +30,7 @@ Partial Public Class frmFullPOS
             End If
             Exit Sub
         End If
-        grd.Cell(e, groAmt).Text = Math.Round(Val(grd.Cell(e, 7).Text) * Val(grd.Cell(e, Rat).Text), GCurrencyRound).ToString("0.00")
+        grd.Cell(e, groAmt).Text = Math.Round(Val(grd.Cell(e, Qty).Text) * Val(grd.Cell(e, Rat).Text), GCurrencyRound).ToString("0.00")
         ' The match is exact on "True" or "False". Any other text skips both blocks and keeps the
         ' old Amt, TaxAmt and column 16, yet the components and NetAmt below are still recomputed
         ' from that old column 16.
@@ -44,11 +44,11 @@ Partial Public Class frmFullPOS
             grd.Cell(e, TaxAmt).Text = Math.Round(Val(grd.Cell(e, Amt).Text) * TaxRate / (100 + TaxRate), GCurrencyRound).ToString("0.00")
             ' Column 16 holds the taxable value. The component amounts and NetAmt below are all
             ' derived from it, so it must be set before them.
-            grd.Cell(e, 16).Text = Math.Round(Val(grd.Cell(e, Amt).Text) - Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, txbl).Text = Math.Round(Val(grd.Cell(e, Amt).Text) - Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound).ToString("0.00")
             ' A zero total rate counts the whole taxable value as non-taxable. Any non-zero rate
             ' clears the non-taxable cell.
             If TaxRate = 0 Then
-                grd.Cell(e, Ntxbl).Text = Math.Round(Val(grd.Cell(e, 16).Text), GCurrencyRound).ToString("0.00")
+                grd.Cell(e, Ntxbl).Text = Math.Round(Val(grd.Cell(e, txbl).Text), GCurrencyRound).ToString("0.00")
             Else
                 grd.Cell(e, Ntxbl).Text = 0
             End If
@@ -60,24 +60,24 @@ Partial Public Class frmFullPOS
             ' With tax-exclusive prices, tax is added on top of Amt. For example, 100.00 at 18
             ' gives tax 18.00, and column 16 stays 100.00.
             grd.Cell(e, TaxAmt).Text = Math.Round(Val(grd.Cell(e, Amt).Text) * (TaxRate) / 100, GCurrencyRound).ToString("0.00")
-            grd.Cell(e, 16).Text = Math.Round(Val(grd.Cell(e, Amt).Text), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, txbl).Text = Math.Round(Val(grd.Cell(e, Amt).Text), GCurrencyRound).ToString("0.00")
             If TaxRate = 0 Then
-                grd.Cell(e, Ntxbl).Text = Math.Round(Val(grd.Cell(e, 16).Text), GCurrencyRound).ToString("0.00")
+                grd.Cell(e, Ntxbl).Text = Math.Round(Val(grd.Cell(e, txbl).Text), GCurrencyRound).ToString("0.00")
             Else
                 grd.Cell(e, Ntxbl).Text = 0
             End If
         End If
         ' Each component is rounded on its own, so their sum can differ from TaxAmt by a rounding
         ' unit. NetAmt uses TaxAmt, not that sum.
-        grd.Cell(e, IAmt).Text = Math.Round(Val(grd.Cell(e, 16).Text) * Val(grd.Cell(e, IPer).Text) / 100, GCurrencyRound).ToString("0.00")
-        grd.Cell(e, CAmt).Text = Math.Round(Val(grd.Cell(e, 16).Text) * Val(grd.Cell(e, CPer).Text) / 100, GCurrencyRound).ToString("0.00")
-        grd.Cell(e, SAmt).Text = Math.Round(Val(grd.Cell(e, 16).Text) * Val(grd.Cell(e, SPer).Text) / 100, GCurrencyRound).ToString("0.00")
-        grd.Cell(e, CSAmt).Text = Math.Round(Val(grd.Cell(e, 16).Text) * Val(grd.Cell(e, CSPer).Text) / 100, GCurrencyRound).ToString("0.00")
-        grd.Cell(e, CCAmt).Text = Math.Round(Val(grd.Cell(e, 16).Text) * Val(grd.Cell(e, CCPer).Text) / 100, GCurrencyRound).ToString("0.00")
-        grd.Cell(e, FCAmt).Text = Math.Round(Val(grd.Cell(e, 16).Text) * Val(grd.Cell(e, FCPer).Text) / 100, GCurrencyRound).ToString("0.00")
+        grd.Cell(e, IAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) * Val(grd.Cell(e, IPer).Text) / 100, GCurrencyRound).ToString("0.00")
+        grd.Cell(e, CAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) * Val(grd.Cell(e, CPer).Text) / 100, GCurrencyRound).ToString("0.00")
+        grd.Cell(e, SAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) * Val(grd.Cell(e, SPer).Text) / 100, GCurrencyRound).ToString("0.00")
+        grd.Cell(e, CSAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) * Val(grd.Cell(e, CSPer).Text) / 100, GCurrencyRound).ToString("0.00")
+        grd.Cell(e, CCAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) * Val(grd.Cell(e, CCPer).Text) / 100, GCurrencyRound).ToString("0.00")
+        grd.Cell(e, FCAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) * Val(grd.Cell(e, FCPer).Text) / 100, GCurrencyRound).ToString("0.00")
         ' Only this value rounds away from zero. The other per-line values use the default
         ' midpoint rule, so 0.125 gives 0.13 here but 0.12 elsewhere.
-        grd.Cell(e, NetAmt).Text = Math.Round(Val(grd.Cell(e, 16).Text) + Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString("0.00")
+        grd.Cell(e, NetAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) + Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString("0.00")
         Summation()
         If GSecondDisplay Then SecondDisplayUpdate(e)
     End Sub
@@ -142,8 +142,8 @@ Partial Public Class frmFullPOS
         For i = 1 To grd.Rows - 2
             ' The quantity total counts column 7 plus the free quantity in column 8. The free
             ' total counts column 8 alone.
-            lblQty.Text = Val(lblQty.Text) + Val(grd.Cell(i, 7).Text) + Val(grd.Cell(i, 8).Text)
-            lblFree.Text = Val(lblFree.Text) + Val(grd.Cell(i, 8).Text)
+            lblQty.Text = Val(lblQty.Text) + Val(grd.Cell(i, Qty).Text) + Val(grd.Cell(i, Free).Text)
+            lblFree.Text = Val(lblFree.Text) + Val(grd.Cell(i, Free).Text)
             lblGrossAmt.Text = Val(lblGrossAmt.Text) + Val(grd.Cell(i, groAmt).Text)
 
             lblItemDiscount.Text = Val(lblItemDiscount.Text) + Val(grd.Cell(i, DisAmt).Text)
@@ -156,7 +156,7 @@ Partial Public Class frmFullPOS
             lblTaxAmt.Text = Val(lblTaxAmt.Text) + Val(grd.Cell(i, TaxAmt).Text)
             ' Only rows with a non-zero TPer count as taxable. The other rows reach the total
             ' through Ntxbl.
-            If Val(grd.Cell(i, TPer).Text) <> 0 Then lblTaxableAmt.Text = Val(lblTaxableAmt.Text) + Val(grd.Cell(i, 16).Text)
+            If Val(grd.Cell(i, TPer).Text) <> 0 Then lblTaxableAmt.Text = Val(lblTaxableAmt.Text) + Val(grd.Cell(i, txbl).Text)
             lblNonTaxAmt.Text = Val(lblNonTaxAmt.Text) + Val(grd.Cell(i, Ntxbl).Text)
             lblNetAmt.Text = Val(lblNetAmt.Text) + Val(grd.Cell(i, NetAmt).Text)
         Next

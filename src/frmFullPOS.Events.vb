@@ -143,7 +143,7 @@ Partial Public Class frmFullPOS
                 ' Column 3 holds the ItemID. With no matching master row the rate is kept but the
                 ' line is still recalculated.
                 For i = 1 To grd.Rows - 2
-                    For Each r As DataRow In obj.GetDataTable("SELECT [SRate] FROM [tblItemMaster] WHERE [ItemID]='" & grd.Cell(i, 3).Text.Replace("'", "''") & "'").Rows
+                    For Each r As DataRow In obj.GetDataTable("SELECT [SRate] FROM [tblItemMaster] WHERE [ItemID]='" & grd.Cell(i, IId).Text.Replace("'", "''") & "'").Rows
                         grd.Cell(i, Rat).Text = r.Item("SRate").ToString
                     Next
                     Calculation(i)
@@ -151,7 +151,7 @@ Partial Public Class frmFullPOS
             Else
                 For i = 1 To grd.Rows - 2
                     ' Val then CInt turns a blank or non-numeric ItemID into 0.
-                    Dim ItemID As Integer = CInt(Val(grd.Cell(i, 3).Text))
+                    Dim ItemID As Integer = CInt(Val(grd.Cell(i, IId).Text))
                     PriceListLoad(i, ItemID)
                     Calculation(i)
                 Next

@@ -5,19 +5,19 @@ Partial Public Class frmFullPOS
         Try
             ' Row 0 is the header row of the bill grid.
             With grd
-                .Cell(0, 0).Text = "SlNo"
-                .Cell(0, 2).Text = "Batch Code"
-                .Cell(0, 4).Text = "Item Code"
-                .Cell(0, 5).Text = "Item Name"
-                .Cell(0, 6).Text = "MRP"
-                .Cell(0, 7).Text = "Qty"
-                .Cell(0, 8).Text = "Free"
+                .Cell(0, SNo).Text = "SlNo"
+                .Cell(0, BCo).Text = "Batch Code"
+                .Cell(0, ICo).Text = "Item Code"
+                .Cell(0, INa).Text = "Item Name"
+                .Cell(0, MRP).Text = "MRP"
+                .Cell(0, Qty).Text = "Qty"
+                .Cell(0, Free).Text = "Free"
                 .Cell(0, Rat).Text = "Rate"
                 .Cell(0, groAmt).Text = "Gross Amt"
                 .Cell(0, DisPer).Text = "Dis(%)"
                 .Cell(0, DisAmt).Text = "Discount"
                 .Cell(0, Amt).Text = "Amount"
-                .Cell(0, 16).Text = "Taxable"
+                .Cell(0, txbl).Text = "Taxable"
                 .Cell(0, Ntxbl).Text = "NonTaxable"
                 .Cell(0, CPer).Text = "CGST(%)"
                 .Cell(0, CAmt).Text = "CGST Amt"
@@ -38,34 +38,34 @@ Partial Public Class frmFullPOS
                 .Cell(0, Des).Text = "Description"
             End With
             With grd
-                .Column(0).Width = 40
-                .Column(4).Width = 200
-                .Column(5).Width = 200
-                .Column(2).Width = 150
-                .Column(7).Width = 70
+                .Column(SNo).Width = 40
+                .Column(ICo).Width = 200
+                .Column(INa).Width = 200
+                .Column(BCo).Width = 150
+                .Column(Qty).Width = 70
                 .Column(Rat).Width = 80
                 .Column(DisPer).Width = 60
                 .Column(DisAmt).Width = 70
                 .Column(TaxAmt).Width = 80
                 .Column(NetAmt).Width = 90
                 .Column(Amt).Width = 90
-                .Column(1).Visible = False
-                .Column(2).Visible = False
-                .Column(3).Visible = False
-                .Column(4).Visible = False
+                .Column(BId).Visible = False
+                .Column(BCo).Visible = False
+                .Column(IId).Visible = False
+                .Column(ICo).Visible = False
                 .Column(taxInc).Visible = False
-                .Column(9).Visible = False
+                .Column(prt).Visible = False
                 .Column(BCT).Visible = False
                 .Column(Amt).Visible = False
-                .Column(8).Visible = False
+                .Column(Free).Visible = False
                 ' Discount columns appear only when item discount is enabled.
                 .Column(DisPer).Visible = GItemDiscount
                 .Column(DisAmt).Visible = GItemDiscount
                 .Column(Ntxbl).Visible = False
                 .Column(groAmt).Visible = False
                 .Column(CRat).Visible = False
-                .Column(6).Visible = False
-                .Column(16).Visible = False
+                .Column(MRP).Visible = False
+                .Column(txbl).Visible = False
                 .Column(CPer).Visible = False
                 .Column(CAmt).Visible = False
                 .Column(SPer).Visible = False
@@ -89,21 +89,21 @@ Partial Public Class frmFullPOS
                     .Column(TaxAmt).Visible = False
                     .Column(NetAmt).Visible = False
                 End If
-                .Column(5).Locked = True
-                .Column(6).Locked = True
+                .Column(INa).Locked = True
+                .Column(MRP).Locked = True
                 ' Rate editing follows the GLockSaleRate setting. Item name, MRP and computed
                 ' amounts are always read-only.
                 .Column(Rat).Locked = GLockSaleRate
-                .Column(16).Locked = True
+                .Column(txbl).Locked = True
                 .Column(TaxAmt).Locked = True
                 .Column(NetAmt).Locked = True
                 .Column(Amt).Locked = True
-                .Column(7).MaxLength = 10
-                .Column(7).Mask = 6
-                .Column(7).DecimalLength = GQtyRound
-                .Column(8).MaxLength = 10
-                .Column(8).Mask = 6
-                .Column(8).DecimalLength = GQtyRound
+                .Column(Qty).MaxLength = 10
+                .Column(Qty).Mask = 6
+                .Column(Qty).DecimalLength = GQtyRound
+                .Column(Free).MaxLength = 10
+                .Column(Free).Mask = 6
+                .Column(Free).DecimalLength = GQtyRound
                 .Column(Rat).MaxLength = 10
                 .Column(Rat).Mask = 6
                 .Column(Rat).DecimalLength = GPriceRound
@@ -113,14 +113,14 @@ Partial Public Class frmFullPOS
                 .Column(DisAmt).MaxLength = 10
                 .Column(DisAmt).Mask = 6
                 .Column(DisAmt).DecimalLength = GCurrencyRound
-                .Column(7).Alignment = FlexCell.AlignmentEnum.RightCenter
-                .Column(8).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Qty).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(Free).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(Rat).Alignment = FlexCell.AlignmentEnum.RightCenter
-                .Column(6).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(MRP).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(TaxAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(DisPer).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(DisAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
-                .Column(16).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(txbl).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(NetAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(Amt).Alignment = FlexCell.AlignmentEnum.RightCenter
             End With
@@ -257,7 +257,7 @@ Partial Public Class frmFullPOS
                     ' Row 0 is the header and the last row is the blank entry row, so only rows 1
                     ' to Rows - 2 are searched. With just those two rows the loop does not run.
                     For index = 1 To grd.Rows - 2
-                        If Val(grd.Cell(index, 3).Text) = ItemID Then
+                        If Val(grd.Cell(index, IId).Text) = ItemID Then
                             isEqualICode = True
                             idx = index
                             Exit For
@@ -265,14 +265,14 @@ Partial Public Class frmFullPOS
                     Next
                     If isEqualICode = True Then
                         ' An item already on the bill gains one unit instead of a second row.
-                        grd.Cell(idx, 7).Text = Val(grd.Cell(idx, 7).Text) + 1
+                        grd.Cell(idx, Qty).Text = Val(grd.Cell(idx, Qty).Text) + 1
                         Calculation(idx)
                     Else
-                        grd.Cell(grd.Rows - 1, 3).Text = ItemID.ToString
-                        grd.Cell(grd.Rows - 1, 4).Text = dr("ItemCode").ToString
-                        grd.Cell(grd.Rows - 1, 5).Text = dr("ItemName").ToString
-                        grd.Cell(grd.Rows - 1, 6).Text = dr("MRP").ToString
-                        grd.Cell(grd.Rows - 1, 9).Text = dr("PRate").ToString
+                        grd.Cell(grd.Rows - 1, IId).Text = ItemID.ToString
+                        grd.Cell(grd.Rows - 1, ICo).Text = dr("ItemCode").ToString
+                        grd.Cell(grd.Rows - 1, INa).Text = dr("ItemName").ToString
+                        grd.Cell(grd.Rows - 1, MRP).Text = dr("MRP").ToString
+                        grd.Cell(grd.Rows - 1, prt).Text = dr("PRate").ToString
                         grd.Cell(grd.Rows - 1, Rat).Text = dr("SRate").ToString
                         grd.Cell(grd.Rows - 1, CRat).Text = dr("CRate").ToString
                         grd.Cell(grd.Rows - 1, taxInc).Text = dr("SIncl").ToString
@@ -280,7 +280,7 @@ Partial Public Class frmFullPOS
                         grd.Cell(grd.Rows - 1, Des).Text = dr("Description").ToString
                         If BarCode = True Then
                             grd.Cell(grd.Rows - 1, BCT).Text = dr("BarCodeType").ToString
-                            grd.Cell(grd.Rows - 1, 2).Text = dr("BatchCode").ToString
+                            grd.Cell(grd.Rows - 1, BCo).Text = dr("BatchCode").ToString
                         End If
                         ' Every rate is zeroed first, so rows without GST and the branches below
                         ' that leave a rate unset still hold 0 instead of text from an earlier use
@@ -322,8 +322,8 @@ Partial Public Class frmFullPOS
                             grd.Cell(grd.Rows - 1, CSPer).Text = dr("Cess").ToString '"Cess"
                             grd.Cell(grd.Rows - 1, CCPer).Text = dr("CCess").ToString '"CCess"
                         End If
-                        grd.Cell(grd.Rows - 1, 7).Text = "1"
-                        grd.Cell(grd.Rows - 1, 7).SetFocus()
+                        grd.Cell(grd.Rows - 1, Qty).Text = "1"
+                        grd.Cell(grd.Rows - 1, Qty).SetFocus()
                         ' Captured before the grid may grow, so SecondDisplayAdd gets the row just
                         ' filled and not the new blank row.
                         idx = grd.Rows - 1
@@ -424,7 +424,7 @@ Partial Public Class frmFullPOS
                 Else
                     ' Any other base marks up column 9, which ItemLoad fills with PRate. A PRate
                     ' of 80 at 10 percent gives 88.
-                    grd.Cell(index, Rat).Text = Val(grd.Cell(index, 9).Text) + Val(grd.Cell(index, 9).Text) * (value / 100)
+                    grd.Cell(index, Rat).Text = Val(grd.Cell(index, prt).Text) + Val(grd.Cell(index, prt).Text) * (value / 100)
                 End If
             End If
         End If
@@ -456,13 +456,13 @@ Partial Public Class frmFullPOS
                 If base = "Based on S.Rate" Then
                     ' The batch rate is taken from tblBatch by the batch code in column 2, not
                     ' from the item master.
-                    dt = obj.GetDataTable("SELECT [SRate] FROM [tblBatch] WHERE [BatchCode]='" & Replace(grd.Cell(index, 2).Text, "'", "''") & "'")
+                    dt = obj.GetDataTable("SELECT [SRate] FROM [tblBatch] WHERE [BatchCode]='" & Replace(grd.Cell(index, BCo).Text, "'", "''") & "'")
                     For Each dr As DataRow In dt.Rows
                         grd.Cell(index, Rat).Text = dr("SRate").ToString
                     Next
                     grd.Cell(index, Rat).Text = Val(grd.Cell(index, Rat).Text) + Val(grd.Cell(index, Rat).Text) * (value / 100)
                 Else
-                    grd.Cell(index, Rat).Text = Val(grd.Cell(index, 9).Text) + Val(grd.Cell(index, 9).Text) * (value / 100)
+                    grd.Cell(index, Rat).Text = Val(grd.Cell(index, prt).Text) + Val(grd.Cell(index, prt).Text) * (value / 100)
                 End If
             End If
             ' This routine recalculates the row itself, unlike PriceListLoad, which relies on its
@@ -476,9 +476,9 @@ Partial Public Class frmFullPOS
         If frmSecondDisplay.Created Then
             With frmSecondDisplay
                 .tabMain.SelectedIndex = 0
-                .grd.Cell(.grd.Rows - 1, 1).Text = grd.Cell(index, 5).Text
-                .grd.Cell(.grd.Rows - 1, 2).Text = grd.Cell(index, 7).Text
-                .grd.Cell(.grd.Rows - 1, 4).Text = grd.Cell(index, Rat).Text
+                .grd.Cell(.grd.Rows - 1, BId).Text = grd.Cell(index, INa).Text
+                .grd.Cell(.grd.Rows - 1, BCo).Text = grd.Cell(index, Qty).Text
+                .grd.Cell(.grd.Rows - 1, ICo).Text = grd.Cell(index, Rat).Text
                 ' On the display grid, columns groAmt and DisPer receive the tax amount and the
                 ' net amount.
                 .grd.Cell(.grd.Rows - 1, groAmt).Text = grd.Cell(index, TaxAmt).Text
@@ -501,9 +501,9 @@ Partial Public Class frmFullPOS
                 .tabMain.SelectedIndex = 0
                 ' Assumes row numbers in the display grid match those in the bill grid. Rows must
                 ' be added and removed in step on both grids.
-                .grd.Cell(index, 1).Text = grd.Cell(index, 5).Text
-                .grd.Cell(index, 2).Text = grd.Cell(index, 7).Text
-                .grd.Cell(index, 4).Text = grd.Cell(index, Rat).Text
+                .grd.Cell(index, BId).Text = grd.Cell(index, INa).Text
+                .grd.Cell(index, BCo).Text = grd.Cell(index, Qty).Text
+                .grd.Cell(index, ICo).Text = grd.Cell(index, Rat).Text
                 .grd.Cell(index, groAmt).Text = grd.Cell(index, TaxAmt).Text
                 .grd.Cell(index, DisPer).Text = grd.Cell(index, NetAmt).Text
                 .lblQty.Text = lblQty.Text

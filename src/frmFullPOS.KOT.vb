@@ -207,10 +207,10 @@ Partial Public Class frmFullPOS
             ' afterwards. Qty and rate are set before OrderLoadDetail so they are already in the
             ' row when it runs Calculation on it.
             grd.Cell(grd.Rows - 1, KOT).Text = OrderId
-            grd.Cell(grd.Rows - 1, 7).Text = dr("Qty").ToString
+            grd.Cell(grd.Rows - 1, Qty).Text = dr("Qty").ToString
             grd.Cell(grd.Rows - 1, Rat).Text = dr("Rate").ToString
             If GKOTLock = True Then
-                grd.Cell(grd.Rows - 1, 7).Locked = True
+                grd.Cell(grd.Rows - 1, Qty).Locked = True
                 grd.Cell(grd.Rows - 1, Rat).Locked = True
             End If
             OrderLoadDetail(dr("ItemId").ToString)
@@ -235,17 +235,17 @@ Partial Public Class frmFullPOS
 
         dt = obj.GetDataTable(sSql)
         For Each dr As DataRow In dt.Rows
-            grd.Cell(grd.Rows - 1, 3).Text = ItemId.ToString
-            grd.Cell(grd.Rows - 1, 4).Text = dr("ItemCode").ToString
-            grd.Cell(grd.Rows - 1, 5).Text = dr("ItemName").ToString
-            grd.Cell(grd.Rows - 1, 6).Text = dr("MRP").ToString
-            grd.Cell(grd.Rows - 1, 9).Text = dr("PRate").ToString
+            grd.Cell(grd.Rows - 1, IId).Text = ItemId.ToString
+            grd.Cell(grd.Rows - 1, ICo).Text = dr("ItemCode").ToString
+            grd.Cell(grd.Rows - 1, INa).Text = dr("ItemName").ToString
+            grd.Cell(grd.Rows - 1, MRP).Text = dr("MRP").ToString
+            grd.Cell(grd.Rows - 1, prt).Text = dr("PRate").ToString
             grd.Cell(grd.Rows - 1, CRat).Text = dr("CRate").ToString
             grd.Cell(grd.Rows - 1, taxInc).Text = dr("SIncl").ToString
             grd.Cell(grd.Rows - 1, HSN).Text = dr("HSNCode").ToString
 
             If BarCode = True Then
-                grd.Cell(grd.Rows - 1, 2).Text = dr("BatchCode").ToString
+                grd.Cell(grd.Rows - 1, BCo).Text = dr("BatchCode").ToString
             End If
 
             grd.Cell(grd.Rows - 1, IPer).Text = 0

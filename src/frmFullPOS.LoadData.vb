@@ -176,20 +176,20 @@ Partial Public Class frmFullPOS
             ' stored line.
             For Each dRow As DataRow In ds.Tables(0).Rows
                 With grd
-                    .Cell(i, 1).Text = dRow.Item("BatchId").ToString
+                    .Cell(i, BId).Text = dRow.Item("BatchId").ToString
                     ' Grid columns do not follow query order. BatchType goes to BCT (31), while
                     ' BatchCode goes to column 2.
                     .Cell(i, BCT).Text = dRow.Item("BatchType").ToString
-                    .Cell(i, 2).Text = dRow.Item("BatchCode").ToString
-                    .Cell(i, 3).Text = dRow.Item("ItemId").ToString
-                    .Cell(i, 4).Text = dRow.Item("ItemCode").ToString
-                    .Cell(i, 5).Text = dRow.Item("ItemName").ToString
-                    .Cell(i, 5).Text = dRow.Item("ItemName").ToString
+                    .Cell(i, BCo).Text = dRow.Item("BatchCode").ToString
+                    .Cell(i, IId).Text = dRow.Item("ItemId").ToString
+                    .Cell(i, ICo).Text = dRow.Item("ItemCode").ToString
+                    .Cell(i, INa).Text = dRow.Item("ItemName").ToString
+                    .Cell(i, INa).Text = dRow.Item("ItemName").ToString
                     .Cell(i, HSN).Text = dRow.Item("HSNCode").ToString
                     .Cell(i, Qty).Text = dRow.Item("Qty").ToString
                     .Cell(i, Free).Text = dRow.Item("Free").ToString
                     ' Columns 9 and 16 have no named constant and are written by number.
-                    .Cell(i, 9).Text = dRow.Item("PRate").ToString
+                    .Cell(i, prt).Text = dRow.Item("PRate").ToString
                     .Cell(i, Rat).Text = dRow.Item("Rate").ToString
                     .Cell(i, MRP).Text = dRow.Item("MRP").ToString
 
@@ -202,7 +202,7 @@ Partial Public Class frmFullPOS
                     .Cell(i, DisPer).Text = Val(dRow.Item("ItemDiscountPer")).ToString("0.00")
                     .Cell(i, DisAmt).Text = Math.Round(dRow.Item("ItemDiscount"), GCurrencyRound)
                     .Cell(i, Amt).Text = Math.Round(dRow.Item("Amount"), GCurrencyRound)
-                    .Cell(i, 16).Text = Math.Round(dRow.Item("TaxableAmt"), GCurrencyRound)
+                    .Cell(i, txbl).Text = Math.Round(dRow.Item("TaxableAmt"), GCurrencyRound)
                     .Cell(i, Ntxbl).Text = Math.Round(dRow.Item("NonTaxable"), GCurrencyRound)
 
                     .Cell(i, CPer).Text = Val(dRow.Item("CGSTPer")).ToString("0.00")

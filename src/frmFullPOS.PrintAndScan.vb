@@ -204,7 +204,7 @@ Partial Public Class frmFullPOS
         ' empty row.
         If grd.ActiveCell.Col = 5 Then
 
-            Dim id As Integer = Val(grd.Cell(grd.ActiveCell.Row, 3).Text)
+            Dim id As Integer = Val(grd.Cell(grd.ActiveCell.Row, IId).Text)
             If id = 0 Then Exit Sub
             frmItem.LoadWindow(True, id, True, Me)
             frmItem.MdiParent = frmMain
@@ -230,7 +230,7 @@ Partial Public Class frmFullPOS
                 Dim dsItem As New DataSet
                 ' Rates are reloaded from the item master by the ItemID in column 3. If no item is
                 ' found, the row keeps its old tax cells but is still recalculated.
-                Dim Sql As String = "SELECT [ItemCode],[ItemName],[MRP],[SRate],[PRate],[CRate],[SIncl],[PIncl],[IGST],[SGST],[CGST],[Cess],[CCess] FROM [tblItemMaster] WHERE  [tblItemMaster].[ItemID]=" & Val(grd.Cell(row, 3).Text)
+                Dim Sql As String = "SELECT [ItemCode],[ItemName],[MRP],[SRate],[PRate],[CRate],[SIncl],[PIncl],[IGST],[SGST],[CGST],[Cess],[CCess] FROM [tblItemMaster] WHERE  [tblItemMaster].[ItemID]=" & Val(grd.Cell(row, IId).Text)
                 dsItem = obj.ExcuteSelectQuery(Sql)
                 For Each dr As DataRow In dsItem.Tables(0).Rows
                     If TaxType = "GST" Then
@@ -307,7 +307,7 @@ Partial Public Class frmFullPOS
                             Exit Sub
                         End If
                     End If
-                    grd.Cell(grd.ActiveCell.Row, 7).Text = Val(grd.Cell(grd.ActiveCell.Row, 7).Text) + 1
+                    grd.Cell(grd.ActiveCell.Row, Qty).Text = Val(grd.Cell(grd.ActiveCell.Row, Qty).Text) + 1
                     Calculation(grd.ActiveCell.Row)
                 End If
             End If
@@ -335,13 +335,13 @@ Partial Public Class frmFullPOS
             If grd.Rows > 2 Then
                 If row > 0 And row < grd.Rows - 1 Then
                     ' Quantity never goes below 1 here; a row is dropped only with Remove.
-                    If Val(grd.Cell(row, 7).Text) > 1 Then
+                    If Val(grd.Cell(row, Qty).Text) > 1 Then
                         If GKOTLock Then
                             If Val(grd.Cell(row, KOT).Text) <> 0 Then
                                 Exit Sub
                             End If
                         End If
-                        grd.Cell(row, 7).Text = Val(grd.Cell(row, 7).Text) - 1
+                        grd.Cell(row, Qty).Text = Val(grd.Cell(row, Qty).Text) - 1
                         Calculation(row)
                     End If
                 End If
@@ -446,13 +446,13 @@ Partial Public Class frmFullPOS
 
             ' Row Rows - 1 is the blank entry row at the bottom of the grid. Each matching batch
             ' is written into it and a new entry row is appended below.
-            grd.Cell(grd.Rows - 1, 1).Text = dr.Item("BatchId").ToString
-            grd.Cell(grd.Rows - 1, 2).Text = dr.Item("BatchCode").ToString
-            grd.Cell(grd.Rows - 1, 3).Text = dr.Item("ItemID").ToString
-            grd.Cell(grd.Rows - 1, 4).Text = dr.Item("ItemCode").ToString
-            grd.Cell(grd.Rows - 1, 5).Text = dr.Item("ItemName").ToString
-            grd.Cell(grd.Rows - 1, 6).Text = dr.Item("MRP").ToString
-            grd.Cell(grd.Rows - 1, 9).Text = dr.Item("PRate").ToString
+            grd.Cell(grd.Rows - 1, BId).Text = dr.Item("BatchId").ToString
+            grd.Cell(grd.Rows - 1, BCo).Text = dr.Item("BatchCode").ToString
+            grd.Cell(grd.Rows - 1, IId).Text = dr.Item("ItemID").ToString
+            grd.Cell(grd.Rows - 1, ICo).Text = dr.Item("ItemCode").ToString
+            grd.Cell(grd.Rows - 1, INa).Text = dr.Item("ItemName").ToString
+            grd.Cell(grd.Rows - 1, MRP).Text = dr.Item("MRP").ToString
+            grd.Cell(grd.Rows - 1, prt).Text = dr.Item("PRate").ToString
             grd.Cell(grd.Rows - 1, Rat).Text = dr.Item("SRate").ToString
             grd.Cell(grd.Rows - 1, CRat).Text = dr.Item("CRate").ToString
             grd.Cell(grd.Rows - 1, taxInc).Text = dr.Item("SIncl").ToString
@@ -499,13 +499,13 @@ Partial Public Class frmFullPOS
                 grd.Cell(grd.Rows - 1, CCPer).Text = dr.Item("CCess").ToString
             End If
 
-            grd.Cell(grd.Rows - 1, 7).Text = 1
-            grd.Cell(grd.Rows - 1, 7).SetFocus()
+            grd.Cell(grd.Rows - 1, Qty).Text = 1
+            grd.Cell(grd.Rows - 1, Qty).SetFocus()
             If WMFlag Then
                 ' Scale codes replace the quantity of 1 with the weight and store the short code,
                 ' not the full scan, as the row's batch code.
-                grd.Cell(grd.Rows - 1, 7).Text = Val(Wt)
-                grd.Cell(grd.Rows - 1, 2).Text = BatchCode
+                grd.Cell(grd.Rows - 1, Qty).Text = Val(Wt)
+                grd.Cell(grd.Rows - 1, BCo).Text = BatchCode
             End If
             Application.DoEvents()
             ' The entry row is appended only while focus is still on it. Calculation then works on

@@ -19,9 +19,9 @@ Partial Public Class frmFullPOS
             For x As Int32 = 1 To y - 1
                 For a As Int32 = x + 1 To y
                     If a >= y Then Exit For
-                    If grd.Cell(x, 2).Text = grd.Cell(a, 2).Text Then
+                    If grd.Cell(x, BCo).Text = grd.Cell(a, BCo).Text Then
                         If Val(grd.Cell(x, Rat).Text) = Val(grd.Cell(a, Rat).Text) Then
-                            grd.Cell(x, 7).Text = Val(grd.Cell(x, 7).Text) + Val(grd.Cell(a, 7).Text)
+                            grd.Cell(x, Qty).Text = Val(grd.Cell(x, Qty).Text) + Val(grd.Cell(a, Qty).Text)
                             grd.Row(a).Delete()
                             y = y - 1 : a = a - 1
                             Calculation(x)
@@ -34,9 +34,9 @@ Partial Public Class frmFullPOS
             For x As Int32 = 1 To y - 1
                 For a As Int32 = x + 1 To y
                     If a >= y Then Exit For
-                    If grd.Cell(x, 4).Text = grd.Cell(a, 4).Text Then
+                    If grd.Cell(x, ICo).Text = grd.Cell(a, ICo).Text Then
                         If Val(grd.Cell(x, Rat).Text) = Val(grd.Cell(a, Rat).Text) Then
-                            grd.Cell(x, 7).Text = Val(grd.Cell(x, 7).Text) + Val(grd.Cell(a, 7).Text)
+                            grd.Cell(x, Qty).Text = Val(grd.Cell(x, Qty).Text) + Val(grd.Cell(a, Qty).Text)
                             grd.Row(a).Delete()
                             y = y - 1 : a = a - 1
                             Calculation(x)

@@ -63,7 +63,7 @@ Partial Public Class frmPOS
     Private Sub grd_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grd.MouseDoubleClick
         ' Double-clicking the item name opens that item. An id of 0 means the row holds no item.
         If grd.ActiveCell.Col = 5 Then
-            Dim id As Integer = Val(grd.Cell(grd.ActiveCell.Row, 3).Text)
+            Dim id As Integer = Val(grd.Cell(grd.ActiveCell.Row, IId).Text)
             If id = 0 Then Exit Sub
             frmItem.LoadWindow(True, id, True, Me)
             frmItem.MdiParent = frmMain : frmItem.Show() : frmItem.Activate()
@@ -84,7 +84,7 @@ Partial Public Class frmPOS
                 Dim ds As New DataSet
                 ' One query runs for each item row, keyed by the item id in column 3.
                 Dim sql As String = "SELECT [ItemCode],[ItemName],[MRP],[SRate],[PRate],[CRate],[SIncl],[PIncl],[IGST],[SGST],[CGST],[Cess],[CCess] FROM [tblItemMaster] WHERE " & _
-                    " [tblItemMaster].[ItemID]=" & Val(grd.Cell(i, 3).Text)
+                    " [tblItemMaster].[ItemID]=" & Val(grd.Cell(i, IId).Text)
                 ds = obj.ExcuteSelectQuery(sql)
                 For Each ro As DataRow In ds.Tables(0).Rows
                     If cboTaxType.Text = "GST" Then
@@ -172,15 +172,15 @@ Partial Public Class frmPOS
     Private Sub btnPLUS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPLUS.Click
         ' More than 2 rows means at least one item row exists. Column 7 is the quantity.
         If grd.Rows > 2 Then
-            grd.Cell(grd.ActiveCell.Row, 7).Text = Val(grd.Cell(grd.ActiveCell.Row, 7).Text) + 1
+            grd.Cell(grd.ActiveCell.Row, Qty).Text = Val(grd.Cell(grd.ActiveCell.Row, Qty).Text) + 1
             Calculation(grd.ActiveCell.Row)
         End If
     End Sub
     Private Sub btnMinus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMinus.Click
         If grd.Rows > 2 Then
             ' The quantity never goes below 1 from this button.
-            If Val(grd.Cell(grd.ActiveCell.Row, 7).Text) > 1 Then
-                grd.Cell(grd.ActiveCell.Row, 7).Text = Val(grd.Cell(grd.ActiveCell.Row, 7).Text) - 1
+            If Val(grd.Cell(grd.ActiveCell.Row, Qty).Text) > 1 Then
+                grd.Cell(grd.ActiveCell.Row, Qty).Text = Val(grd.Cell(grd.ActiveCell.Row, Qty).Text) - 1
                 Calculation(grd.ActiveCell.Row)
             End If
         End If
@@ -236,13 +236,13 @@ Partial Public Class frmPOS
        "[tblBatch].[BatchCode]='" & SafeCode & "'"
         Dim ds As DataSet = obj.ExcuteSelectQuery(sql)
         For Each ro As DataRow In ds.Tables(0).Rows
-            grd.Cell(grd.Rows - 1, 1).Text = ro("BatchId").ToString
-            grd.Cell(grd.Rows - 1, 2).Text = ro("BatchCode").ToString
-            grd.Cell(grd.Rows - 1, 3).Text = ro("ItemID").ToString
-            grd.Cell(grd.Rows - 1, 4).Text = ro("ItemCode").ToString
-            grd.Cell(grd.Rows - 1, 5).Text = ro("ItemName").ToString
-            grd.Cell(grd.Rows - 1, 6).Text = ro("MRP").ToString
-            grd.Cell(grd.Rows - 1, 9).Text = ro("PRate").ToString
+            grd.Cell(grd.Rows - 1, BId).Text = ro("BatchId").ToString
+            grd.Cell(grd.Rows - 1, BCo).Text = ro("BatchCode").ToString
+            grd.Cell(grd.Rows - 1, IId).Text = ro("ItemID").ToString
+            grd.Cell(grd.Rows - 1, ICo).Text = ro("ItemCode").ToString
+            grd.Cell(grd.Rows - 1, INa).Text = ro("ItemName").ToString
+            grd.Cell(grd.Rows - 1, MRP).Text = ro("MRP").ToString
+            grd.Cell(grd.Rows - 1, prt).Text = ro("PRate").ToString
             grd.Cell(grd.Rows - 1, Rat).Text = ro("SRate").ToString
             grd.Cell(grd.Rows - 1, CRat).Text = ro("CRate").ToString
             grd.Cell(grd.Rows - 1, taxInc).Text = ro("SIncl").ToString
@@ -287,13 +287,13 @@ Partial Public Class frmPOS
                 grd.Cell(grd.Rows - 1, CSPer).Text = ro("Cess").ToString
                 grd.Cell(grd.Rows - 1, CCPer).Text = ro("CCess").ToString
             End If
-            grd.Cell(grd.Rows - 1, 7).Text = 1
-            grd.Cell(grd.Rows - 1, 7).SetFocus()
+            grd.Cell(grd.Rows - 1, Qty).Text = 1
+            grd.Cell(grd.Rows - 1, Qty).SetFocus()
             ' For a scale barcode the weight replaces the default quantity of 1. The short code is
             ' also shown in place of the batch code.
             If WMFlag Then
-                grd.Cell(grd.Rows - 1, 7).Text = Val(Wt)
-                grd.Cell(grd.Rows - 1, 2).Text = BatchCode
+                grd.Cell(grd.Rows - 1, Qty).Text = Val(Wt)
+                grd.Cell(grd.Rows - 1, BCo).Text = BatchCode
             End If
             ' Lets the grid process SetFocus first, so ActiveCell points at the filled row before
             ' the check below.

@@ -3,8 +3,8 @@ Partial Public Class frmPOS
 
     Sub SetSum()
         ' A total label is shown only when its grid column is visible.
-        lblFree.Visible = grd.Column(8).Visible
-        lblFree1.Visible = grd.Column(8).Visible
+        lblFree.Visible = grd.Column(Free).Visible
+        lblFree1.Visible = grd.Column(Free).Visible
         lblGrossAmt.Visible = grd.Column(groAmt).Visible
         lblGrossAmt1.Visible = grd.Column(groAmt).Visible
         lblItemDiscount.Visible = grd.Column(DisAmt).Visible
@@ -83,7 +83,7 @@ Partial Public Class frmPOS
                 ' Rows 1 to Rows-2 are bill lines; the last row is the blank entry row and row 0
                 ' the header, so neither is searched. Column 3 holds the ItemID.
                 For I As Integer = 1 To grd.Rows - 2
-                    If Val(grd.Cell(I, 3).Text) = ItemID Then
+                    If Val(grd.Cell(I, IId).Text) = ItemID Then
                         Found = True
                         FoundAt = I
                         Exit For
@@ -93,14 +93,14 @@ Partial Public Class frmPOS
                 ' Scanning the same item again adds one to the quantity in column 7 instead of
                 ' adding a line.
                 If Found Then
-                    grd.Cell(FoundAt, 7).Text = Val(grd.Cell(FoundAt, 7).Text) + 1
+                    grd.Cell(FoundAt, Qty).Text = Val(grd.Cell(FoundAt, Qty).Text) + 1
                     Calculation(FoundAt)
                 Else
-                    grd.Cell(grd.Rows - 1, 3).Text = ItemID.ToString
-                    grd.Cell(grd.Rows - 1, 4).Text = row.Item("ItemCode").ToString()
-                    grd.Cell(grd.Rows - 1, 5).Text = row.Item("ItemName").ToString()
-                    grd.Cell(grd.Rows - 1, 6).Text = row.Item("MRP").ToString()
-                    grd.Cell(grd.Rows - 1, 9).Text = row.Item("PRate").ToString()
+                    grd.Cell(grd.Rows - 1, IId).Text = ItemID.ToString
+                    grd.Cell(grd.Rows - 1, ICo).Text = row.Item("ItemCode").ToString()
+                    grd.Cell(grd.Rows - 1, INa).Text = row.Item("ItemName").ToString()
+                    grd.Cell(grd.Rows - 1, MRP).Text = row.Item("MRP").ToString()
+                    grd.Cell(grd.Rows - 1, prt).Text = row.Item("PRate").ToString()
                     grd.Cell(grd.Rows - 1, Rat).Text = row.Item("SRate").ToString()
                     grd.Cell(grd.Rows - 1, CRat).Text = row.Item("CRate").ToString()
                     grd.Cell(grd.Rows - 1, taxInc).Text = row.Item("SIncl").ToString()
@@ -141,8 +141,8 @@ Partial Public Class frmPOS
                         grd.Cell(grd.Rows - 1, CCPer).Text = row.Item("CCess").ToString()
                     End If
 
-                    grd.Cell(grd.Rows - 1, 7).Text = "1"
-                    grd.Cell(grd.Rows - 1, 7).SetFocus()
+                    grd.Cell(grd.Rows - 1, Qty).Text = "1"
+                    grd.Cell(grd.Rows - 1, Qty).SetFocus()
                     ' Lets the focus move to the quantity cell be processed before ActiveCell is
                     ' read below.
                     Application.DoEvents()
@@ -168,7 +168,7 @@ Partial Public Class frmPOS
             ItemID = obj.GetID("SELECT [ItemID] FROM [tblItemMaster] WHERE [ItemCode]='" & Replace(DisplayMember, "'", "''") & "'")
             ' The code is added to the column's combo list so the cell text has a matching entry.
             grd.ComboBox(4).Items.Add(New ValueDescriptionPair(ItemID, DisplayMember))
-            grd.Cell(grd.ActiveCell.Row, 4).Text = DisplayMember
+            grd.Cell(grd.ActiveCell.Row, ICo).Text = DisplayMember
             ItemLoad(ItemID)
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -176,7 +176,7 @@ Partial Public Class frmPOS
     End Sub
 
     Sub Calculation(R As Integer)
-        grd.Cell(R, groAmt).Text = Math.Round(Val(grd.Cell(R, 7).Text) * Val(grd.Cell(R, Rat).Text), GCurrencyRound).ToString(("0.00"))
+        grd.Cell(R, groAmt).Text = Math.Round(Val(grd.Cell(R, Qty).Text) * Val(grd.Cell(R, Rat).Text), GCurrencyRound).ToString(("0.00"))
         ' DisAmt is always derived from DisPer here, so a discount amount typed into the grid is
         ' replaced on the next recalculation.
         grd.Cell(R, DisAmt).Text = Math.Round(Val(grd.Cell(R, groAmt).Text) * (Val(grd.Cell(R, DisPer).Text) / 100), GCurrencyRound).ToString(("0.00"))
@@ -192,11 +192,11 @@ Partial Public Class frmPOS
             ' Tax-inclusive rate: tax is pulled out of the amount. With Amt 118.00 and TotalPer
             ' 18, TaxAmt is 118 * 18 / 118 = 18.00 and column 16 is 100.00.
             grd.Cell(R, TaxAmt).Text = Math.Round((Val(grd.Cell(R, Amt).Text) * TotalPer) / (100 + TotalPer), GCurrencyRound).ToString(("0.00"))
-            grd.Cell(R, 16).Text = Math.Round(Val(grd.Cell(R, Amt).Text) - Val(grd.Cell(R, TaxAmt).Text), GCurrencyRound).ToString(("0.00"))
+            grd.Cell(R, txbl).Text = Math.Round(Val(grd.Cell(R, Amt).Text) - Val(grd.Cell(R, TaxAmt).Text), GCurrencyRound).ToString(("0.00"))
             ' The row's value counts as non-taxable only when every rate adds up to zero;
             ' otherwise Ntxbl is zero.
             If TotalPer = 0 Then
-                grd.Cell(R, Ntxbl).Text = Math.Round(Val(grd.Cell(R, 16).Text), GCurrencyRound).ToString(("0.00"))
+                grd.Cell(R, Ntxbl).Text = Math.Round(Val(grd.Cell(R, txbl).Text), GCurrencyRound).ToString(("0.00"))
             Else
                 grd.Cell(R, Ntxbl).Text = 0
             End If
@@ -209,26 +209,26 @@ Partial Public Class frmPOS
             ' Tax-exclusive rate: tax is added on top. With Amt 100.00 and TotalPer 18, TaxAmt is
             ' 18.00 and column 16 stays 100.00.
             grd.Cell(R, TaxAmt).Text = Math.Round(Val(grd.Cell(R, Amt).Text) * TotalPer / 100, GCurrencyRound).ToString(("0.00"))
-            grd.Cell(R, 16).Text = Math.Round(Val(grd.Cell(R, Amt).Text), GCurrencyRound).ToString(("0.00"))
+            grd.Cell(R, txbl).Text = Math.Round(Val(grd.Cell(R, Amt).Text), GCurrencyRound).ToString(("0.00"))
             If TotalPer = 0 Then
-                grd.Cell(R, Ntxbl).Text = Math.Round(Val(grd.Cell(R, 16).Text), GCurrencyRound).ToString(("0.00"))
+                grd.Cell(R, Ntxbl).Text = Math.Round(Val(grd.Cell(R, txbl).Text), GCurrencyRound).ToString(("0.00"))
             Else
                 grd.Cell(R, Ntxbl).Text = 0
             End If
         End If
 
         '------------ taxable itemwise -----------
-        grd.Cell(R, IAmt).Text = Math.Round((Val(grd.Cell(R, 16).Text) * Val(grd.Cell(R, IPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
+        grd.Cell(R, IAmt).Text = Math.Round((Val(grd.Cell(R, txbl).Text) * Val(grd.Cell(R, IPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
         ' Each tax part is rounded on its own from column 16, while TaxAmt is rounded once from
         ' the summed rate, so the parts need not add up exactly to TaxAmt.
-        grd.Cell(R, CAmt).Text = Math.Round((Val(grd.Cell(R, 16).Text) * Val(grd.Cell(R, CPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
-        grd.Cell(R, SAmt).Text = Math.Round((Val(grd.Cell(R, 16).Text) * Val(grd.Cell(R, SPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
-        grd.Cell(R, CSAmt).Text = Math.Round((Val(grd.Cell(R, 16).Text) * Val(grd.Cell(R, CSPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
-        grd.Cell(R, CCAmt).Text = Math.Round((Val(grd.Cell(R, 16).Text) * Val(grd.Cell(R, CCPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
-        grd.Cell(R, FCAmt).Text = Math.Round((Val(grd.Cell(R, 16).Text) * Val(grd.Cell(R, FCPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
+        grd.Cell(R, CAmt).Text = Math.Round((Val(grd.Cell(R, txbl).Text) * Val(grd.Cell(R, CPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
+        grd.Cell(R, SAmt).Text = Math.Round((Val(grd.Cell(R, txbl).Text) * Val(grd.Cell(R, SPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
+        grd.Cell(R, CSAmt).Text = Math.Round((Val(grd.Cell(R, txbl).Text) * Val(grd.Cell(R, CSPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
+        grd.Cell(R, CCAmt).Text = Math.Round((Val(grd.Cell(R, txbl).Text) * Val(grd.Cell(R, CCPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
+        grd.Cell(R, FCAmt).Text = Math.Round((Val(grd.Cell(R, txbl).Text) * Val(grd.Cell(R, FCPer).Text)) / 100, GCurrencyRound).ToString(("0.00"))
         ' Only the net amount rounds midpoints away from zero; the other columns use Math.Round's
         ' default to-even rounding.
-        grd.Cell(R, NetAmt).Text = Math.Round(Val(grd.Cell(R, 16).Text) + Val(grd.Cell(R, TaxAmt).Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString(("0.00"))
+        grd.Cell(R, NetAmt).Text = Math.Round(Val(grd.Cell(R, txbl).Text) + Val(grd.Cell(R, TaxAmt).Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString(("0.00"))
         '----------------------------
 
 
@@ -277,8 +277,8 @@ Partial Public Class frmPOS
         For I = 1 To grd.Rows - 2
             ' The quantity total includes free quantity from column 8, so free items count in both
             ' lblQty and lblFree.
-            lblQty.Text = Val(lblQty.Text) + Val(grd.Cell(I, 7).Text) + Val(grd.Cell(I, 8).Text)
-            lblFree.Text = Val(lblFree.Text) + Val(grd.Cell(I, 8).Text)
+            lblQty.Text = Val(lblQty.Text) + Val(grd.Cell(I, Qty).Text) + Val(grd.Cell(I, Free).Text)
+            lblFree.Text = Val(lblFree.Text) + Val(grd.Cell(I, Free).Text)
             lblGrossAmt.Text = Val(lblGrossAmt.Text) + Val(grd.Cell(I, groAmt).Text)
             lblItemDiscount.Text = Val(lblItemDiscount.Text) + Val(grd.Cell(I, DisAmt).Text)
             lblAmount.Text = Val(lblAmount.Text) + Val(grd.Cell(I, Amt).Text)
@@ -289,7 +289,7 @@ Partial Public Class frmPOS
             lblFloodCessAmt.Text = Val(lblFloodCessAmt.Text) + Val(grd.Cell(I, FCAmt).Text)
             lblTaxAmt.Text = Val(lblTaxAmt.Text) + Val(grd.Cell(I, TaxAmt).Text)
             If Val(grd.Cell(I, TPer).Text) <> 0 Then
-                lblTaxableAmt.Text = Val(lblTaxableAmt.Text) + Val(grd.Cell(I, 16).Text)
+                lblTaxableAmt.Text = Val(lblTaxableAmt.Text) + Val(grd.Cell(I, txbl).Text)
             End If
             lblNonTaxAmt.Text = Val(lblNonTaxAmt.Text) + Val(grd.Cell(I, Ntxbl).Text)
             lblNetAmt.Text = Val(lblNetAmt.Text) + Val(grd.Cell(I, NetAmt).Text)
@@ -413,9 +413,9 @@ Partial Public Class frmPOS
             ' Enter or Tab moves to the barcode column when barcode entry is on, otherwise to the
             ' item code column of the entry row.
             If BarCode Then
-                grd.Cell(grd.Rows - 1, 2).SetFocus()
+                grd.Cell(grd.Rows - 1, BCo).SetFocus()
             Else
-                grd.Cell(grd.Rows - 1, 4).SetFocus()
+                grd.Cell(grd.Rows - 1, ICo).SetFocus()
             End If
         End If
     End Sub

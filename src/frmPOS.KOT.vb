@@ -13,11 +13,11 @@ Partial Public Class frmPOS
         Dim dt As DataTable = obj.GetDataTable(SQl)
 
         For Each dr As DataRow In dt.Rows
-            grd.Cell(grd.Rows - 1, 3).Text = ItemId.ToString
-            grd.Cell(grd.Rows - 1, 4).Text = dr("ItemCode").ToString
-            grd.Cell(grd.Rows - 1, 5).Text = dr("ItemName").ToString
-            grd.Cell(grd.Rows - 1, 6).Text = dr("MRP").ToString
-            grd.Cell(grd.Rows - 1, 9).Text = dr("PRate").ToString
+            grd.Cell(grd.Rows - 1, IId).Text = ItemId.ToString
+            grd.Cell(grd.Rows - 1, ICo).Text = dr("ItemCode").ToString
+            grd.Cell(grd.Rows - 1, INa).Text = dr("ItemName").ToString
+            grd.Cell(grd.Rows - 1, MRP).Text = dr("MRP").ToString
+            grd.Cell(grd.Rows - 1, prt).Text = dr("PRate").ToString
             grd.Cell(grd.Rows - 1, Rat).Text = dr("SRate").ToString
             grd.Cell(grd.Rows - 1, CRat).Text = dr("CRate").ToString
             grd.Cell(grd.Rows - 1, taxInc).Text = dr("SIncl").ToString

@@ -72,19 +72,19 @@ Partial Public Class frmPOS
             With grd
                 ' Columns 1 to 5, 9 and 16 are addressed by number. Column 9 holds PRate and 16
                 ' the taxable amount, matching the captions in SetWindow.
-                .Cell(n, 1).Text = HRow1.Item("BatchId").ToString
+                .Cell(n, BId).Text = HRow1.Item("BatchId").ToString
                 .Cell(n, BCT).Text = HRow1.Item("BatchType").ToString
-                .Cell(n, 2).Text = HRow1.Item("BatchCode").ToString
-                .Cell(n, 3).Text = HRow1.Item("ItemId").ToString
-                .Cell(n, 4).Text = HRow1.Item("ItemCode").ToString
-                .Cell(n, 5).Text = HRow1.Item("ItemName").ToString
-                .Cell(n, 5).Text = HRow1.Item("ItemName").ToString
+                .Cell(n, BCo).Text = HRow1.Item("BatchCode").ToString
+                .Cell(n, IId).Text = HRow1.Item("ItemId").ToString
+                .Cell(n, ICo).Text = HRow1.Item("ItemCode").ToString
+                .Cell(n, INa).Text = HRow1.Item("ItemName").ToString
+                .Cell(n, INa).Text = HRow1.Item("ItemName").ToString
                 .Cell(n, HSN).Text = HRow1.Item("HSNCode").ToString
-                .Cell(n, 7).Text = HRow1.Item("Qty").ToString
-                .Cell(n, 8).Text = HRow1.Item("Free").ToString
-                .Cell(n, 9).Text = HRow1.Item("PRate").ToString
+                .Cell(n, Qty).Text = HRow1.Item("Qty").ToString
+                .Cell(n, Free).Text = HRow1.Item("Free").ToString
+                .Cell(n, prt).Text = HRow1.Item("PRate").ToString
                 .Cell(n, Rat).Text = HRow1.Item("Rate").ToString
-                .Cell(n, 6).Text = HRow1.Item("MRP").ToString
+                .Cell(n, MRP).Text = HRow1.Item("MRP").ToString
                 .Cell(n, CRat).Text = HRow1.Item("CRate").ToString
                 ' Math.Round rounds halves to the even digit, so with GCurrencyRound = 0 a stored
                 ' 2.5 shows as 2. These cells also drop trailing zeros (12.50 shows as 12.5),
@@ -93,7 +93,7 @@ Partial Public Class frmPOS
                 .Cell(n, DisPer).Text = Val(HRow1.Item("ItemDiscountPer")).ToString("0.00")
                 .Cell(n, DisAmt).Text = Math.Round(HRow1.Item("ItemDiscount"), GCurrencyRound)
                 .Cell(n, Amt).Text = Math.Round(HRow1.Item("Amount"), GCurrencyRound)
-                .Cell(n, 16).Text = Math.Round(HRow1.Item("TaxableAmt"), GCurrencyRound)
+                .Cell(n, txbl).Text = Math.Round(HRow1.Item("TaxableAmt"), GCurrencyRound)
                 .Cell(n, Ntxbl).Text = Math.Round(HRow1.Item("NonTaxable"), GCurrencyRound)
                 .Cell(n, CPer).Text = Val(HRow1.Item("CGSTPer")).ToString("0.00")
                 .Cell(n, CAmt).Text = Val(HRow1.Item("CGSTAmt")).ToString("0.00")
@@ -130,19 +130,19 @@ Partial Public Class frmPOS
                 Me.Text = "Petty POS"
             End If
             With grd
-                .Cell(0, 0).Text = "SlNo"
-                .Cell(0, 2).Text = "Batch Code"
-                .Cell(0, 4).Text = "Item Code"
-                .Cell(0, 5).Text = "Item Name"
-                .Cell(0, 6).Text = "MRP"
-                .Cell(0, 7).Text = "Qty"
-                .Cell(0, 8).Text = "Free"
+                .Cell(0, SNo).Text = "SlNo"
+                .Cell(0, BCo).Text = "Batch Code"
+                .Cell(0, ICo).Text = "Item Code"
+                .Cell(0, INa).Text = "Item Name"
+                .Cell(0, MRP).Text = "MRP"
+                .Cell(0, Qty).Text = "Qty"
+                .Cell(0, Free).Text = "Free"
                 .Cell(0, Rat).Text = "Rate"
                 .Cell(0, groAmt).Text = "Gross Amt"
                 .Cell(0, DisPer).Text = "Dis(%)"
                 .Cell(0, DisAmt).Text = "Discount"
                 .Cell(0, Amt).Text = "Amount"
-                .Cell(0, 16).Text = "Taxable"
+                .Cell(0, txbl).Text = "Taxable"
                 .Cell(0, Ntxbl).Text = "NonTaxable"
                 .Cell(0, CPer).Text = "CGST(%)"
                 .Cell(0, CAmt).Text = "CGST Amt"
@@ -162,9 +162,9 @@ Partial Public Class frmPOS
                 .Cell(0, TPer).Text = "TaxPer"
             End With
             With grd
-                .Column(4).Width = 200
-                .Column(5).Width = 200
-                .Column(2).Width = 150
+                .Column(ICo).Width = 200
+                .Column(INa).Width = 200
+                .Column(BCo).Width = 150
                 .Column(Qty).Width = 70
                 .Column(Rat).Width = 70
                 .Column(TaxAmt).Width = 80
@@ -172,12 +172,12 @@ Partial Public Class frmPOS
 
                 ' Of the columns named in this form, only the serial number, Item Name, Qty, Rate,
                 ' Tax Amt and Net Amount stay visible.
-                .Column(1).Visible = False
-                .Column(2).Visible = False
-                .Column(3).Visible = False
-                .Column(4).Visible = False
+                .Column(BId).Visible = False
+                .Column(BCo).Visible = False
+                .Column(IId).Visible = False
+                .Column(ICo).Visible = False
                 .Column(taxInc).Visible = False
-                .Column(9).Visible = False
+                .Column(prt).Visible = False
                 .Column(BCT).Visible = False
                 .Column(Amt).Visible = False
                 .Column(Free).Visible = False
@@ -187,7 +187,7 @@ Partial Public Class frmPOS
                 .Column(groAmt).Visible = False
                 .Column(CRat).Visible = False
                 .Column(MRP).Visible = False
-                .Column(16).Visible = False
+                .Column(txbl).Visible = False
                 .Column(CPer).Visible = False
                 .Column(CAmt).Visible = False
                 .Column(SPer).Visible = False
@@ -206,12 +206,12 @@ Partial Public Class frmPOS
 
                 ' Of the visible grid columns, only Qty stays editable, plus Rate when
                 ' GLockSaleRate is False.
-                .Column(5).Locked = True
+                .Column(INa).Locked = True
                 .Column(MRP).Locked = True
                 .Column(Rat).Locked = GLockSaleRate
                 .Column(groAmt).Locked = True
                 .Column(Amt).Locked = True
-                .Column(16).Locked = True
+                .Column(txbl).Locked = True
                 .Column(Ntxbl).Locked = True
                 .Column(CPer).Locked = True
                 .Column(CAmt).Locked = True
@@ -270,7 +270,7 @@ Partial Public Class frmPOS
                 .Column(Amt).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(DisPer).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(DisAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
-                .Column(16).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(txbl).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(Ntxbl).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(NetAmt).Alignment = FlexCell.AlignmentEnum.RightCenter
                 ' The counter picker and its label show only when GCounter is True.

@@ -54,11 +54,11 @@ Partial Public Class frmPOS
             ' Every row is scanned first and the flags are reported afterwards. The order is batch
             ' code (column 2), then quantity (column 7), then item id (column 3).
             If BarCode = True Then
-                If grd.Cell(r2, 2).Text = "" Then bb = True
+                If grd.Cell(r2, BCo).Text = "" Then bb = True
 
             End If
-            If Val(grd.Cell(r2, 7).Text) = 0 Then bb1 = True
-            If Val(grd.Cell(r2, 3).Text) = 0 Then bq = True
+            If Val(grd.Cell(r2, Qty).Text) = 0 Then bb1 = True
+            If Val(grd.Cell(r2, IId).Text) = 0 Then bq = True
 
         Next
         If bb = True Then
@@ -135,14 +135,14 @@ Partial Public Class frmPOS
             Dim r As Integer
             r1 = grd.Rows - 2
             For r = 1 To r1
-                TransName = "INSERT INTO [tblSalesDetails]([InvId],[SlNo],[BatchId],[BatchType],[BatchCode],[ItemId],[ItemCode],[ItemName],[HSNCode],[Qty],[Free],[Rate],[PRate],[CRate],[MRP],[GrossAmt]," & "[ItemDiscountPer],[ItemDiscount],[ExpDate],[CGSTPer],[CGSTAmt],[SGSTPer],[SGSTAmt],[IGSTPer],[IGSTAmt],[CessPer],[CessAmt],[CCessPer],[CCessAmt],[FloodCessPer],[FloodCessAmt],[TaxPer],[TaxAmount]," & "[NetAmt],[Amount],[TaxableAmt],[NonTaxable],[blnTaxInc],[blnExp]) VALUES(" & VchID & "," & r & "," & Val(grd.Cell(r, 1).Text) & ",'" & SqlStr(grd.Cell(r, BCT).Text) & "','" & SqlStr(grd.Cell(r, 2).Text) & "'," & Val(grd.Cell(r, 3).Text) & ",'" & SqlStr(grd.Cell(r, 4).Text) & "','" & SqlStr(grd.Cell(r, 5).Text) & "','" & SqlStr(grd.Cell(r, HSN).Text) & "'," & Val(grd.Cell(r, 7).Text) & "," & Val(grd.Cell(r, 8).Text) & "," & Val(grd.Cell(r, Rat).Text) & "," & Val(grd.Cell(r, 9).Text) & "," & Val(grd.Cell(r, CRat).Text) & "," & Val(grd.Cell(r, 6).Text) & "," & Val(grd.Cell(r, groAmt).Text) & "," & Val(grd.Cell(r, DisPer).Text) & "," & Val(grd.Cell(r, DisAmt).Text) & ",'" & ExpDate & "'," & Val(grd.Cell(r, CPer).Text) & "," & Val(grd.Cell(r, CAmt).Text) & "," & Val(grd.Cell(r, SPer).Text) & "," & Val(grd.Cell(r, SAmt).Text) & "," & Val(grd.Cell(r, IPer).Text) & "," & Val(grd.Cell(r, IAmt).Text) & "," & Val(grd.Cell(r, CSPer).Text) & "," & Val(grd.Cell(r, CSAmt).Text) & "," & Val(grd.Cell(r, CCPer).Text) & "," & Val(grd.Cell(r, CCAmt).Text) & "," & Val(grd.Cell(r, FCPer).Text) & "," & Val(grd.Cell(r, FCAmt).Text) & "," & Val(grd.Cell(r, TPer).Text) & "," & Val(grd.Cell(r, TaxAmt).Text) & "," & Val(grd.Cell(r, NetAmt).Text) & "," & Val(grd.Cell(r, Amt).Text) & "," & Val(grd.Cell(r, 16).Text) & "," & Val(grd.Cell(r, Ntxbl).Text) & ",'" & SqlStr(grd.Cell(r, taxInc).Text) & "','False')"
+                TransName = "INSERT INTO [tblSalesDetails]([InvId],[SlNo],[BatchId],[BatchType],[BatchCode],[ItemId],[ItemCode],[ItemName],[HSNCode],[Qty],[Free],[Rate],[PRate],[CRate],[MRP],[GrossAmt]," & "[ItemDiscountPer],[ItemDiscount],[ExpDate],[CGSTPer],[CGSTAmt],[SGSTPer],[SGSTAmt],[IGSTPer],[IGSTAmt],[CessPer],[CessAmt],[CCessPer],[CCessAmt],[FloodCessPer],[FloodCessAmt],[TaxPer],[TaxAmount]," & "[NetAmt],[Amount],[TaxableAmt],[NonTaxable],[blnTaxInc],[blnExp]) VALUES(" & VchID & "," & r & "," & Val(grd.Cell(r, BId).Text) & ",'" & SqlStr(grd.Cell(r, BCT).Text) & "','" & SqlStr(grd.Cell(r, BCo).Text) & "'," & Val(grd.Cell(r, IId).Text) & ",'" & SqlStr(grd.Cell(r, ICo).Text) & "','" & SqlStr(grd.Cell(r, INa).Text) & "','" & SqlStr(grd.Cell(r, HSN).Text) & "'," & Val(grd.Cell(r, Qty).Text) & "," & Val(grd.Cell(r, Free).Text) & "," & Val(grd.Cell(r, Rat).Text) & "," & Val(grd.Cell(r, prt).Text) & "," & Val(grd.Cell(r, CRat).Text) & "," & Val(grd.Cell(r, MRP).Text) & "," & Val(grd.Cell(r, groAmt).Text) & "," & Val(grd.Cell(r, DisPer).Text) & "," & Val(grd.Cell(r, DisAmt).Text) & ",'" & ExpDate & "'," & Val(grd.Cell(r, CPer).Text) & "," & Val(grd.Cell(r, CAmt).Text) & "," & Val(grd.Cell(r, SPer).Text) & "," & Val(grd.Cell(r, SAmt).Text) & "," & Val(grd.Cell(r, IPer).Text) & "," & Val(grd.Cell(r, IAmt).Text) & "," & Val(grd.Cell(r, CSPer).Text) & "," & Val(grd.Cell(r, CSAmt).Text) & "," & Val(grd.Cell(r, CCPer).Text) & "," & Val(grd.Cell(r, CCAmt).Text) & "," & Val(grd.Cell(r, FCPer).Text) & "," & Val(grd.Cell(r, FCAmt).Text) & "," & Val(grd.Cell(r, TPer).Text) & "," & Val(grd.Cell(r, TaxAmt).Text) & "," & Val(grd.Cell(r, NetAmt).Text) & "," & Val(grd.Cell(r, Amt).Text) & "," & Val(grd.Cell(r, txbl).Text) & "," & Val(grd.Cell(r, Ntxbl).Text) & ",'" & SqlStr(grd.Cell(r, taxInc).Text) & "','False')"
                 If obj.ExecuteQuery(TransName) = 0 Then bl = True
 
 
                 ' Each saved line overwrites the item's master MRP and sale rate. When an item
                 ' appears on several lines, the last line wins. The row count is not checked, so
                 ' this never affects bl.
-                TransName = "UPDATE [tblItemMaster] SET [MRP] =" & Val(grd.Cell(r, 6).Text) & ",[SRate] =" & Val(grd.Cell(r, Rat).Text) & " WHERE  [ItemID] = " & Val(grd.Cell(r, 3).Text)
+                TransName = "UPDATE [tblItemMaster] SET [MRP] =" & Val(grd.Cell(r, MRP).Text) & ",[SRate] =" & Val(grd.Cell(r, Rat).Text) & " WHERE  [ItemID] = " & Val(grd.Cell(r, IId).Text)
                 obj.ExecuteQuery(TransName)
             Next
             If EditMode Then
@@ -156,7 +156,7 @@ Partial Public Class frmPOS
             For rr = 1 To r1
                 ' A fresh id is fetched for every row, after the previous row has been inserted.
                 newID = obj.GetMaxID("[StockHisId]", "[tblStockHistory]")
-                TransName = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[ExpDate],[QtyOut],[FreeQtyOut],[PRate],[SRate],[CRate],[MRP])" & "VALUES (" & newID & ",'" & VchType & "','" & dtpDate.Value.Date & "'," & VchID & "," & Val(grd.Cell(rr, 3).Text) & "," & Val(grd.Cell(rr, 1).Text) & ",'" & SqlStr(grd.Cell(rr, BCT).Text) & "','" & SqlStr(grd.Cell(rr, 2).Text) & "','" & ExpDate & "'," & Val(grd.Cell(rr, 7).Text) & "," & Val(grd.Cell(rr, 8).Text) & "," & Val(grd.Cell(rr, 9).Text) & "," & Val(grd.Cell(rr, Rat).Text) & "," & Val(grd.Cell(rr, CRat).Text) & "," & Val(grd.Cell(rr, 6).Text) & ")"
+                TransName = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[ExpDate],[QtyOut],[FreeQtyOut],[PRate],[SRate],[CRate],[MRP])" & "VALUES (" & newID & ",'" & VchType & "','" & dtpDate.Value.Date & "'," & VchID & "," & Val(grd.Cell(rr, IId).Text) & "," & Val(grd.Cell(rr, BId).Text) & ",'" & SqlStr(grd.Cell(rr, BCT).Text) & "','" & SqlStr(grd.Cell(rr, BCo).Text) & "','" & ExpDate & "'," & Val(grd.Cell(rr, Qty).Text) & "," & Val(grd.Cell(rr, Free).Text) & "," & Val(grd.Cell(rr, prt).Text) & "," & Val(grd.Cell(rr, Rat).Text) & "," & Val(grd.Cell(rr, CRat).Text) & "," & Val(grd.Cell(rr, MRP).Text) & ")"
                 If obj.ExecuteQuery(TransName) = 0 Then bl = True
             Next
 

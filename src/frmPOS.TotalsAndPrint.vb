@@ -31,8 +31,8 @@ Partial Public Class frmPOS
                     Dim x = i + 1
                     For j = x To TotRows
                         If j < TotRows Then
-                            If grd.Cell(i, 2).Text = grd.Cell(j, 2).Text Then
-                                grd.Cell(i, 7).Text = Val(grd.Cell(i, 7).Text) + Val(grd.Cell(j, 7).Text)
+                            If grd.Cell(i, BCo).Text = grd.Cell(j, BCo).Text Then
+                                grd.Cell(i, Qty).Text = Val(grd.Cell(i, Qty).Text) + Val(grd.Cell(j, Qty).Text)
                                 grd.Row(j).Delete()
                                 TotRows = TotRows - 1
                                 ' After a delete, the next row moves up into j. Stepping j back
@@ -52,8 +52,8 @@ Partial Public Class frmPOS
                 Dim x = i + 1
                 For j = x To TotRows
                     If j < TotRows Then
-                        If grd.Cell(i, 4).Text = grd.Cell(j, 4).Text Then
-                            grd.Cell(i, 7).Text = Val(grd.Cell(i, 7).Text) + Val(grd.Cell(j, 7).Text)
+                        If grd.Cell(i, ICo).Text = grd.Cell(j, ICo).Text Then
+                            grd.Cell(i, Qty).Text = Val(grd.Cell(i, Qty).Text) + Val(grd.Cell(j, Qty).Text)
                             grd.Row(j).Delete()
                             TotRows = TotRows - 1
                             j = j - 1

@@ -21,13 +21,13 @@ Partial Public Class frmPurchase
         ' row and the last one stays.
         For Each x As DataRow In ds.Tables(0).Rows
             ItemId = x!ItemID.ToString
-            grd.Cell(grd.ActiveCell.Row, 1).Text = ItemId
+            grd.Cell(grd.ActiveCell.Row, IId).Text = ItemId
 
-            If AdvancedSearch = True Then grd.Cell(grd.ActiveCell.Row, 2).Text = x!ItemCode.ToString
-            grd.Cell(grd.ActiveCell.Row, 3).Text = x!ItemName.ToString
+            If AdvancedSearch = True Then grd.Cell(grd.ActiveCell.Row, ICo).Text = x!ItemCode.ToString
+            grd.Cell(grd.ActiveCell.Row, INa).Text = x!ItemName.ToString
             grd.Cell(grd.ActiveCell.Row, MRP).Text = x!MRP.ToString
-            grd.Cell(grd.ActiveCell.Row, 8).Text = x!PRate.ToString
-            grd.Cell(grd.ActiveCell.Row, 9).Text = x!CRate.ToString
+            grd.Cell(grd.ActiveCell.Row, PRat).Text = x!PRate.ToString
+            grd.Cell(grd.ActiveCell.Row, CRat).Text = x!CRate.ToString
             grd.Cell(grd.ActiveCell.Row, Rat).Text = x!SRate.ToString
             grd.Cell(grd.ActiveCell.Row, PInc).Text = x!PIncl.ToString
             grd.Cell(grd.ActiveCell.Row, HSN).Text = x!HSNCode.ToString
@@ -67,7 +67,7 @@ Partial Public Class frmPurchase
                 grd.Cell(grd.ActiveCell.Row, CSPer).Text = x!Cess.ToString
                 grd.Cell(grd.ActiveCell.Row, CCPer).Text = x!CCess.ToString
             End If
-            grd.Cell(grd.ActiveCell.Row, 4).Text = x!BatchId.ToString
+            grd.Cell(grd.ActiveCell.Row, BId).Text = x!BatchId.ToString
             grd.Cell(grd.ActiveCell.Row, BCT).Text = x!BarCodeType.ToString
             ' The batch list is refilled only for Normal barcode items. ComboBox(5) is shared by
             ' the whole batch column.
@@ -80,11 +80,11 @@ Partial Public Class frmPurchase
                 Next
             End If
 
-            grd.Cell(grd.ActiveCell.Row, 5).Text = x!BatchCode.ToString
+            grd.Cell(grd.ActiveCell.Row, BCo).Text = x!BatchCode.ToString
             ' When the last row is filled, a new blank row is added so one entry row always
             ' remains.
             If grd.ActiveCell.Row = grd.Rows - 1 Then grd.Rows += 1
-            grd.Cell(grd.ActiveCell.Row, 6).SetFocus()
+            grd.Cell(grd.ActiveCell.Row, Qty).SetFocus()
             lblSOH.Text = obj.QOH("SELECT SUM([QtyIN]- [QtyOut]) AS Balance FROM [tblStockHistory] WHERE [ItemId]=" & ItemId)
         Next
     End Sub
@@ -93,7 +93,7 @@ Partial Public Class frmPurchase
             ' Any failure in the lookup or item load is ignored.
             Dim ValueMember As Integer = obj.GetID("SELECT [ItemID] FROM [tblItemMaster] WHERE [ItemCode]='" & Replace(DisplayMember, "'", "''") & "'")
             grd.ComboBox(2).Items.Add(New ValueDescriptionPair(ValueMember, DisplayMember))
-            grd.Cell(grd.ActiveCell.Row, 2).Text = DisplayMember
+            grd.Cell(grd.ActiveCell.Row, ICo).Text = DisplayMember
             ItemLoad(ValueMember)
         Catch ex As Exception
         End Try
@@ -128,14 +128,14 @@ Partial Public Class frmPurchase
         If Val(grd.Cell(e, GroAmt).Text) <> 0 Then grd.Cell(e, DisPer).Text = Math.Round((Val(grd.Cell(e, DisAmt).Text) * 100) / Val(grd.Cell(e, GroAmt).Text), GCurrencyRound).ToString("0.00")
     End Sub
     Public Sub Calculation(ByVal e As Integer)
-        grd.Cell(e, GroAmt).Text = Math.Round(Val(grd.Cell(e, 6).Text) * Val(grd.Cell(e, 8).Text), GCurrencyRound).ToString("0.00")
+        grd.Cell(e, GroAmt).Text = Math.Round(Val(grd.Cell(e, Qty).Text) * Val(grd.Cell(e, PRat).Text), GCurrencyRound).ToString("0.00")
         If grd.Cell(e, PInc).Text = "True" Then
             Dim Tax As Double = Val(grd.Cell(e, IPer).Text) + Val(grd.Cell(e, CPer).Text) + Val(grd.Cell(e, SPer).Text) + Val(grd.Cell(e, CSPer).Text) + Val(grd.Cell(e, CCPer).Text) + Val(grd.Cell(e, FCPer).Text)
-            grd.Cell(e, 16).Text = Math.Round(Val(grd.Cell(e, GroAmt).Text) - Val(grd.Cell(e, DisAmt).Text), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, Amt).Text = Math.Round(Val(grd.Cell(e, GroAmt).Text) - Val(grd.Cell(e, DisAmt).Text), GCurrencyRound).ToString("0.00")
             ' Tax is taken out of an inclusive amount, so it is Amount × Tax / (100 + Tax). For
             ' example, 118.00 at 18% gives 18.00 tax and 100.00 taxable.
-            grd.Cell(e, TaxAmt).Text = Math.Round(Val(grd.Cell(e, 16).Text) * Tax / (100 + Tax), GCurrencyRound).ToString("0.00")
-            grd.Cell(e, txbl).Text = Math.Round(Val(grd.Cell(e, 16).Text) - Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, TaxAmt).Text = Math.Round(Val(grd.Cell(e, Amt).Text) * Tax / (100 + Tax), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, txbl).Text = Math.Round(Val(grd.Cell(e, Amt).Text) - Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound).ToString("0.00")
             If Tax = 0 Then
                 ' The non-taxable amount is the taxable value only when the combined rate is zero;
                 ' otherwise it is 0.
@@ -145,11 +145,11 @@ Partial Public Class frmPurchase
             End If
         Else
             Dim Tax As Double = Val(grd.Cell(e, IPer).Text) + Val(grd.Cell(e, CPer).Text) + Val(grd.Cell(e, SPer).Text) + Val(grd.Cell(e, CSPer).Text) + Val(grd.Cell(e, CCPer).Text) + Val(grd.Cell(e, FCPer).Text)
-            grd.Cell(e, 16).Text = Math.Round(Val(grd.Cell(e, GroAmt).Text) - Val(grd.Cell(e, DisAmt).Text), GCurrencyRound).ToString("0.00")
-            grd.Cell(e, TaxAmt).Text = Math.Round(Val(grd.Cell(e, 16).Text) * Tax / 100, GCurrencyRound).ToString("0.00")
+            grd.Cell(e, Amt).Text = Math.Round(Val(grd.Cell(e, GroAmt).Text) - Val(grd.Cell(e, DisAmt).Text), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, TaxAmt).Text = Math.Round(Val(grd.Cell(e, Amt).Text) * Tax / 100, GCurrencyRound).ToString("0.00")
             ' In exclusive pricing the amount after discount is the taxable value, and tax goes on
             ' top. For example, 100.00 at 18% gives 18.00.
-            grd.Cell(e, txbl).Text = Math.Round(Val(grd.Cell(e, 16).Text), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, txbl).Text = Math.Round(Val(grd.Cell(e, Amt).Text), GCurrencyRound).ToString("0.00")
             If Tax = 0 Then
                 grd.Cell(e, Ntxbl).Text = Math.Round(Val(grd.Cell(e, txbl).Text), GCurrencyRound).ToString("0.00")
             Else
@@ -169,15 +169,15 @@ Partial Public Class frmPurchase
             ' Each expense is spread over the bill in proportion to this row's purchase rate
             ' against the total gross. For example, 100.00 other expense, 1000.00 gross and rate
             ' 50 add 5.00 per unit.
-            Dim OtherExpA As Double = Val(txtOtherExpense.Text) / OtherExp * Val(grd.Cell(e, 8).Text)
-            Dim RoundoffA As Double = Val(txtDiscount.Text) / OtherExp * Val(grd.Cell(e, 8).Text)
-            Dim FreightChargeA As Double = Val(txtFreightCharge.Text) / OtherExp * Val(grd.Cell(e, 8).Text)
-            Dim CustomsDutyA As Double = Val(txtCustomsDuty.Text) / OtherExp * Val(grd.Cell(e, 8).Text)
+            Dim OtherExpA As Double = Val(txtOtherExpense.Text) / OtherExp * Val(grd.Cell(e, PRat).Text)
+            Dim RoundoffA As Double = Val(txtDiscount.Text) / OtherExp * Val(grd.Cell(e, PRat).Text)
+            Dim FreightChargeA As Double = Val(txtFreightCharge.Text) / OtherExp * Val(grd.Cell(e, PRat).Text)
+            Dim CustomsDutyA As Double = Val(txtCustomsDuty.Text) / OtherExp * Val(grd.Cell(e, PRat).Text)
             ' The landed rate adds other expense, freight and customs shares and subtracts the
             ' bill discount share. It uses GPriceRound, not GCurrencyRound.
-            grd.Cell(e, 9).Text = Math.Round(Val(grd.Cell(e, 8).Text) + OtherExpA + FreightChargeA + CustomsDutyA - RoundoffA, GPriceRound).ToString("0.00")
+            grd.Cell(e, CRat).Text = Math.Round(Val(grd.Cell(e, PRat).Text) + OtherExpA + FreightChargeA + CustomsDutyA - RoundoffA, GPriceRound).ToString("0.00")
         Else
-            grd.Cell(e, 9).Text = 0
+            grd.Cell(e, CRat).Text = 0
         End If
         ' Each component is rounded on its own, so their sum can differ from TaxAmt by a paisa.
         grd.Cell(e, IAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) * Val(grd.Cell(e, IPer).Text) / 100, GCurrencyRound).ToString("0.00")
@@ -211,11 +211,11 @@ Partial Public Class frmPurchase
         For i As Integer = 1 To grd.Rows - 2
             ' The quantity total includes free quantity, and free quantity is also totalled on its
             ' own.
-            lblQty.Text = Val(lblQty.Text) + Val(grd.Cell(i, 6).Text) + Val(grd.Cell(i, 7).Text)
-            lblFree.Text = Val(lblFree.Text) + Val(grd.Cell(i, 7).Text)
+            lblQty.Text = Val(lblQty.Text) + Val(grd.Cell(i, Qty).Text) + Val(grd.Cell(i, Free).Text)
+            lblFree.Text = Val(lblFree.Text) + Val(grd.Cell(i, Free).Text)
             lblGrossAmt.Text = Val(lblGrossAmt.Text) + Val(grd.Cell(i, GroAmt).Text)
             lblItemDiscount.Text = Val(lblItemDiscount.Text) + Val(grd.Cell(i, DisAmt).Text)
-            lblAmount.Text = Val(lblAmount.Text) + Val(grd.Cell(i, 16).Text)
+            lblAmount.Text = Val(lblAmount.Text) + Val(grd.Cell(i, Amt).Text)
             lblCGSTAmt.Text = Val(lblCGSTAmt.Text) + Val(grd.Cell(i, CAmt).Text)
             lblSGSTAmt.Text = Val(lblSGSTAmt.Text) + Val(grd.Cell(i, SAmt).Text)
             lblIGSTAmt.Text = Val(lblIGSTAmt.Text) + Val(grd.Cell(i, IAmt).Text)
@@ -280,7 +280,7 @@ Partial Public Class frmPurchase
 
         If e.KeyCode = Keys.Enter Then
             ' Enter on the taxable column jumps to the item code cell of the blank last row.
-            If grd.ActiveCell.Col = txbl Then grd.Cell(grd.Rows - 1, 2).SetFocus() : e.SuppressKeyPress = True : Exit Sub
+            If grd.ActiveCell.Col = txbl Then grd.Cell(grd.Rows - 1, ICo).SetFocus() : e.SuppressKeyPress = True : Exit Sub
 
         End If
 

@@ -131,25 +131,25 @@ Partial Public Class frmPurchase
         ' Item lines start at grid row 1, and that row must exist before the loop starts.
         Dim i As Integer = 1
         For Each dr As DataRow In ds.Tables(0).Rows
-            grd.Cell(i, 1).Text = dr("ItemID").ToString
-            grd.Cell(i, 2).Text = dr("ItemCode").ToString
-            grd.Cell(i, 3).Text = dr("ItemName").ToString
+            grd.Cell(i, IId).Text = dr("ItemID").ToString
+            grd.Cell(i, ICo).Text = dr("ItemCode").ToString
+            grd.Cell(i, INa).Text = dr("ItemName").ToString
             grd.Cell(i, HSN).Text = dr("HSNCode").ToString
-            grd.Cell(i, 4).Text = dr("BatchId").ToString
+            grd.Cell(i, BId).Text = dr("BatchId").ToString
             grd.Cell(i, BCT).Text = dr("BatchType").ToString
-            grd.Cell(i, 5).Text = dr("BatchCode").ToString
-            grd.Cell(i, 8).Text = dr("PRate").ToString
-            grd.Cell(i, 9).Text = dr("CRate").ToString
+            grd.Cell(i, BCo).Text = dr("BatchCode").ToString
+            grd.Cell(i, PRat).Text = dr("PRate").ToString
+            grd.Cell(i, CRat).Text = dr("CRate").ToString
             grd.Cell(i, Rat).Text = dr("SRate").ToString
             grd.Cell(i, MRP).Text = dr("MRP").ToString
-            grd.Cell(i, 6).Text = dr("Qty").ToString
-            grd.Cell(i, 7).Text = dr("Free").ToString
+            grd.Cell(i, Qty).Text = dr("Qty").ToString
+            grd.Cell(i, Free).Text = dr("Free").ToString
             grd.Cell(i, GroAmt).Text = dr("GrossAmt").ToString
             grd.Cell(i, DisPer).Text = dr("DiscountPer").ToString
             grd.Cell(i, DisAmt).Text = dr("DiscountAmt").ToString
 
             grd.Cell(i, EXD).Text = dr("ExpDate").ToString
-            grd.Cell(i, 16).Text = dr("Amount").ToString
+            grd.Cell(i, Amt).Text = dr("Amount").ToString
             grd.Cell(i, txbl).Text = dr("TaxableAmt").ToString
             grd.Cell(i, Ntxbl).Text = dr("NonTaxableAmt").ToString
             ' Tax percentages and amounts are shown with two decimals. TaxPer, TaxAmount and the

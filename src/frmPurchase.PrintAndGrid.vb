@@ -23,7 +23,7 @@ Partial Public Class frmPurchase
             SaveSetting("RALVOVAN", "PurchaseWindow", "Qty", Me.grd.Column(Qty).Width)
             SaveSetting("RALVOVAN", "PurchaseWindow", "Free", Me.grd.Column(Free).Width)
             SaveSetting("RALVOVAN", "PurchaseWindow", "MRP", Me.grd.Column(MRP).Width)
-            SaveSetting("RALVOVAN", "PurchaseWindow", "PRate", Me.grd.Column(8).Width)
+            SaveSetting("RALVOVAN", "PurchaseWindow", "PRate", Me.grd.Column(PRat).Width)
             SaveSetting("RALVOVAN", "PurchaseWindow", "SRate", Me.grd.Column(Rat).Width)
             SaveSetting("RALVOVAN", "PurchaseWindow", "groAmt", Me.grd.Column(GroAmt).Width)
             SaveSetting("RALVOVAN", "PurchaseWindow", "DisPer", Me.grd.Column(DisPer).Width)
@@ -146,14 +146,14 @@ Partial Public Class frmPurchase
                                 ' " followed by the value and a space.
                                 strDataAvilable = strDataAvilable.PadRight(StartPos + 1, " ")
                                 strDataAvilable = strDataAvilable.Substring(0, StartPos + 1)
-                                strDataAvilable = strDataAvilable.Insert(StartPos, grd.Cell(j, 3).Text)
+                                strDataAvilable = strDataAvilable.Insert(StartPos, grd.Cell(j, INa).Text)
                             End If
                             If strData = "<BCODE" Then
                                 ' There is no padding here, so the output must already reach
                                 ' StartPos characters or Substring throws. No trailing space is
                                 ' kept.
                                 strDataAvilable = strDataAvilable.Substring(0, StartPos)
-                                strDataAvilable = strDataAvilable.Insert(StartPos, grd.Cell(j, 5).Text)
+                                strDataAvilable = strDataAvilable.Insert(StartPos, grd.Cell(j, BCo).Text)
                             End If
                             If strData = "<PRICE" Then
                                 strDataAvilable = strDataAvilable.PadRight(StartPos + 1, " ")
@@ -255,15 +255,15 @@ Partial Public Class frmPurchase
             For j = 1 To grd.Rows - 2
                 ' A gross of zero or less sets every column 9 to 0 instead of dividing by it.
                 If Gross > 0 Then
-                    Dim OTher As Double = Val(txtOtherExpense.Text) / Gross * Val(grd.Cell(j, 8).Text)
-                    Dim Dis As Double = Val(txtDiscount.Text) / Gross * Val(grd.Cell(j, 8).Text)
-                    Dim FC As Double = Val(txtFreightCharge.Text) / Gross * Val(grd.Cell(j, 8).Text)
-                    Dim CD As Double = Val(txtCustomsDuty.Text) / Gross * Val(grd.Cell(j, 8).Text)
+                    Dim OTher As Double = Val(txtOtherExpense.Text) / Gross * Val(grd.Cell(j, PRat).Text)
+                    Dim Dis As Double = Val(txtDiscount.Text) / Gross * Val(grd.Cell(j, PRat).Text)
+                    Dim FC As Double = Val(txtFreightCharge.Text) / Gross * Val(grd.Cell(j, PRat).Text)
+                    Dim CD As Double = Val(txtCustomsDuty.Text) / Gross * Val(grd.Cell(j, PRat).Text)
                     ' The value is rounded to GPriceRound places but always shown with two
                     ' decimals.
-                    grd.Cell(j, 9).Text = Math.Round((Val(grd.Cell(j, 8).Text) + OTher + FC + CD - Dis), GPriceRound).ToString("0.00")
+                    grd.Cell(j, CRat).Text = Math.Round((Val(grd.Cell(j, PRat).Text) + OTher + FC + CD - Dis), GPriceRound).ToString("0.00")
                 Else
-                    grd.Cell(j, 9).Text = 0
+                    grd.Cell(j, CRat).Text = 0
                 End If
             Next
         Catch ex As Exception
@@ -277,13 +277,13 @@ Partial Public Class frmPurchase
             Dim Gross As Double = Val(lblGrossAmt.Text)
             For j = 1 To grd.Rows - 2
                 If Gross > 0 Then
-                    Dim OTher As Double = Val(txtOtherExpense.Text) / Gross * Val(grd.Cell(j, 8).Text)
-                    Dim Dis As Double = Val(txtDiscount.Text) / Gross * Val(grd.Cell(j, 8).Text)
-                    Dim FC As Double = Val(txtFreightCharge.Text) / Gross * Val(grd.Cell(j, 8).Text)
-                    Dim CD As Double = Val(txtCustomsDuty.Text) / Gross * Val(grd.Cell(j, 8).Text)
-                    grd.Cell(j, 9).Text = Math.Round((Val(grd.Cell(j, 8).Text) + OTher + FC + CD - Dis), GPriceRound).ToString("0.00")
+                    Dim OTher As Double = Val(txtOtherExpense.Text) / Gross * Val(grd.Cell(j, PRat).Text)
+                    Dim Dis As Double = Val(txtDiscount.Text) / Gross * Val(grd.Cell(j, PRat).Text)
+                    Dim FC As Double = Val(txtFreightCharge.Text) / Gross * Val(grd.Cell(j, PRat).Text)
+                    Dim CD As Double = Val(txtCustomsDuty.Text) / Gross * Val(grd.Cell(j, PRat).Text)
+                    grd.Cell(j, CRat).Text = Math.Round((Val(grd.Cell(j, PRat).Text) + OTher + FC + CD - Dis), GPriceRound).ToString("0.00")
                 Else
-                    grd.Cell(j, 9).Text = 0
+                    grd.Cell(j, CRat).Text = 0
                 End If
             Next
         Catch ex As Exception
@@ -351,7 +351,7 @@ Partial Public Class frmPurchase
         ' Double-clicking the item name opens the item form for the ItemID in column 1. Rows with
         ' ID 0 are ignored.
         If grd.ActiveCell.Col = INa Then
-            Dim itemid As Integer = Val(grd.Cell(grd.ActiveCell.Row, 1).Text)
+            Dim itemid As Integer = Val(grd.Cell(grd.ActiveCell.Row, IId).Text)
             If itemid = 0 Then Exit Sub
             frmItem.LoadWindow(True, itemid, True, Me)
             frmItem.MdiParent = frmMain
@@ -474,7 +474,7 @@ Partial Public Class frmPurchase
                 grd.Cell(row, TPer).Text = 0
             Else
                 Dim ds As New DataSet
-                Dim SQL As String = "SELECT [ItemCode],[ItemName],[MRP],[SRate],[PRate],[CRate],[SIncl],[PIncl],[IGST],[SGST],[CGST],[Cess],[CCess] FROM [tblItemMaster] WHERE  [tblItemMaster].[ItemID]=" & Val(grd.Cell(row, 1).Text)
+                Dim SQL As String = "SELECT [ItemCode],[ItemName],[MRP],[SRate],[PRate],[CRate],[SIncl],[PIncl],[IGST],[SGST],[CGST],[Cess],[CCess] FROM [tblItemMaster] WHERE  [tblItemMaster].[ItemID]=" & Val(grd.Cell(row, IId).Text)
                 ds = obj.ExcuteSelectQuery(SQL)
                 For Each itemDetais As DataRow In ds.Tables(0).Rows
                     If cboTaxType.Text = "GST" Then

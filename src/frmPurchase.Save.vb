@@ -29,14 +29,14 @@ Partial Public Class frmPurchase
         Dim a As Boolean, b As Boolean, c As Boolean, d As Boolean
         For q = 1 To grd.Rows - 2
             If BarCode = True Then
-                If grd.Cell(q, 5).Text = "" Then
+                If grd.Cell(q, BCo).Text = "" Then
                     a = True
                 End If
             End If
-            If Val(grd.Cell(q, 6).Text) = 0 Then
+            If Val(grd.Cell(q, Qty).Text) = 0 Then
                 b = True
             End If
-            If Val(grd.Cell(q, 1).Text) = 0 Then
+            If Val(grd.Cell(q, IId).Text) = 0 Then
                 c = True
             End If
             If grd.Cell(q, Exp).Text = "True" And Trim(grd.Cell(q, EXD).Text) = "" Then
@@ -57,10 +57,10 @@ Partial Public Class frmPurchase
         If GPriceRangeLimit = True Then
             For q = 1 To grd.Rows - 2
                 If Val(grd.Cell(q, Rat).Text) > Val(grd.Cell(q, MRP).Text) Then
-                    MsgBox("Item Name : " & grd.Cell(q, 3).Text & "; S.Rate should be less than or equal to MRP")
+                    MsgBox("Item Name : " & grd.Cell(q, INa).Text & "; S.Rate should be less than or equal to MRP")
                     Exit Sub
-                ElseIf Val(grd.Cell(q, 9).Text) > Val(grd.Cell(q, Rat).Text) Then
-                    MsgBox("Item Name : " & grd.Cell(q, 3).Text & "; S.Rate should be greater than or equal to C.Rate")
+                ElseIf Val(grd.Cell(q, CRat).Text) > Val(grd.Cell(q, Rat).Text) Then
+                    MsgBox("Item Name : " & grd.Cell(q, INa).Text & "; S.Rate should be greater than or equal to C.Rate")
                     Exit Sub
                 End If
             Next
@@ -114,12 +114,12 @@ Partial Public Class frmPurchase
 
             For cnt As Integer = 1 To grd.Rows - 2
                 sql = "INSERT INTO [tblPurchaseDetails]  ([VchID],[SlNo],[ItemID],[ItemCode],[ItemName],[HSNCode],[BatchId],[BatchType],[BatchCode],[Qty],[PRate],[CRate],[SRate],[MRP],[CGSTPer],[CGSTAmt],[SGSTPer],[SGSTAmt],[IGSTPer],[IGSTAmt],[CessPer],[CessAmt],[CCessPer],[CCessAmt],[FloodCessPer],[FloodCessAmt],[TaxAmount],[Amount],[Free],[DiscountPer],[DiscountAmt],[ExpDate],[NetAmt],[TaxInclusive],[blnExp],[GrossAmt],[TaxableAmt],[NonTaxableAmt],[TaxPer],[BestByDate],[Description],[Mnf])" & _
-                           " VALUES(" & mailID & "," & cnt & "," & Val(grd.Cell(cnt, 1).Text) & ",'" & Replace(grd.Cell(cnt, 2).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, 3).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, HSN).Text, "'", "''") & "'," & Val(grd.Cell(cnt, 4).Text) & ",'" & Replace(grd.Cell(cnt, BCT).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, 5).Text, "'", "''") & "'," & Val(grd.Cell(cnt, 6).Text) & "," & Val(grd.Cell(cnt, 8).Text) & "," & Val(grd.Cell(cnt, 9).Text) & "," & Val(grd.Cell(cnt, Rat).Text) & "," & Val(grd.Cell(cnt, MRP).Text) & "," & Val(grd.Cell(cnt, CPer).Text) & "," & Val(grd.Cell(cnt, CAmt).Text) & "," & Val(grd.Cell(cnt, SPer).Text) & "," & Val(grd.Cell(cnt, SAmt).Text) & "," & Val(grd.Cell(cnt, IPer).Text) & "," & Val(grd.Cell(cnt, IAmt).Text) & "," & Val(grd.Cell(cnt, CSPer).Text) & "," & Val(grd.Cell(cnt, CSAmt).Text) & "," & Val(grd.Cell(cnt, CCPer).Text) & "," & Val(grd.Cell(cnt, CCAmt).Text) & "," & Val(grd.Cell(cnt, FCPer).Text) & "," & Val(grd.Cell(cnt, FCAmt).Text) & "," & Val(grd.Cell(cnt, TaxAmt).Text) & "," & Val(grd.Cell(cnt, 16).Text) & "," & Val(grd.Cell(cnt, 7).Text) & "," & Val(grd.Cell(cnt, DisPer).Text) & "," & Val(grd.Cell(cnt, DisAmt).Text) & ",'" & Replace(grd.Cell(cnt, EXD).Text, "'", "''") & "'," & Val(grd.Cell(cnt, NetAmt).Text) & ",'" & Replace(grd.Cell(cnt, PInc).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, Exp).Text, "'", "''") & "'," & Val(grd.Cell(cnt, GroAmt).Text) & "," & Val(grd.Cell(cnt, txbl).Text) & "," & Val(grd.Cell(cnt, Ntxbl).Text) & "," & Val(grd.Cell(cnt, TPer).Text) & ",'" & Replace(grd.Cell(cnt, BBD).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, Des).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, Mnf).Text, "'", "''") & "')"
+                           " VALUES(" & mailID & "," & cnt & "," & Val(grd.Cell(cnt, IId).Text) & ",'" & Replace(grd.Cell(cnt, ICo).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, INa).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, HSN).Text, "'", "''") & "'," & Val(grd.Cell(cnt, BId).Text) & ",'" & Replace(grd.Cell(cnt, BCT).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, BCo).Text, "'", "''") & "'," & Val(grd.Cell(cnt, Qty).Text) & "," & Val(grd.Cell(cnt, PRat).Text) & "," & Val(grd.Cell(cnt, CRat).Text) & "," & Val(grd.Cell(cnt, Rat).Text) & "," & Val(grd.Cell(cnt, MRP).Text) & "," & Val(grd.Cell(cnt, CPer).Text) & "," & Val(grd.Cell(cnt, CAmt).Text) & "," & Val(grd.Cell(cnt, SPer).Text) & "," & Val(grd.Cell(cnt, SAmt).Text) & "," & Val(grd.Cell(cnt, IPer).Text) & "," & Val(grd.Cell(cnt, IAmt).Text) & "," & Val(grd.Cell(cnt, CSPer).Text) & "," & Val(grd.Cell(cnt, CSAmt).Text) & "," & Val(grd.Cell(cnt, CCPer).Text) & "," & Val(grd.Cell(cnt, CCAmt).Text) & "," & Val(grd.Cell(cnt, FCPer).Text) & "," & Val(grd.Cell(cnt, FCAmt).Text) & "," & Val(grd.Cell(cnt, TaxAmt).Text) & "," & Val(grd.Cell(cnt, Amt).Text) & "," & Val(grd.Cell(cnt, Free).Text) & "," & Val(grd.Cell(cnt, DisPer).Text) & "," & Val(grd.Cell(cnt, DisAmt).Text) & ",'" & Replace(grd.Cell(cnt, EXD).Text, "'", "''") & "'," & Val(grd.Cell(cnt, NetAmt).Text) & ",'" & Replace(grd.Cell(cnt, PInc).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, Exp).Text, "'", "''") & "'," & Val(grd.Cell(cnt, GroAmt).Text) & "," & Val(grd.Cell(cnt, txbl).Text) & "," & Val(grd.Cell(cnt, Ntxbl).Text) & "," & Val(grd.Cell(cnt, TPer).Text) & ",'" & Replace(grd.Cell(cnt, BBD).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, Des).Text, "'", "''") & "','" & Replace(grd.Cell(cnt, Mnf).Text, "'", "''") & "')"
                 If obj.ExecuteQuery(sql) = 0 Then
                     pSave = True
                 End If
                 If GUpdateItemRate = True Then
-                    sql = "UPDATE [tblItemMaster] SET [MRP] =" & Val(grd.Cell(cnt, MRP).Text) & ",[SRate] =" & Val(grd.Cell(cnt, Rat).Text) & ",[PRate] =" & Val(grd.Cell(cnt, 8).Text) & ",[CRate] =" & Val(grd.Cell(cnt, 9).Text) & "  WHERE  [ItemID] = " & Val(grd.Cell(cnt, 1).Text)
+                    sql = "UPDATE [tblItemMaster] SET [MRP] =" & Val(grd.Cell(cnt, MRP).Text) & ",[SRate] =" & Val(grd.Cell(cnt, Rat).Text) & ",[PRate] =" & Val(grd.Cell(cnt, PRat).Text) & ",[CRate] =" & Val(grd.Cell(cnt, CRat).Text) & "  WHERE  [ItemID] = " & Val(grd.Cell(cnt, IId).Text)
                     obj.ExecuteQuery(sql)
                 End If
             Next
@@ -134,7 +134,7 @@ Partial Public Class frmPurchase
                 For Cnt As Integer = 1 To grd.Rows - 2
                     Dim intStockHisId As Integer = obj.GetMaxID("[StockHisId]", "[tblStockHistory]")
                     sql = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[ExpDate],[QtyIN],[FreeQtyIn],[PRate],[CRate],[SRate],[MRP]) " & _
-                      " VALUES (" & intStockHisId & ",'" & VchType & "','" & dtpDate.Value.Date & "'," & mailID & "," & Val(grd.Cell(Cnt, 1).Text) & "," & Val(grd.Cell(Cnt, 4).Text) & ",'" & Replace(grd.Cell(Cnt, BCT).Text, "'", "''") & "','" & Replace(grd.Cell(Cnt, 5).Text, "'", "''") & "','" & Replace(grd.Cell(Cnt, EXD).Text, "'", "''") & "'," & Val(grd.Cell(Cnt, 6).Text) & "," & Val(grd.Cell(Cnt, 7).Text) & "," & Val(grd.Cell(Cnt, 8).Text) & "," & Val(grd.Cell(Cnt, 9).Text) & "," & Val(grd.Cell(Cnt, Rat).Text) & "," & Val(grd.Cell(Cnt, MRP).Text) & ")"
+                      " VALUES (" & intStockHisId & ",'" & VchType & "','" & dtpDate.Value.Date & "'," & mailID & "," & Val(grd.Cell(Cnt, IId).Text) & "," & Val(grd.Cell(Cnt, BId).Text) & ",'" & Replace(grd.Cell(Cnt, BCT).Text, "'", "''") & "','" & Replace(grd.Cell(Cnt, BCo).Text, "'", "''") & "','" & Replace(grd.Cell(Cnt, EXD).Text, "'", "''") & "'," & Val(grd.Cell(Cnt, Qty).Text) & "," & Val(grd.Cell(Cnt, Free).Text) & "," & Val(grd.Cell(Cnt, PRat).Text) & "," & Val(grd.Cell(Cnt, CRat).Text) & "," & Val(grd.Cell(Cnt, Rat).Text) & "," & Val(grd.Cell(Cnt, MRP).Text) & ")"
                     If obj.ExecuteQuery(sql) = 0 Then
                         pSave = True
                     End If
@@ -153,13 +153,13 @@ Partial Public Class frmPurchase
 
             If BarCode = True Then
                 For i As Integer = 1 To grd.Rows - 2
-                    Dim bCodeExists As Boolean = obj.isExist("SELECT [ItemID] FROM [tblBatch] WHERE [BatchCode]='" & Replace(grd.Cell(i, 5).Text, "'", "''") & "'")
+                    Dim bCodeExists As Boolean = obj.isExist("SELECT [ItemID] FROM [tblBatch] WHERE [BatchCode]='" & Replace(grd.Cell(i, BCo).Text, "'", "''") & "'")
                     If bCodeExists = True Then
-                        sql = "UPDATE [tblBatch] SET [PRate] = " & Val(grd.Cell(i, 8).Text) & ",[CRate]=" & Val(grd.Cell(i, 9).Text) & ",[SRate] = " & Val(grd.Cell(i, Rat).Text) & ",[MRP] = " & Val(grd.Cell(i, MRP).Text) & ",[ExpDate]='" & Replace(grd.Cell(i, EXD).Text, "'", "''") & "' WHERE [BatchCode] ='" & Replace(grd.Cell(i, 5).Text, "'", "''") & "'"
+                        sql = "UPDATE [tblBatch] SET [PRate] = " & Val(grd.Cell(i, PRat).Text) & ",[CRate]=" & Val(grd.Cell(i, CRat).Text) & ",[SRate] = " & Val(grd.Cell(i, Rat).Text) & ",[MRP] = " & Val(grd.Cell(i, MRP).Text) & ",[ExpDate]='" & Replace(grd.Cell(i, EXD).Text, "'", "''") & "' WHERE [BatchCode] ='" & Replace(grd.Cell(i, BCo).Text, "'", "''") & "'"
                     Else
                         Dim BatchId As Integer = obj.GetMaxID("BatchId", "tblBatch")
                         Dim AN As Integer = obj.GetBatchID("AN", "tblBatch", "Normal")
-                        sql = "INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Active]) VALUES (" & BatchId & ",'" & Replace(grd.Cell(i, BCT).Text, "'", "''") & "'," & AN & ",'" & Replace(grd.Cell(i, 5).Text, "'", "''") & "'," & Val(grd.Cell(i, 1).Text) & "," & Val(grd.Cell(i, 8).Text) & "," & Val(grd.Cell(i, 9).Text) & "," & Val(grd.Cell(i, Rat).Text) & "," & Val(grd.Cell(i, MRP).Text) & ",'" & Replace(grd.Cell(i, EXD).Text, "'", "''") & "','True')"
+                        sql = "INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Active]) VALUES (" & BatchId & ",'" & Replace(grd.Cell(i, BCT).Text, "'", "''") & "'," & AN & ",'" & Replace(grd.Cell(i, BCo).Text, "'", "''") & "'," & Val(grd.Cell(i, IId).Text) & "," & Val(grd.Cell(i, PRat).Text) & "," & Val(grd.Cell(i, CRat).Text) & "," & Val(grd.Cell(i, Rat).Text) & "," & Val(grd.Cell(i, MRP).Text) & ",'" & Replace(grd.Cell(i, EXD).Text, "'", "''") & "','True')"
                     End If
                     obj.ExecuteQuery(sql)
                 Next

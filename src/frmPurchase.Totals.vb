@@ -15,7 +15,7 @@ Partial Public Class frmPurchase
 
         ' F3 and Enter/Tab are tested separately. Focus goes to column 2 of the last grid row.
         If (e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Tab) Then
-            grd.Cell(grd.Rows - 1, 2).SetFocus()
+            grd.Cell(grd.Rows - 1, ICo).SetFocus()
         End If
     End Sub
 
@@ -38,18 +38,18 @@ Partial Public Class frmPurchase
                     ' For example, gross 1000 and column 8 = 250 with other expense 40, freight
                     ' 100, duty 60 and discount 20 give shares 10, 25, 15 and 5. The landed price
                     ' is then 295.
-                    Dim mOE As Double = Val(txtOtherExpense.Text) / mGA * (Val(grd.Cell(i, 8).Text))
-                    Dim mDis As Double = Val(txtDiscount.Text) / mGA * (Val(grd.Cell(i, 8).Text))
-                    Dim mFrtChrg As Double = Val(txtFreightCharge.Text) / mGA * (Val(grd.Cell(i, 8).Text))
-                    Dim mCuDuty As Double = Val(txtCustomsDuty.Text) / mGA * (Val(grd.Cell(i, 8).Text))
+                    Dim mOE As Double = Val(txtOtherExpense.Text) / mGA * (Val(grd.Cell(i, PRat).Text))
+                    Dim mDis As Double = Val(txtDiscount.Text) / mGA * (Val(grd.Cell(i, PRat).Text))
+                    Dim mFrtChrg As Double = Val(txtFreightCharge.Text) / mGA * (Val(grd.Cell(i, PRat).Text))
+                    Dim mCuDuty As Double = Val(txtCustomsDuty.Text) / mGA * (Val(grd.Cell(i, PRat).Text))
 
                     ' The value is rounded to GPriceRound places and then shown with two decimals.
                     ' Any digits beyond two are lost in the cell text.
-                    grd.Cell(i, 9).Text = Math.Round((Val(grd.Cell(i, 8).Text) + mOE + mFrtChrg + mCuDuty) - mDis, GPriceRound).ToString("0.00")
+                    grd.Cell(i, CRat).Text = Math.Round((Val(grd.Cell(i, PRat).Text) + mOE + mFrtChrg + mCuDuty) - mDis, GPriceRound).ToString("0.00")
                 Else
                     ' A gross of zero or less would divide by zero, so every landed price is set
                     ' to 0 instead.
-                    grd.Cell(i, 9).Text = 0
+                    grd.Cell(i, CRat).Text = 0
                 End If
             Next
         Catch ex As Exception
@@ -127,14 +127,14 @@ Partial Public Class frmPurchase
             Dim mGA As Double = Val(lblGrossAmt.Text)
             For i = 1 To grd.Rows - 2
                 If mGA > 0 Then
-                    Dim mOE As Double = Val(txtOtherExpense.Text) / mGA * (Val(grd.Cell(i, 8).Text))
-                    Dim mDis As Double = Val(txtDiscount.Text) / mGA * (Val(grd.Cell(i, 8).Text))
-                    Dim mFrtChrg As Double = Val(txtFreightCharge.Text) / mGA * (Val(grd.Cell(i, 8).Text))
-                    Dim mCuDuty As Double = Val(txtCustomsDuty.Text) / mGA * (Val(grd.Cell(i, 8).Text))
+                    Dim mOE As Double = Val(txtOtherExpense.Text) / mGA * (Val(grd.Cell(i, PRat).Text))
+                    Dim mDis As Double = Val(txtDiscount.Text) / mGA * (Val(grd.Cell(i, PRat).Text))
+                    Dim mFrtChrg As Double = Val(txtFreightCharge.Text) / mGA * (Val(grd.Cell(i, PRat).Text))
+                    Dim mCuDuty As Double = Val(txtCustomsDuty.Text) / mGA * (Val(grd.Cell(i, PRat).Text))
 
-                    grd.Cell(i, 9).Text = Math.Round((Val(grd.Cell(i, 8).Text) + mOE + mFrtChrg + mCuDuty) - mDis, GPriceRound).ToString("0.00")
+                    grd.Cell(i, CRat).Text = Math.Round((Val(grd.Cell(i, PRat).Text) + mOE + mFrtChrg + mCuDuty) - mDis, GPriceRound).ToString("0.00")
                 Else
-                    grd.Cell(i, 9).Text = 0
+                    grd.Cell(i, CRat).Text = 0
                 End If
             Next
         Catch ex As Exception

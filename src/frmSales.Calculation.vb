@@ -6,7 +6,7 @@ Partial Public Class frmSales
 
         ' Column 7 times the rate gives the gross amount. It has to be written before the discount
         ' line reads it back from the grid.
-        grd.Cell(e, groAmt).Text = Math.Round(Val(grd.Cell(e, 7).Text) * Val(grd.Cell(e, Rat).Text), GCurrencyRound).ToString("0.00")
+        grd.Cell(e, groAmt).Text = Math.Round(Val(grd.Cell(e, Qty).Text) * Val(grd.Cell(e, Rat).Text), GCurrencyRound).ToString("0.00")
         grd.Cell(e, DisAmt).Text = Math.Round(Val(grd.Cell(e, groAmt).Text) * (Val(grd.Cell(e, DisPer).Text) / 100), GCurrencyRound).ToString("0.00")
 
 
@@ -71,8 +71,8 @@ Partial Public Class frmSales
         For i As Integer = 1 To grd.Rows - 2
             ' The quantity total counts column 8 as well as column 7, so free units are included
             ' here and also totalled on their own.
-            lblQty.Text = Val(lblQty.Text) + Val(grd.Cell(i, 7).Text) + Val(grd.Cell(i, 8).Text)
-            lblFree.Text = Val(lblFree.Text) + Val(grd.Cell(i, 8).Text)
+            lblQty.Text = Val(lblQty.Text) + Val(grd.Cell(i, Qty).Text) + Val(grd.Cell(i, Free).Text)
+            lblFree.Text = Val(lblFree.Text) + Val(grd.Cell(i, Free).Text)
             lblGrossAmt.Text = Val(lblGrossAmt.Text) + Val(grd.Cell(i, groAmt).Text)
             lblItemDiscount.Text = Val(lblItemDiscount.Text) + Val(grd.Cell(i, DisAmt).Text)
             lblAmount.Text = Val(lblAmount.Text) + Val(grd.Cell(i, Amt).Text)
@@ -157,9 +157,9 @@ Partial Public Class frmSales
                 ' Pressing Enter in the txbl column sends focus to the entry row: column 2 in
                 ' barcode mode, column 4 otherwise.
                 If BarCode = True Then
-                    grd.Cell(grd.Rows - 1, 2).SetFocus()
+                    grd.Cell(grd.Rows - 1, BCo).SetFocus()
                 Else
-                    grd.Cell(grd.Rows - 1, 4).SetFocus()
+                    grd.Cell(grd.Rows - 1, ICo).SetFocus()
                 End If
             End If
         End If
@@ -212,7 +212,7 @@ Partial Public Class frmSales
         If VchType = "PettySales" Then txtInvNo.Text = GPrefixPettySales & VchNo.ToString
 
         dtpDate.Focus()
-        If BarCode = True Then grd.Cell(grd.Rows - 1, 2).SetFocus()
+        If BarCode = True Then grd.Cell(grd.Rows - 1, BCo).SetFocus()
         lblCash.Text = "0.00"
         lblBalance.Text = "0.00"
         lblCardAmount.Text = "0.00"
@@ -249,9 +249,9 @@ Partial Public Class frmSales
         ' barcode setting above.
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Tab Then
             If BarCode = True Then
-                grd.Cell(grd.Rows - 1, 2).SetFocus()
+                grd.Cell(grd.Rows - 1, BCo).SetFocus()
             Else
-                grd.Cell(grd.Rows - 1, 4).SetFocus()
+                grd.Cell(grd.Rows - 1, ICo).SetFocus()
             End If
         End If
     End Sub

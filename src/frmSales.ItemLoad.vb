@@ -7,18 +7,18 @@ Partial Public Class frmSales
     Public Sub SetWindow()
         Try
             With grd
-                .Cell(0, 0).Text = "SlNo"
-                .Cell(0, 2).Text = "Batch Code"
-                .Cell(0, 4).Text = "Item Code"
-                .Cell(0, 5).Text = "Item Name"
-                .Cell(0, 6).Text = "MRP"
-                .Cell(0, 7).Text = "Qty"
-                .Cell(0, 8).Text = "Free"
+                .Cell(0, SNo).Text = "SlNo"
+                .Cell(0, BCo).Text = "Batch Code"
+                .Cell(0, ICo).Text = "Item Code"
+                .Cell(0, INa).Text = "Item Name"
+                .Cell(0, MRP).Text = "MRP"
+                .Cell(0, Qty).Text = "Qty"
+                .Cell(0, Free).Text = "Free"
                 .Cell(0, Rat).Text = "Rate"
                 .Cell(0, groAmt).Text = "Gross Amt"
                 .Cell(0, DisPer).Text = "Dis(%)"
                 .Cell(0, DisAmt).Text = "Discount"
-                .Cell(0, 16).Text = "ExpDate"
+                .Cell(0, EXD).Text = "ExpDate"
                 .Cell(0, Amt).Text = "Amount"
                 .Cell(0, txbl).Text = "Taxable"
                 .Cell(0, Ntxbl).Text = "NonTaxable"
@@ -47,9 +47,9 @@ Partial Public Class frmSales
             If VchType = "DeliveryNote" Then Me.Text = "Delivery Note"
 
             With grd
-                .Column(4).Width = 200
-                .Column(5).Width = 150
-                .Column(2).Width = 150
+                .Column(ICo).Width = 200
+                .Column(INa).Width = 150
+                .Column(BCo).Width = 150
                 .Column(NetAmt).Width = 100
                 .Column(Des).Width = 150
                 .Column(IPer).Width = 70
@@ -62,14 +62,14 @@ Partial Public Class frmSales
                 .Column(CSAmt).Width = 70
                 ' Hidden columns still carry data: 3 keeps the item ID and 9 the purchase rate
                 ' that price lists can be based on.
-                .Column(1).Visible = False
-                .Column(2).Visible = False
-                .Column(3).Visible = False
+                .Column(BId).Visible = False
+                .Column(BCo).Visible = False
+                .Column(IId).Visible = False
                 .Column(taxInc).Visible = False
-                .Column(9).Visible = False
+                .Column(prt).Visible = False
                 .Column(BCT).Visible = False
                 .Column(Amt).Visible = False
-                .Column(8).Visible = False
+                .Column(Free).Visible = False
                 .Column(DisPer).Visible = False
                 .Column(DisAmt).Visible = False
                 .Column(Ntxbl).Visible = False
@@ -80,7 +80,7 @@ Partial Public Class frmSales
                 .Column(CCPer).Visible = False
                 .Column(CCAmt).Visible = False
                 .Column(Des).Visible = False
-                .Column(16).Visible = False
+                .Column(EXD).Visible = False
                 .Column(Exp).Visible = False
                 .Column(KOT).Visible = False
                 .Column(FCPer).Visible = False
@@ -93,16 +93,16 @@ Partial Public Class frmSales
                 ' Otherwise the item code becomes an autocomplete combo unless advanced search
                 ' fills it.
                 If BarCode = True Then
-                    .Column(2).Visible = True
-                    .Column(4).Locked = True
+                    .Column(BCo).Visible = True
+                    .Column(ICo).Locked = True
                 Else
                     If AdvancedSearch = False Then
-                        .Column(4).CellType = CellTypeEnum.ComboBox
+                        .Column(ICo).CellType = CellTypeEnum.ComboBox
                         .ComboBox(4).AutoComplete = True
                     End If
                 End If
 
-                If GFree = True Then .Column(8).Visible = True
+                If GFree = True Then .Column(Free).Visible = True
                 If GItemDiscount = True Then
                     .Column(DisPer).Visible = True
                     .Column(DisAmt).Visible = True
@@ -111,14 +111,14 @@ Partial Public Class frmSales
                 ' The expiry date column is offered only for Sales, PettySales and DeliveryNote.
                 If VchType = "Sales" Or VchType = "PettySales" Or VchType = "DeliveryNote" Then
                     If GExpiry = True Then
-                        .Column(16).Visible = True
-                        .Column(16).CellType = CellTypeEnum.DateTimePicker
+                        .Column(EXD).Visible = True
+                        .Column(EXD).CellType = CellTypeEnum.DateTimePicker
                     End If
                 End If
 
                 .Column(Des).Visible = GItemDescription
 
-                .Column(5).Locked = True
+                .Column(INa).Locked = True
                 .Column(MRP).Locked = True
                 .Column(Rat).Locked = GLockSaleRate
                 .Column(groAmt).Locked = True
@@ -306,11 +306,11 @@ Partial Public Class frmSales
             Dim dt As DataTable = obj.GetDataTable(strSql)
 
             For Each dRow As DataRow In dt.Rows
-                grd.Cell(grd.ActiveCell.Row, 3).Text = ItemID.ToString
-                If AdvancedSearch = True Then grd.Cell(grd.ActiveCell.Row, 4).Text = dRow.Item("ItemCode").ToString
-                grd.Cell(grd.ActiveCell.Row, 5).Text = dRow.Item("ItemName").ToString
-                grd.Cell(grd.ActiveCell.Row, 6).Text = dRow.Item("MRP").ToString
-                grd.Cell(grd.ActiveCell.Row, 9).Text = dRow.Item("PRate").ToString
+                grd.Cell(grd.ActiveCell.Row, IId).Text = ItemID.ToString
+                If AdvancedSearch = True Then grd.Cell(grd.ActiveCell.Row, ICo).Text = dRow.Item("ItemCode").ToString
+                grd.Cell(grd.ActiveCell.Row, INa).Text = dRow.Item("ItemName").ToString
+                grd.Cell(grd.ActiveCell.Row, MRP).Text = dRow.Item("MRP").ToString
+                grd.Cell(grd.ActiveCell.Row, prt).Text = dRow.Item("PRate").ToString
                 grd.Cell(grd.ActiveCell.Row, Rat).Text = dRow.Item("SRate").ToString
                 grd.Cell(grd.ActiveCell.Row, CRat).Text = dRow.Item("CRate").ToString
                 grd.Cell(grd.ActiveCell.Row, taxInc).Text = dRow.Item("SIncl").ToString
@@ -411,7 +411,7 @@ Partial Public Class frmSales
                             ' becomes 100. If the price list has no row, FR stays False and Base
                             ' stays empty, so this branch runs with RP 0 and the rate becomes the
                             ' purchase rate.
-                            grd.Cell(grd.ActiveCell.Row, Rat).Text = Val(grd.Cell(grd.ActiveCell.Row, 9).Text) + Val(grd.Cell(grd.ActiveCell.Row, 9).Text) * (RP / 100)
+                            grd.Cell(grd.ActiveCell.Row, Rat).Text = Val(grd.Cell(grd.ActiveCell.Row, prt).Text) + Val(grd.Cell(grd.ActiveCell.Row, prt).Text) * (RP / 100)
                         End If
                     End If
                 End If
@@ -429,7 +429,7 @@ Partial Public Class frmSales
             ' The code is added to the combo list so the cell can show it as a known item before
             ' the row is loaded.
             grd.ComboBox(4).Items.Add(New ValueDescriptionPair(intID, DisplayMember))
-            grd.Cell(grd.ActiveCell.Row, 4).Text = DisplayMember
+            grd.Cell(grd.ActiveCell.Row, ICo).Text = DisplayMember
             ItemLoad(intID)
 
         Catch ex As Exception

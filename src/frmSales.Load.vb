@@ -28,7 +28,7 @@ Partial Public Class frmSales
     Public WithEvents lblTokenNo As System.Windows.Forms.Label
 
     Private Sub frmSales_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
-        If BarCode = True Then grd.Cell(grd.Rows - 1, 2).SetFocus()
+        If BarCode = True Then grd.Cell(grd.Rows - 1, BCo).SetFocus()
     End Sub
 
     Private Sub frmSales_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -133,19 +133,19 @@ Partial Public Class frmSales
                 ' Literal columns 6, 7 and 8 are the same as MRP, Qty and Free. Changing those
                 ' constants does not move these writes. Columns 9 (PRate) and 16 (ExpDate) have no
                 ' constant.
-                .Cell(CurRow, 1).Text = Row.Item("BatchId").ToString
+                .Cell(CurRow, BId).Text = Row.Item("BatchId").ToString
                 .Cell(CurRow, BCT).Text = Row.Item("BatchType").ToString
-                .Cell(CurRow, 2).Text = Row.Item("BatchCode").ToString
-                .Cell(CurRow, 3).Text = Row.Item("ItemId").ToString
-                .Cell(CurRow, 4).Text = Row.Item("ItemCode").ToString
-                .Cell(CurRow, 5).Text = Row.Item("ItemName").ToString
+                .Cell(CurRow, BCo).Text = Row.Item("BatchCode").ToString
+                .Cell(CurRow, IId).Text = Row.Item("ItemId").ToString
+                .Cell(CurRow, ICo).Text = Row.Item("ItemCode").ToString
+                .Cell(CurRow, INa).Text = Row.Item("ItemName").ToString
                 .Cell(CurRow, HSN).Text = Row.Item("HSNCode").ToString
                 .Cell(CurRow, Des).Text = Row.Item("Description").ToString
-                .Cell(CurRow, 7).Text = Row.Item("Qty").ToString
-                .Cell(CurRow, 8).Text = Row.Item("Free").ToString
-                .Cell(CurRow, 9).Text = Row.Item("PRate").ToString
+                .Cell(CurRow, Qty).Text = Row.Item("Qty").ToString
+                .Cell(CurRow, Free).Text = Row.Item("Free").ToString
+                .Cell(CurRow, prt).Text = Row.Item("PRate").ToString
                 .Cell(CurRow, Rat).Text = Row.Item("Rate").ToString
-                .Cell(CurRow, 6).Text = Row.Item("MRP").ToString
+                .Cell(CurRow, MRP).Text = Row.Item("MRP").ToString
                 .Cell(CurRow, CRat).Text = Row.Item("CRate").ToString
                 ' The columns passed to Math.Round, and those shown without a null check, are
                 ' expected to be non-null. Only CCess, FloodCess and TaxPer are guarded against
@@ -155,7 +155,7 @@ Partial Public Class frmSales
                 ' to GCurrencyRound places.
                 .Cell(CurRow, DisPer).Text = Val(Row.Item("ItemDiscountPer")).ToString("0.00")
                 .Cell(CurRow, DisAmt).Text = Math.Round(Row.Item("ItemDiscount"), GCurrencyRound)
-                .Cell(CurRow, 16).Text = Row.Item("ExpDate").ToString
+                .Cell(CurRow, EXD).Text = Row.Item("ExpDate").ToString
                 .Cell(CurRow, Amt).Text = Math.Round(Row.Item("Amount"), GCurrencyRound)
                 .Cell(CurRow, txbl).Text = Math.Round(Row.Item("TaxableAmt"), GCurrencyRound)
                 .Cell(CurRow, Ntxbl).Text = Math.Round(Row.Item("NonTaxable"), GCurrencyRound)

@@ -131,11 +131,11 @@ Partial Public Class frmSales
         Dim strSQL As String = "SELECT [ItemCode],[ItemName],[HSNCode],[MRP],[SRate],[SIncl],[PRate],[CRate],[CGST],[SGST],[IGST],[Cess],[CCess],[BarCodeType],[BatchCode] FROM [tblItemMaster] WHERE [ItemID]=" & ItemId
         Dim dt As DataTable = obj.GetDataTable(strSQL)
         For Each dr As DataRow In dt.Rows
-            grd.Cell(grd.Rows - 1, 3).Text = ItemId.ToString
-            grd.Cell(grd.Rows - 1, 4).Text = dr("ItemCode").ToString
-            grd.Cell(grd.Rows - 1, 5).Text = dr("ItemName").ToString
-            grd.Cell(grd.Rows - 1, 6).Text = dr("MRP").ToString
-            grd.Cell(grd.Rows - 1, 9).Text = dr("PRate").ToString
+            grd.Cell(grd.Rows - 1, IId).Text = ItemId.ToString
+            grd.Cell(grd.Rows - 1, ICo).Text = dr("ItemCode").ToString
+            grd.Cell(grd.Rows - 1, INa).Text = dr("ItemName").ToString
+            grd.Cell(grd.Rows - 1, MRP).Text = dr("MRP").ToString
+            grd.Cell(grd.Rows - 1, prt).Text = dr("PRate").ToString
             grd.Cell(grd.Rows - 1, CRat).Text = dr("CRate").ToString
             grd.Cell(grd.Rows - 1, taxInc).Text = dr("SIncl").ToString
             grd.Cell(grd.Rows - 1, HSN).Text = dr("HSNCode").ToString
@@ -143,7 +143,7 @@ Partial Public Class frmSales
             If BarCode Then
                 ' flgLoad is True only while the batch code is written into column 2.
                 flgLoad = True
-                grd.Cell(grd.Rows - 1, 2).Text = dr("BatchCode").ToString
+                grd.Cell(grd.Rows - 1, BCo).Text = dr("BatchCode").ToString
                 flgLoad = False
             End If
             ' All rates are zeroed first, so a tax type other than GST leaves the row untaxed.

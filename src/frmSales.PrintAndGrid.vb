@@ -100,7 +100,7 @@ Partial Public Class frmSales
         ' nothing.
         If grd.ActiveCell.Col = 5 Then
             Dim ItemId As Integer
-            ItemId = Val(grd.Cell(grd.ActiveCell.Row, 3).Text)
+            ItemId = Val(grd.Cell(grd.ActiveCell.Row, IId).Text)
             If ItemId = 0 Then Exit Sub
             frmItem.LoadWindow(True, ItemId, True, Me)
             frmItem.MdiParent = frmMain
@@ -125,7 +125,7 @@ Partial Public Class frmSales
                 grd.Cell(i, FCPer).Text = 0
             Else
                 Dim ds As New DataSet()
-                Dim SQLstring As String = "SELECT [ItemCode],[ItemName],[MRP],[SRate],[PRate],[CRate],[SIncl],[PIncl],[IGST],[SGST],[CGST],[Cess],[CCess]  FROM [tblItemMaster] WHERE  [tblItemMaster].[ItemID]=" & Val(grd.Cell(i, 3).Text)
+                Dim SQLstring As String = "SELECT [ItemCode],[ItemName],[MRP],[SRate],[PRate],[CRate],[SIncl],[PIncl],[IGST],[SGST],[CGST],[Cess],[CCess]  FROM [tblItemMaster] WHERE  [tblItemMaster].[ItemID]=" & Val(grd.Cell(i, IId).Text)
                 ds = obj.ExcuteSelectQuery(SQLstring)
                 For Each DataRow As DataRow In ds.Tables(0).Rows
                     If cboTaxType.Text = "GST" Then
@@ -170,9 +170,9 @@ Partial Public Class frmSales
         If e.Row = 0 Then Exit Sub
         If flgLoad Then Exit Sub
         If e.Col = 2 Then
-            Dim s As String = grd.Cell(e.Row, 2).Text
+            Dim s As String = grd.Cell(e.Row, BCo).Text
             Dim w As String = "1"
-            Dim b As String = grd.Cell(e.Row, 2).Text
+            Dim b As String = grd.Cell(e.Row, BCo).Text
             Dim isWMRP As Boolean
             ' A 12-character code is a 3-character prefix, a 4-character batch code and a 5-digit
             ' quantity. With the weight prefix, the quantity is read as 2 whole and 3 decimal
@@ -185,7 +185,7 @@ Partial Public Class frmSales
                     ' flgLoad is raised while the cell is rewritten to the bare batch code, so
                     ' that write does not re-enter this handler and parse the code a second time.
                     flgLoad = True
-                    grd.Cell(e.Row, 2).Text = b
+                    grd.Cell(e.Row, BCo).Text = b
                     flgLoad = False
                     BachLoad(b, isWMRP, w)
                 End If
@@ -196,7 +196,7 @@ Partial Public Class frmSales
                     ' "00003", which Val turns into 3.
                     w = s.Substring(7, 5)
                     flgLoad = True
-                    grd.Cell(e.Row, 2).Text = b
+                    grd.Cell(e.Row, BCo).Text = b
                     flgLoad = False
                     BachLoad(b, isWMRP, w)
                 End If
@@ -227,7 +227,7 @@ Partial Public Class frmSales
                         ' Each token is written to whichever row is active. BachLoad moves focus
                         ' to the last row after filling one, so the next token goes to the new
                         ' blank row.
-                        grd.Cell(grd.ActiveCell.Row, 2).Text = b
+                        grd.Cell(grd.ActiveCell.Row, BCo).Text = b
                         flgLoad = False
                         BachLoad(b, isWMRP, w)
                     Next
@@ -240,7 +240,7 @@ Partial Public Class frmSales
     End Sub
 
     Public Sub BatchSearchLoad(ByVal BatchCode As String)
-        grd.Cell(grd.ActiveCell.Row, 2).Text = BatchCode
+        grd.Cell(grd.ActiveCell.Row, BCo).Text = BatchCode
     End Sub
 
     ''' <summary>
@@ -250,7 +250,7 @@ Partial Public Class frmSales
     Public Sub BatchRateLoad(ByVal _SRate As Double, ByVal _MRP As Double, ByVal _SOH As Double, ByVal _index As Integer, ByVal _ExpDate As String)
         If MultipleBatchRate Then grd.Cell(_index, Rat).Text = _SRate
         If MultipleBatchRate Then grd.Cell(_index, MRP).Text = _MRP
-        If GExpiry Then grd.Cell(_index, 16).Text = _ExpDate
+        If GExpiry Then grd.Cell(_index, EXD).Text = _ExpDate
         lblSOH.Text = _SOH
         Calculation(_index)
     End Sub
@@ -271,12 +271,12 @@ Partial Public Class frmSales
         ds = obj.ExcuteSelectQuery(SQLstring)
 
         For Each DataRow As DataRow In ds.Tables(0).Rows
-            grd.Cell(grd.ActiveCell.Row, 1).Text = DataRow("BatchId").ToString
-            grd.Cell(grd.ActiveCell.Row, 3).Text = DataRow("ItemID").ToString
-            grd.Cell(grd.ActiveCell.Row, 4).Text = DataRow("ItemCode").ToString
-            grd.Cell(grd.ActiveCell.Row, 5).Text = DataRow("ItemName").ToString
+            grd.Cell(grd.ActiveCell.Row, BId).Text = DataRow("BatchId").ToString
+            grd.Cell(grd.ActiveCell.Row, IId).Text = DataRow("ItemID").ToString
+            grd.Cell(grd.ActiveCell.Row, ICo).Text = DataRow("ItemCode").ToString
+            grd.Cell(grd.ActiveCell.Row, INa).Text = DataRow("ItemName").ToString
             grd.Cell(grd.ActiveCell.Row, MRP).Text = DataRow("MRP").ToString
-            grd.Cell(grd.ActiveCell.Row, 9).Text = DataRow("PRate").ToString
+            grd.Cell(grd.ActiveCell.Row, prt).Text = DataRow("PRate").ToString
             grd.Cell(grd.ActiveCell.Row, Rat).Text = DataRow("SRate").ToString
             grd.Cell(grd.ActiveCell.Row, CRat).Text = DataRow("CRate").ToString
             grd.Cell(grd.ActiveCell.Row, taxInc).Text = DataRow("SIncl").ToString
@@ -324,11 +324,11 @@ Partial Public Class frmSales
             If GExpiry Then ExpVal = DataRow("ExpDate").ToString
             ' Quantity defaults to 1. A weighed or pieces code replaces it with the parsed value,
             ' for example 1.25 or 3.
-            grd.Cell(grd.ActiveCell.Row, 7).Text = 1
+            grd.Cell(grd.ActiveCell.Row, Qty).Text = 1
             rowid = grd.ActiveCell.Row
             If WMFlag Then
-                grd.Cell(grd.ActiveCell.Row, 7).Text = Val(Wt)
-                grd.Cell(grd.ActiveCell.Row, 2).Text = BatchCode
+                grd.Cell(grd.ActiveCell.Row, Qty).Text = Val(Wt)
+                grd.Cell(grd.ActiveCell.Row, BCo).Text = BatchCode
             End If
             ' The grid always ends with one blank entry row. Filling the last row appends a new
             ' one, and so the row loops run from 1 to Rows - 2, which skips the header row and
@@ -337,7 +337,7 @@ Partial Public Class frmSales
             Calculation(grd.ActiveCell.Row)
             lblSOH.Text = obj.QOH("SELECT SUM([QtyIN]- [QtyOut]) AS Balance FROM [tblStockHistory] WHERE [BatchCode]='" & Replace(BatchCode, "'", "''") & "'")
         Next
-        If rowid > 0 Then grd.Cell(grd.Rows - 1, 0).SetFocus()
+        If rowid > 0 Then grd.Cell(grd.Rows - 1, SNo).SetFocus()
 
         ' When batch rates or expiry are tracked, stock for the code is grouped by rate, MRP and
         ' expiry. More than one group means the same code has several prices or dates, and the
@@ -355,7 +355,7 @@ Partial Public Class frmSales
                 frmBatchRate.MdiParent = Me.MdiParent
                 frmBatchRate.Show()
             Else
-                If GExpiry Then grd.Cell(rowid, 16).Text = ExpVal
+                If GExpiry Then grd.Cell(rowid, EXD).Text = ExpVal
             End If
         End If
 
@@ -494,7 +494,7 @@ Partial Public Class frmSales
             Else
                 Dim Sql As String = "SELECT [IGST],[SGST],[CGST],[Cess],[CCess] " & _
                                 "FROM [tblItemMaster] " & _
-                                "WHERE [tblItemMaster].[ItemID]=" & Val(grd.Cell(i, 3).Text)
+                                "WHERE [tblItemMaster].[ItemID]=" & Val(grd.Cell(i, IId).Text)
                 Dim dt As DataSet = obj.ExcuteSelectQuery(Sql)
                 For Each dr As DataRow In dt.Tables(0).Rows
                     If cboTaxType.Text = "GST" Then

@@ -58,18 +58,18 @@ Partial Public Class frmSales
         ' order: batch code, quantity, item, then expiry. Only the first one found is shown.
         For intCount = 1 To grd.Rows - 2
             If BarCode Then
-                If grd.Cell(intCount, 2).Text = "" Then blnBarCode = True
+                If grd.Cell(intCount, BCo).Text = "" Then blnBarCode = True
             End If
 
             ' Val returns 0 for blank or non-numeric text, so those quantities also fail.
-            If Val(grd.Cell(intCount, 7).Text) = 0 Then blnQty = True 'Qty is zero
+            If Val(grd.Cell(intCount, Qty).Text) = 0 Then blnQty = True 'Qty is zero
 
             ' Column 3 holds the ItemId that is written to the line and stock rows.
-            If Val(grd.Cell(intCount, 3).Text) = 0 Then blnRate = True 'Item is not selected
+            If Val(grd.Cell(intCount, IId).Text) = 0 Then blnRate = True 'Item is not selected
 
             ' The Exp cell is compared with the literal text "True". Column 16 holds the expiry
             ' date.
-            If grd.Cell(intCount, Exp).Text = "True" And Trim(grd.Cell(intCount, 16).Text) = "" Then
+            If grd.Cell(intCount, Exp).Text = "True" And Trim(grd.Cell(intCount, EXD).Text) = "" Then
                 blnExpiry = True
             End If
         Next
@@ -380,9 +380,9 @@ Partial Public Class frmSales
                     "[ItemDiscountPer],[ItemDiscount],[ExpDate],[CGSTPer],[CGSTAmt]," & _
                     "[SGSTPer],[SGSTAmt],[IGSTPer],[IGSTAmt],[CessPer],[CessAmt],[CCessPer],[CCessAmt],[FloodCessPer],[FloodCessAmt],[TaxPer],[TaxAmount]," & _
                     "[NetAmt],[Amount],[TaxableAmt],[NonTaxable],[blnTaxInc],[blnExp])" & _
-                    " VALUES(" & lngBillNo & "," & intCount & "," & Val(grd.Cell(intCount, 1).Text) & ",'" & Replace(grd.Cell(intCount, BCT).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, 2).Text, "'", "''") & "'," & Val(grd.Cell(intCount, 3).Text) & ",'" & Replace(grd.Cell(intCount, 4).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, 5).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, HSN).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, Des).Text, "'", "''") & "'," & Val(grd.Cell(intCount, 7).Text) & "," & Val(grd.Cell(intCount, 8).Text) & "," & _
-                    "" & Val(grd.Cell(intCount, Rat).Text) & "," & Val(grd.Cell(intCount, 9).Text) & "," & Val(grd.Cell(intCount, CRat).Text) & "," & Val(grd.Cell(intCount, 6).Text) & "," & Val(grd.Cell(intCount, groAmt).Text) & "," & _
-                    "" & Val(grd.Cell(intCount, DisPer).Text) & "," & Val(grd.Cell(intCount, DisAmt).Text) & ",'" & Replace(grd.Cell(intCount, 16).Text, "'", "''") & "'," & Val(grd.Cell(intCount, CPer).Text) & "," & Val(grd.Cell(intCount, CAmt).Text) & "," & _
+                    " VALUES(" & lngBillNo & "," & intCount & "," & Val(grd.Cell(intCount, BId).Text) & ",'" & Replace(grd.Cell(intCount, BCT).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, BCo).Text, "'", "''") & "'," & Val(grd.Cell(intCount, IId).Text) & ",'" & Replace(grd.Cell(intCount, ICo).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, INa).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, HSN).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, Des).Text, "'", "''") & "'," & Val(grd.Cell(intCount, Qty).Text) & "," & Val(grd.Cell(intCount, Free).Text) & "," & _
+                    "" & Val(grd.Cell(intCount, Rat).Text) & "," & Val(grd.Cell(intCount, prt).Text) & "," & Val(grd.Cell(intCount, CRat).Text) & "," & Val(grd.Cell(intCount, MRP).Text) & "," & Val(grd.Cell(intCount, groAmt).Text) & "," & _
+                    "" & Val(grd.Cell(intCount, DisPer).Text) & "," & Val(grd.Cell(intCount, DisAmt).Text) & ",'" & Replace(grd.Cell(intCount, EXD).Text, "'", "''") & "'," & Val(grd.Cell(intCount, CPer).Text) & "," & Val(grd.Cell(intCount, CAmt).Text) & "," & _
                     "" & Val(grd.Cell(intCount, SPer).Text) & "," & Val(grd.Cell(intCount, SAmt).Text) & "," & Val(grd.Cell(intCount, IPer).Text) & "," & Val(grd.Cell(intCount, IAmt).Text) & "," & Val(grd.Cell(intCount, CSPer).Text) & "," & Val(grd.Cell(intCount, CSAmt).Text) & "," & Val(grd.Cell(intCount, CCPer).Text) & "," & Val(grd.Cell(intCount, CCAmt).Text) & "," & Val(grd.Cell(intCount, FCPer).Text) & "," & Val(grd.Cell(intCount, FCAmt).Text) & "," & Val(grd.Cell(intCount, TPer).Text) & "," & Val(grd.Cell(intCount, TaxAmt).Text) & "," & _
                     "" & Val(grd.Cell(intCount, NetAmt).Text) & "," & Val(grd.Cell(intCount, Amt).Text) & "," & Val(grd.Cell(intCount, txbl).Text) & "," & Val(grd.Cell(intCount, Ntxbl).Text) & ",'" & Replace(grd.Cell(intCount, taxInc).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, Exp).Text, "'", "''") & "'" & _
                     ")"
@@ -392,7 +392,7 @@ Partial Public Class frmSales
                 ' When GUpdateItemRate is on, each line's MRP and rate are written back to the
                 ' item master.
                 If GUpdateItemRate Then
-                    str = "UPDATE [tblItemMaster] SET [MRP] =" & Val(grd.Cell(intCount, 6).Text) & ",[SRate] =" & Val(grd.Cell(intCount, Rat).Text) & " WHERE  [ItemID] = " & Val(grd.Cell(intCount, 3).Text)
+                    str = "UPDATE [tblItemMaster] SET [MRP] =" & Val(grd.Cell(intCount, MRP).Text) & ",[SRate] =" & Val(grd.Cell(intCount, Rat).Text) & " WHERE  [ItemID] = " & Val(grd.Cell(intCount, IId).Text)
                     strSql = strSql & str & vbCrLf
                 End If
             Next
@@ -409,7 +409,7 @@ Partial Public Class frmSales
 
                     For intCount = 1 To grd.Rows - 2
                         str = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[ExpDate],[QtyOut],[FreeQtyOut],[PRate],[SRate],[CRate],[MRP])" & _
-                                "VALUES (" & intStockId & ",'" & VchType & "','" & dtpDate.Value.Date & "'," & lngBillNo & "," & Val(grd.Cell(intCount, 3).Text) & "," & Val(grd.Cell(intCount, 1).Text) & ",'" & Replace(grd.Cell(intCount, BCT).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, 2).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, 16).Text, "'", "''") & "'," & Val(grd.Cell(intCount, 7).Text) & "," & Val(grd.Cell(intCount, 8).Text) & "," & Val(grd.Cell(intCount, 9).Text) & "," & Val(grd.Cell(intCount, Rat).Text) & "," & Val(grd.Cell(intCount, CRat).Text) & "," & Val(grd.Cell(intCount, 6).Text) & ")"
+                                "VALUES (" & intStockId & ",'" & VchType & "','" & dtpDate.Value.Date & "'," & lngBillNo & "," & Val(grd.Cell(intCount, IId).Text) & "," & Val(grd.Cell(intCount, BId).Text) & ",'" & Replace(grd.Cell(intCount, BCT).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, BCo).Text, "'", "''") & "','" & Replace(grd.Cell(intCount, EXD).Text, "'", "''") & "'," & Val(grd.Cell(intCount, Qty).Text) & "," & Val(grd.Cell(intCount, Free).Text) & "," & Val(grd.Cell(intCount, prt).Text) & "," & Val(grd.Cell(intCount, Rat).Text) & "," & Val(grd.Cell(intCount, CRat).Text) & "," & Val(grd.Cell(intCount, MRP).Text) & ")"
                         strSql = strSql & str & vbCrLf
 
                         intStockId = intStockId + 1

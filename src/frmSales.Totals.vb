@@ -36,11 +36,11 @@ Partial Public Class frmSales
                         ' after a delete does not stop j; this check does. Row n itself is never
                         ' compared or merged.
                         If j >= n Then Exit For
-                        If grd.Cell(i, 2).Text = grd.Cell(j, 2).Text Then
+                        If grd.Cell(i, BCo).Text = grd.Cell(j, BCo).Text Then
                             ' Column 7 values are added into the first matching row and the later
                             ' row is removed. Example: rows 1 and 3 share a code with 2 and 3,
                             ' leaving row 1 at 5.
-                            grd.Cell(i, 7).Text = Val(grd.Cell(i, 7).Text) + Val(grd.Cell(j, 7).Text)
+                            grd.Cell(i, Qty).Text = Val(grd.Cell(i, Qty).Text) + Val(grd.Cell(j, Qty).Text)
                             grd.Row(j).Delete()
                             n = n - 1
                             ' After a delete the next row moves up into index j, so j steps back
@@ -57,8 +57,8 @@ Partial Public Class frmSales
             For i As Integer = 1 To n - 1
                 For j As Integer = i + 1 To n
                     If j >= n Then Exit For
-                    If grd.Cell(i, 4).Text = grd.Cell(j, 4).Text Then
-                        grd.Cell(i, 7).Text = Val(grd.Cell(i, 7).Text) + Val(grd.Cell(j, 7).Text)
+                    If grd.Cell(i, ICo).Text = grd.Cell(j, ICo).Text Then
+                        grd.Cell(i, Qty).Text = Val(grd.Cell(i, Qty).Text) + Val(grd.Cell(j, Qty).Text)
                         grd.Row(j).Delete()
                         n = n - 1
                         j -= 1

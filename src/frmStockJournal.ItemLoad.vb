@@ -18,9 +18,9 @@ Partial Public Class frmStockJournal
                 .Cell(0, 5).Text = "Item Name"
                 .Cell(0, MRP).Text = "MRP"
                 .Cell(0, 6).Text = "Qty IN"
-                .Cell(0, 7).Text = "Qty Out"
-                .Cell(0, 8).Text = "Free In"
-                .Cell(0, 9).Text = "Free Out"
+                .Cell(0, QtyOut).Text = "Qty Out"
+                .Cell(0, FreeIn).Text = "Free In"
+                .Cell(0, FreeOut).Text = "Free Out"
                 .Cell(0, PRate).Text = "P.Rate"
                 .Cell(0, SRP).Text = "%"
                 .Cell(0, SRate).Text = "S.Rate"
@@ -53,9 +53,9 @@ Partial Public Class frmStockJournal
             ' it needs.
             With grd
                 .Column(6).Visible = False
-                .Column(7).Visible = False
-                .Column(8).Visible = False
-                .Column(9).Visible = False
+                .Column(QtyOut).Visible = False
+                .Column(FreeIn).Visible = False
+                .Column(FreeOut).Visible = False
                 .Column(PInc).Visible = False
                 .Column(SInc).Visible = False
                 .Column(3).Visible = False
@@ -79,20 +79,20 @@ Partial Public Class frmStockJournal
                 .Column(TPer).Visible = False
                 If VchType = "PurchaseReturn" Then
                     Me.Text = "Purchase Return"
-                    .Column(7).Visible = True
-                    .Column(9).Visible = True
+                    .Column(QtyOut).Visible = True
+                    .Column(FreeOut).Visible = True
                     .Column(SRate).Visible = False
                 ElseIf VchType = "SalesReturn" Then
                     Me.Text = "Sales Return"
                     .Column(6).Visible = True
-                    .Column(8).Visible = True
+                    .Column(FreeIn).Visible = True
                     .Column(PRate).Visible = False
                 ElseIf VchType = "OpeningStock" Then
                     Me.Text = "Opening Stock"
                     .Column(6).Visible = True
-                    .Column(7).Visible = True
-                    .Column(8).Visible = True
-                    .Column(9).Visible = True
+                    .Column(QtyOut).Visible = True
+                    .Column(FreeIn).Visible = True
+                    .Column(FreeOut).Visible = True
                     .Column(16).Visible = True
                     .Column(DisPer).Visible = False
                     .Column(DisAmt).Visible = False
@@ -122,9 +122,9 @@ Partial Public Class frmStockJournal
                 ElseIf VchType = "PhysicalStock" Then
                     Me.Text = "Physical Stock Register"
                     .Column(6).Visible = True
-                    .Column(7).Visible = True
-                    .Column(8).Visible = True
-                    .Column(9).Visible = True
+                    .Column(QtyOut).Visible = True
+                    .Column(FreeIn).Visible = True
+                    .Column(FreeOut).Visible = True
                     .Column(16).Visible = False
                     .Column(DisPer).Visible = False
                     .Column(DisAmt).Visible = False
@@ -181,8 +181,8 @@ Partial Public Class frmStockJournal
                 ' This runs after the voucher branches, so turning off GFree hides the free
                 ' columns even where a branch showed them.
                 If GFree = False Then
-                    .Column(8).Visible = False
-                    .Column(9).Visible = False
+                    .Column(FreeIn).Visible = False
+                    .Column(FreeOut).Visible = False
                 End If
                 If GItemDiscount = False Then
                     .Column(DisPer).Visible = False
@@ -219,21 +219,21 @@ Partial Public Class frmStockJournal
                 .Column(6).MaxLength = 10
                 .Column(6).Mask = MaskEnum.Numeric
                 .Column(6).DecimalLength = GQtyRound
-                .Column(7).MaxLength = 10
-                .Column(7).Mask = MaskEnum.Numeric
-                .Column(7).DecimalLength = GQtyRound
+                .Column(QtyOut).MaxLength = 10
+                .Column(QtyOut).Mask = MaskEnum.Numeric
+                .Column(QtyOut).DecimalLength = GQtyRound
                 .Column(DisPer).MaxLength = 10
                 .Column(DisPer).Mask = MaskEnum.Numeric
                 .Column(DisPer).DecimalLength = GCurrencyRound
                 .Column(DisAmt).MaxLength = 10
                 .Column(DisAmt).Mask = MaskEnum.Numeric
                 .Column(DisAmt).DecimalLength = GCurrencyRound
-                .Column(8).MaxLength = 10
-                .Column(8).Mask = MaskEnum.Numeric
-                .Column(8).DecimalLength = GQtyRound
-                .Column(9).MaxLength = 10
-                .Column(9).Mask = MaskEnum.Numeric
-                .Column(9).DecimalLength = GQtyRound
+                .Column(FreeIn).MaxLength = 10
+                .Column(FreeIn).Mask = MaskEnum.Numeric
+                .Column(FreeIn).DecimalLength = GQtyRound
+                .Column(FreeOut).MaxLength = 10
+                .Column(FreeOut).Mask = MaskEnum.Numeric
+                .Column(FreeOut).DecimalLength = GQtyRound
                 .Column(PRate).MaxLength = 10
                 .Column(PRate).Mask = MaskEnum.Numeric
                 .Column(PRate).DecimalLength = GPriceRound
@@ -248,9 +248,9 @@ Partial Public Class frmStockJournal
                 .Column(MEP).DecimalLength = GPriceRound
 
                 .Column(6).Alignment = FlexCell.AlignmentEnum.RightCenter
-                .Column(7).Alignment = FlexCell.AlignmentEnum.RightCenter
-                .Column(8).Alignment = FlexCell.AlignmentEnum.RightCenter
-                .Column(9).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(QtyOut).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(FreeIn).Alignment = FlexCell.AlignmentEnum.RightCenter
+                .Column(FreeOut).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(PRate).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(SRate).Alignment = FlexCell.AlignmentEnum.RightCenter
                 .Column(MRP).Alignment = FlexCell.AlignmentEnum.RightCenter
@@ -387,14 +387,14 @@ Partial Public Class frmStockJournal
         lblQtyIn.Visible = grd.Column(6).Visible
         lblQtyIn1.Visible = grd.Column(6).Visible
 
-        lblQtyOut.Visible = grd.Column(7).Visible
-        lblQtyOut1.Visible = grd.Column(7).Visible
+        lblQtyOut.Visible = grd.Column(QtyOut).Visible
+        lblQtyOut1.Visible = grd.Column(QtyOut).Visible
 
-        lblFreeIn.Visible = grd.Column(8).Visible
-        lblFreeIn1.Visible = grd.Column(8).Visible
+        lblFreeIn.Visible = grd.Column(FreeIn).Visible
+        lblFreeIn1.Visible = grd.Column(FreeIn).Visible
 
-        lblFreeOut.Visible = grd.Column(9).Visible
-        lblFreeOut1.Visible = grd.Column(9).Visible
+        lblFreeOut.Visible = grd.Column(FreeOut).Visible
+        lblFreeOut1.Visible = grd.Column(FreeOut).Visible
 
         lblGrossAmt.Visible = grd.Column(16).Visible
         lblGrossAmt1.Visible = grd.Column(16).Visible

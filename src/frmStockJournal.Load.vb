@@ -153,9 +153,9 @@ Partial Public Class frmStockJournal
             ' Columns 6 to 9 are filled by column name, so the query's column order, with FreeOut
             ' before FreeIn, does not matter.
             grd.Cell(Rowcount, 6).Text = dr.Item("QtyIN").ToString
-            grd.Cell(Rowcount, 7).Text = dr.Item("QtyOut").ToString
-            grd.Cell(Rowcount, 8).Text = dr.Item("FreeIn").ToString
-            grd.Cell(Rowcount, 9).Text = dr.Item("FreeOut").ToString
+            grd.Cell(Rowcount, QtyOut).Text = dr.Item("QtyOut").ToString
+            grd.Cell(Rowcount, FreeIn).Text = dr.Item("FreeIn").ToString
+            grd.Cell(Rowcount, FreeOut).Text = dr.Item("FreeOut").ToString
             grd.Cell(Rowcount, PRate).Text = dr.Item("PRate").ToString
             grd.Cell(Rowcount, CRat).Text = dr.Item("CRate").ToString
             grd.Cell(Rowcount, SRate).Text = dr.Item("SRate").ToString

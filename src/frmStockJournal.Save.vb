@@ -43,7 +43,7 @@ Partial Public Class frmStockJournal
                 ' For opening and physical stock, columns 6 to 9 are saved as QtyIN, QtyOut,
                 ' FreeIn and FreeOut. A row passes if any one of them is nonzero, so 0 in and 5
                 ' out is accepted.
-                If Val(grd.Cell(i, 6).Text) + Val(grd.Cell(i, 7).Text) + Val(grd.Cell(i, 8).Text) + Val(grd.Cell(i, 9).Text) = 0 Then QtyZero = True
+                If Val(grd.Cell(i, 6).Text) + Val(grd.Cell(i, QtyOut).Text) + Val(grd.Cell(i, FreeIn).Text) + Val(grd.Cell(i, FreeOut).Text) = 0 Then QtyZero = True
             Else
                 If Val(grd.Cell(i, Qty).Text) + Val(grd.Cell(i, Free).Text) = 0 Then QtyZero = True
             End If
@@ -171,7 +171,7 @@ Partial Public Class frmStockJournal
                         & ",[TaxPer],[TaxAmount],[Amount],[DiscountPer],[DiscountAmt],[ExpDate],[TaxInclusive]" _
                         & ",[GrossAmt],[TaxableAmt],[NonTaxableAmt],[NetAmt],[PIncl],[SIncl],[blnExp])" _
                     & " VALUES (" & lngMID & "," & i & "," & Val(grd.Cell(i, 1).Text) & ",'" & SqlText(grd.Cell(i, BCT).Text) & "','" & SqlText(grd.Cell(i, 2).Text) & "'," & Val(grd.Cell(i, 3).Text) & ",'" & SqlText(grd.Cell(i, 4).Text) & "','" & SqlText(grd.Cell(i, 5).Text) & "','" & SqlText(grd.Cell(i, HSN).Text) & "'," & Val(grd.Cell(i, 6).Text) & "," & _
-                            Val(grd.Cell(i, 7).Text) & "," & Val(grd.Cell(i, 8).Text) & "," & Val(grd.Cell(i, 9).Text) & "," & Val(grd.Cell(i, PRate).Text) & "," & Val(grd.Cell(i, CRat).Text) & "," & Val(grd.Cell(i, SRate).Text) & "," & Val(grd.Cell(i, MRP).Text) & "," & Val(grd.Cell(i, CPer).Text) & "," & Val(grd.Cell(i, CAmt).Text) & "," & Val(grd.Cell(i, SPer).Text) & "," & Val(grd.Cell(i, SAmt).Text) & "," & Val(grd.Cell(i, IPer).Text) & "," & Val(grd.Cell(i, IAmt).Text) & "," & Val(grd.Cell(i, CSPer).Text) & "," & Val(grd.Cell(i, CSAmt).Text) & "," & Val(grd.Cell(i, CCPer).Text) & "," & Val(grd.Cell(i, CCAmt).Text) & "," & Val(grd.Cell(i, FCPer).Text) & "," & Val(grd.Cell(i, FCAmt).Text) & "," & _
+                            Val(grd.Cell(i, QtyOut).Text) & "," & Val(grd.Cell(i, FreeIn).Text) & "," & Val(grd.Cell(i, FreeOut).Text) & "," & Val(grd.Cell(i, PRate).Text) & "," & Val(grd.Cell(i, CRat).Text) & "," & Val(grd.Cell(i, SRate).Text) & "," & Val(grd.Cell(i, MRP).Text) & "," & Val(grd.Cell(i, CPer).Text) & "," & Val(grd.Cell(i, CAmt).Text) & "," & Val(grd.Cell(i, SPer).Text) & "," & Val(grd.Cell(i, SAmt).Text) & "," & Val(grd.Cell(i, IPer).Text) & "," & Val(grd.Cell(i, IAmt).Text) & "," & Val(grd.Cell(i, CSPer).Text) & "," & Val(grd.Cell(i, CSAmt).Text) & "," & Val(grd.Cell(i, CCPer).Text) & "," & Val(grd.Cell(i, CCAmt).Text) & "," & Val(grd.Cell(i, FCPer).Text) & "," & Val(grd.Cell(i, FCAmt).Text) & "," & _
                             Val(grd.Cell(i, TPer).Text) & "," & Val(grd.Cell(i, TaxAmt).Text) & "," & Val(grd.Cell(i, Amt).Text) & "," & Val(grd.Cell(i, DisPer).Text) & "," & Val(grd.Cell(i, DisAmt).Text) & ",'" & SqlText(grd.Cell(i, EXD).Text) & "','" & SqlText(grd.Cell(i, TaxInc).Text) & "'," & Val(grd.Cell(i, 16).Text) & "," & Val(grd.Cell(i, txbl).Text) & "," & Val(grd.Cell(i, Ntxbl).Text) & "," & Val(grd.Cell(i, NetAmt).Text) & ",'" & SqlText(grd.Cell(i, PInc).Text) & "','" & SqlText(grd.Cell(i, SInc).Text) & "','" & SqlText(grd.Cell(i, Exp).Text) & "')"
                 If obj.ExecuteQuery(c) = 0 Then IsFail = True
 
@@ -197,8 +197,8 @@ Partial Public Class frmStockJournal
                 Dim StockHisID As Integer = obj.GetMaxID("[StockHisId]", "[tblStockHistory]")
                 c = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[ExpDate],[QtyIN],[QtyOut],[FreeQtyIn],[FreeQtyOut],[PRate],[SRate],[CRate],[MRP]) " _
                     & " VALUES (" & StockHisID & ",'" & VchType & "','" & dtpDate.Value.Date & "'," & lngMID & "," & Val(grd.Cell(i, 3).Text) & "," & Val(grd.Cell(i, 1).Text) & _
-                                ",'" & SqlText(grd.Cell(i, BCT).Text) & "','" & SqlText(grd.Cell(i, 2).Text) & "','" & SqlText(grd.Cell(i, EXD).Text) & "'," & Val(grd.Cell(i, 6).Text) & "," & Val(grd.Cell(i, 7).Text) & _
-                                "," & Val(grd.Cell(i, 8).Text) & "," & Val(grd.Cell(i, 9).Text) & "," & Val(grd.Cell(i, PRate).Text) & "," & Val(grd.Cell(i, SRate).Text) & _
+                                ",'" & SqlText(grd.Cell(i, BCT).Text) & "','" & SqlText(grd.Cell(i, 2).Text) & "','" & SqlText(grd.Cell(i, EXD).Text) & "'," & Val(grd.Cell(i, 6).Text) & "," & Val(grd.Cell(i, QtyOut).Text) & _
+                                "," & Val(grd.Cell(i, FreeIn).Text) & "," & Val(grd.Cell(i, FreeOut).Text) & "," & Val(grd.Cell(i, PRate).Text) & "," & Val(grd.Cell(i, SRate).Text) & _
                                 "," & Val(grd.Cell(i, CRat).Text) & "," & Val(grd.Cell(i, MRP).Text) & ")"
                 If obj.ExecuteQuery(c) = 0 Then IsFail = True
             Next i
