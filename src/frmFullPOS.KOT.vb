@@ -16,7 +16,7 @@ Partial Public Class frmFullPOS
     ''' A click on the form itself does not change Ctrl, so the keypad keeps its previous target
     ''' box.
     ''' </summary>
-    Private Sub frmPOS_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
+    Private Sub frmFullPOS_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
         If Me.ActiveControl.Name = txtOtherExpense.Name Or Me.ActiveControl.Name = txtDeliveryCharge.Name Or Me.ActiveControl.Name = txtExtraCharge.Name Or Me.ActiveControl.Name = txtRoundOff.Name Or Me.ActiveControl.Name = txtDisPer.Name Or Me.ActiveControl.Name = txtDiscount.Name Then
             plCal.Enabled = True
         Else

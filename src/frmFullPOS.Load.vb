@@ -5,7 +5,7 @@ Partial Public Class frmFullPOS
 
     Public WithEvents dtpDateK As System.Windows.Forms.DateTimePicker
 
-    Private Sub frmSales_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmFullPOS_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Hold blocks every close, including Escape, before the prompt and before SaveWindow.
         If Hold = True Then e.Cancel = True : MsgBox("Window is on Hold") : Exit Sub
 
@@ -24,14 +24,14 @@ Partial Public Class frmFullPOS
 
     End Sub
 
-    Private Sub frmSales_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmFullPOS_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         ' F2 calls BillSave only while Savings is False.
         If e.KeyCode = Keys.F2 Then If Savings = False Then BillSave()
 
         If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
-    Private Sub frmSales_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmFullPOS_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cboMOP.SelectedIndex = 0
         VchType = "POS"
 

@@ -103,7 +103,7 @@ Partial Public Class frmFullPOS
         End If
     End Sub
 
-    Private Sub frmSales_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
+    Private Sub frmFullPOS_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
         If Me.WindowState <> FormWindowState.Minimized Then
             Me.Size = New Size(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height)
             Me.Location = New Drawing.Point(My.Computer.Screen.Bounds.Left, My.Computer.Screen.Bounds.Top)

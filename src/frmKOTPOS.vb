@@ -30,14 +30,14 @@ Public Class frmKOTPOS
     Public Printer As String
     Public dtKOT As DataTable
 
-    Private Sub frmSales_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmKOTPOS_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Call SaveWindow()
     End Sub
 
     ''' <summary>
     ''' KeyPreview is on, so F2 saves and Escape closes from any control on the form.
     ''' </summary>
-    Private Sub frmSales_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmKOTPOS_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F2 Then Save(sender, e)
         If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
@@ -46,7 +46,7 @@ Public Class frmKOTPOS
     ''' Fills the waiter, party and table combos and cboKOT's "&lt;NONE&gt;" before NewEntry,
     ''' because NewEntry sets SelectedIndex 0 on cboTable and cboKOT.
     ''' </summary>
-    Private Sub frmSales_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmKOTPOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' If printers cannot be enumerated, the printer list is simply left empty.
             For Each PrinterName As String In PrinterSettings.InstalledPrinters
@@ -692,7 +692,7 @@ Public Class frmKOTPOS
         SetFocus(e)
     End Sub
 
-    Private Sub frmKOT_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmKOTPOS_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
     End Sub
 
     ''' <summary>
@@ -700,7 +700,7 @@ Public Class frmKOTPOS
     ''' otherwise 15 less. The panels to the right of the footer tabs take the remaining width. On a
     ''' 1366-pixel screen the form is 1236 wide and, with Twidth 495, those panels are 731 wide.
     ''' </summary>
-    Private Sub frmSales_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub frmKOTPOS_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         If My.Computer.Screen.Bounds.Width > 1024 Then
             Me.Size = New Size((My.Computer.Screen.Bounds.Width) - 30 - 100, Me.Height)

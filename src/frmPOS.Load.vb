@@ -27,12 +27,12 @@ Partial Public Class frmPOS
 
     End Sub
 
-    Private Sub frmSales_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPOS_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' This saves the window state that SetWindow restores during Load.
         SaveWindow()
     End Sub
 
-    Private Sub frmSales_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmPOS_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' The form sees these keys while a child control has focus only if KeyPreview is on.
         If e.KeyCode = Keys.F2 Then
             Save(sender, e)
@@ -40,7 +40,7 @@ Partial Public Class frmPOS
             Me.Close()
         End If
     End Sub
-    Private Sub frmSales_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cboMOP.SelectedIndex = 0
         cboTaxType.SelectedIndex = 1
         ' The bill printer list and the kitchen-order printer list get the same installed

@@ -122,7 +122,7 @@ Partial Public Class frmPOS
     Private Sub txtRoundOff_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRoundOff.TextChanged
         lblTotal.Text = Math.Round(CDbl(Val(lblNetAmt.Text)) + Val(txtOtherExpense.Text) + Val(txtExtraCharge.Text) - Val(txtDiscount.Text) + Val(txtRoundOff.Text), 2).ToString("0.00")
     End Sub
-    Private Sub frmSales_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub frmPOS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.WindowState <> FormWindowState.Minimized Then
             ' Above 1024 pixels the form is the screen width less 130 (taxInc + 100). Otherwise it
             ' is the screen width less 15 (Amt).

@@ -146,7 +146,7 @@ Partial Public Class frmPurchase
         SetFocus(e)
     End Sub
 
-    Private Sub frmStockJournal_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub frmPurchase_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.WindowState <> FormWindowState.Minimized Then
             If My.Computer.Screen.Bounds.Width > 1024 Then
                 ' EXD, Ntxbl, CAmt and NetAmt serve here as pixel offsets. For example, a

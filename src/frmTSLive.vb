@@ -86,13 +86,13 @@ Public Class frmTSLive
         Return Convert.ToString(v, System.Globalization.CultureInfo.InvariantCulture)
     End Function
 
-    Private Sub WebAPI_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmTSLive_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         txtUserName.Text = GTSLUserName
         txtPassword.Text = GTSLPassword
         chkAutoSync.Checked = GTSLAutoSync
     End Sub
 
-    Private Sub frmWebAPI_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
+    Private Sub frmTSLive_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         Left = frmMain.Size.Width / 2 - Size.Width / 2 - 60
         Top = frmMain.Size.Height / 2 - Size.Height / 2 - 45
     End Sub
