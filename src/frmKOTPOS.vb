@@ -666,7 +666,6 @@ Public Class frmKOTPOS
             Else
                 Trans.Rollback()
             End If
-            Cursor = Cursors.Default
         Catch ex As Exception
             If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then Trans.Rollback()
             MsgBox(ex.Message, MsgBoxStyle.Information)
