@@ -231,11 +231,7 @@ Partial Public Class frmFullPOS
     End Sub
 
     Private Sub btn_Click(sender As Object, e As EventArgs)
-        For i As Integer = flpItem.Controls.Count - 1 To 0 Step -1
-            Dim oldCtl As Control = flpItem.Controls(i)
-            If oldCtl.BackgroundImage IsNot Nothing Then oldCtl.BackgroundImage.Dispose()
-            oldCtl.Dispose()
-        Next
+        DisposeButtons(flpItem)
         flpItem.Controls.Clear()
 
         Dim btn As Button = DirectCast(sender, Button)

@@ -124,12 +124,7 @@ Public Class frmKOTPOS
     ''' resetting the others to white.
     ''' </summary>
     Private Sub btn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        For i As Integer = flpItem.Controls.Count - 1 To 0 Step -1
-            Dim oldBtn As Control = flpItem.Controls(i)
-            Dim oldImg As Image = oldBtn.BackgroundImage
-            oldBtn.Dispose()
-            If oldImg IsNot Nothing Then oldImg.Dispose()
-        Next
+        DisposeButtons(flpItem)
         flpItem.Controls.Clear()
         Dim btn As Button
         btn = sender

@@ -127,12 +127,7 @@ Partial Public Class frmPOS
     End Sub
     Private Sub btn_Click(ByVal sender As Object, ByVal e As EventArgs)
         ' Old item buttons are removed so the panel shows only the chosen category's items.
-        For i As Integer = flpItem.Controls.Count - 1 To 0 Step -1
-            Dim oldCtl As Control = flpItem.Controls(i)
-            Dim oldImg As Image = oldCtl.BackgroundImage
-            oldCtl.Dispose()
-            If oldImg IsNot Nothing Then oldImg.Dispose()
-        Next
+        DisposeButtons(flpItem)
         flpItem.Controls.Clear()
         Dim btn As Button = sender
         ' The Tag holds the CategoryID set when the category buttons were built.

@@ -111,6 +111,18 @@ Module mdlMain
     Public Function RemoveListEntry(ByVal List As String, ByVal Entry As String) As String
         Return String.Join(",", List.Split(","c).Where(Function(s) s <> "" And s <> Entry).ToArray())
     End Function
+    ''' <summary>
+    ''' The panel's buttons are disposed with the images they loaded, so the image files are not
+    ''' held open once the buttons are gone.
+    ''' </summary>
+    Public Sub DisposeButtons(ByVal Panel As Control)
+        For i As Integer = Panel.Controls.Count - 1 To 0 Step -1
+            Dim OldButton As Control = Panel.Controls(i)
+            Dim OldImage As Image = OldButton.BackgroundImage
+            OldButton.Dispose()
+            If OldImage IsNot Nothing Then OldImage.Dispose()
+        Next
+    End Sub
     Public Function GetSystemName() As String
         Return My.Computer.Name
 
