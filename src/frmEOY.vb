@@ -79,8 +79,9 @@ Public Class frmEOY
         Catch ex As Exception
             Cursor = Cursors.Arrow
             MessageBox.Show(ex.Message)
+        Finally
+            gb.Enabled = True
         End Try
-        gb.Enabled = True
     End Sub
     ''' <summary>
     ''' Restores the template backup as YSGTEMP, with REPLACE overwriting any existing YSGTEMP, then
@@ -479,8 +480,8 @@ Public Class frmEOY
                 dbc.ExecuteQuery(Query)
             Next
             pb2.Value += 1
-            ' For tblJournal only detail rows are copied; this SELECT only supplies the voucher
-            ' ids.
+            Query = "INSERT INTO [" & DestDB & "].[dbo].[tblJournal] SELECT *  FROM [tblJournal] WHERE [VchDate]>='" & SplitDate & "' ORDER BY [VchId]"
+            dbc.ExecuteQuery(Query)
             Query = "SELECT [VchID]  FROM [tblJournal] WHERE [VchDate]>='" & SplitDate & "' ORDER BY [VchId]"
             dTab = dbc.GetDataTable(Query)
             For Each dr In dTab.Rows

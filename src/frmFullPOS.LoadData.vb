@@ -20,7 +20,7 @@ Partial Public Class frmFullPOS
                 ' The order date text is converted to a date by VB rules, which read it in the
                 ' current culture.
                 Me.dtpDateK.Value = dRow.Item("OrderDate").ToString
-                Me.txtInvNo.Text = dRow.Item("OrderNo").ToString
+                Me.txtInvNoK.Text = dRow.Item("OrderNo").ToString
                 Me.cboTable.Text = dRow.Item("Table").ToString
 
                 '-------------------Party

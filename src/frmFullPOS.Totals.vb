@@ -104,10 +104,14 @@ Partial Public Class frmFullPOS
     End Sub
 
     Private Sub frmFullPOS_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
+        ' The steps that add to a width or a place build the opening layout; once the window has
+        ' been minimized they are not taken again, so a restore does not move it further.
+        Static WasMinimized As Boolean
+        If Me.WindowState = FormWindowState.Minimized Then WasMinimized = True
         If Me.WindowState <> FormWindowState.Minimized Then
             Me.Size = New Size(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height)
             Me.Location = New Drawing.Point(My.Computer.Screen.Bounds.Left, My.Computer.Screen.Bounds.Top)
-            If My.Computer.Screen.Bounds.Width > 1024 Then
+            If My.Computer.Screen.Bounds.Width > 1024 AndAlso Not WasMinimized Then
                 grd.Width += 10 : grdKOT.Width += 10 : txtBatchCode.Width += 10 : txtItemCode.Width += 10 : txtNarration.Width += 10 : clbKOT.Width += 10 : plKOT.Width += 10 : flpFloor.Width += 10
             End If
             Dim x As Int16 = CShort(grd.Width + 10)
@@ -145,7 +149,7 @@ Partial Public Class frmFullPOS
             txtNarration.Location = New Drawing.Point(txtNarration.Location.X, Me.Height - 34)
             txtNOP.Location = New Drawing.Point(txtNOP.Location.X, Me.Height - 34)
             lblNOP.Location = New Drawing.Point(lblNOP.Location.X, Me.Height - 50)
-            If GFloor = True Then
+            If GFloor = True AndAlso Not WasMinimized Then
                 flpCategory.Location = New Drawing.Point(flpCategory.Location.X, flpCategory.Location.Y + 5)
                 flpCategory.Size = New Drawing.Size(flpCategory.Size.Width, flpCategory.Size.Height - 5)
                 flpTable.Size = New Drawing.Size(flpTable.Size.Width, flpTable.Size.Height + 5)

@@ -80,6 +80,7 @@ Partial Public Class frmPOS
                 grd.Cell(i, IPer).Text = 0
                 grd.Cell(i, CSPer).Text = 0
                 grd.Cell(i, FCPer).Text = 0
+                grd.Cell(i, CCPer).Text = 0
             Else
                 Dim ds As New DataSet
                 ' One query runs for each item row, keyed by the item id in column 3.

@@ -184,6 +184,11 @@ Partial Public Class frmPurchase
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then
+                Trans.Rollback()
+                Trans.Dispose()
+            End If
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Information)
             Exit Sub
         End Try

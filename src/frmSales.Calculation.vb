@@ -7,7 +7,12 @@ Partial Public Class frmSales
         ' Column 7 times the rate gives the gross amount. It has to be written before the discount
         ' line reads it back from the grid.
         grd.Cell(e, groAmt).Text = Math.Round(Val(grd.Cell(e, Qty).Text) * Val(grd.Cell(e, Rat).Text), GCurrencyRound).ToString("0.00")
-        grd.Cell(e, DisAmt).Text = Math.Round(Val(grd.Cell(e, groAmt).Text) * (Val(grd.Cell(e, DisPer).Text) / 100), GCurrencyRound).ToString("0.00")
+        ' A discount amount being typed is kept; the percentage is taken from it instead.
+        If grd.ActiveCell.Row = e AndAlso grd.ActiveCell.Col = DisAmt Then
+            If Val(grd.Cell(e, groAmt).Text) <> 0 Then grd.Cell(e, DisPer).Text = Math.Round(Val(grd.Cell(e, DisAmt).Text) * 100 / Val(grd.Cell(e, groAmt).Text), GCurrencyRound).ToString("0.00")
+        Else
+            grd.Cell(e, DisAmt).Text = Math.Round(Val(grd.Cell(e, groAmt).Text) * (Val(grd.Cell(e, DisPer).Text) / 100), GCurrencyRound).ToString("0.00")
+        End If
 
 
         ' Only the exact text "True" or "False" is matched. Any other value leaves Amt, TaxAmt,

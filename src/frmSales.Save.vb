@@ -192,6 +192,7 @@ Partial Public Class frmSales
                 str = str & "[SGSTAmt]=" & Val(Me.lblSGSTAmt.Text) & ","
                 str = str & "[IGSTAmt]=" & Val(Me.lblIGSTAmt.Text) & ","
                 str = str & "[CessAmt]=" & Val(Me.lblCessAmt.Text) & ","
+                str = str & "[FloodCessAmt]=" & Val(Me.lblFloodCessAmt.Text) & ","
                 str = str & "[TaxAmt] =" & Val(Me.lblTaxAmt.Text) & ","
                 str = str & "[GrossAmt] =" & Val(Me.lblGrossAmt.Text) & ","
                 str = str & "[NetAmt] =" & Val(Me.lblNetAmt.Text) & ","

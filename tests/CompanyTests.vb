@@ -167,6 +167,8 @@ Public Class CompanyTests
             obj.ExecuteQuery("INSERT INTO [tblAccounts] ([AccountID],[VchId],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[AmountD],[AmountC]) VALUES (1,1,'Sales','2026-06-01',200,'Dr',5,500,0),(2,1,'Sales','2026-06-01',5,'Cr',200,0,500),(3,2,'Sales','2027-04-02',200,'Dr',5,60,0),(4,2,'Sales','2027-04-02',5,'Cr',200,0,60)")
             obj.ExecuteQuery("INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchType],[BillAmt],[Processed]) VALUES (1,'1',1,'2026-06-01','Sales',500,'True'),(2,'2',2,'2027-04-02','Sales',60,'True')")
             obj.ExecuteQuery("INSERT INTO [tblSalesDetails] ([InvId],[SlNo],[ItemId],[ItemName],[Qty],[Rate]) VALUES (1,1,1,'YE SOAP',3,10),(2,1,1,'YE SOAP',2,30)")
+            obj.ExecuteQuery("INSERT INTO [tblJournal] ([VchId],[VchNo],[AN],[VchType],[VchDate]) VALUES (1,'J1',1,'Journal','2026-06-01'),(2,'J2',2,'Journal','2027-04-02')")
+            obj.ExecuteQuery("INSERT INTO [tblJournalDetails] ([VchId]) VALUES (1),(2)")
 
             YearEnd(newCode, True)
             Assert.Contains("End of year completed", Ui.Messages)
@@ -199,6 +201,7 @@ Public Class CompanyTests
             ' Only the vouchers from the split date on come along.
             Assert.Equal("2", db.GetValue("SELECT [InvNo] FROM [tblSales]"))
             Assert.Equal("YE SOAP", db.GetValue("SELECT [ItemName] FROM [tblSalesDetails]"))
+            Assert.Equal("J2 1", db.GetValue("SELECT CONCAT([VchNo],' ',COUNT(*)) FROM [tblJournal] JOIN [tblJournalDetails] ON [tblJournalDetails].[VchId]=[tblJournal].[VchId]"))
             ' With them, the new year holds today's stock and balance.
             Assert.Equal("5", db.GetValue("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=1"))
             Assert.Equal("560", db.GetValue("SELECT SUM([AmountD]-[AmountC]) FROM [tblAccounts] WHERE [DrLID]=200"))
@@ -263,6 +266,7 @@ Public Class CompanyTests
         Dim eoy = Ui.Main.MdiChildren.OfType(Of frmEOY)().Single()
         eoy.txtNewCompanyCode.Text = "DEMO"
         eoy.btnApply.PerformClick()
+        Assert.True(eoy.gb.Enabled)
         eoy.Close()
         Assert.Contains("Company Code already used try another one", Ui.Messages)
         Assert.Equal(before, Databases().Count)

@@ -164,6 +164,14 @@ Public Class POSTests
         Assert.Equal(3, Rows("SELECT [StockHisId] FROM [tblStockHistory] WHERE [VchType]='POS' AND [RefId]=@p0", id).Length)
         ' Cash to sales (the bill less its tax), cash to GST collected.
         Assert.Equal({"3 Dr 5 170 0", "5 Cr 3 0 170", "3 Dr 22 8.6 0", "22 Cr 3 0 8.6"}, Postings("POS", id))
+
+        ' Tax type <NONE> clears every rate of a line, its compensation cess as well.
+        Call New clsdbConnect("").ExecuteQuery("UPDATE [tblItemMaster] SET [CCess]=2 WHERE [ItemID]=@p0", a)
+        Click(p.flpCategory, "CAT " & u)
+        Click(p.flpItem, "NAME PA" & u)
+        Assert.Equal("107.00", p.lblTotal.Text)
+        p.cboTaxType.Text = "<NONE>"
+        Assert.Equal("100.00", p.lblTotal.Text)
         p.Close()
     End Sub
     <Fact>

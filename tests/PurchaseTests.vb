@@ -179,6 +179,14 @@ Public Class PurchaseTests
         Assert.Equal(0, Save(f))
         Assert.Contains("Qty should be greater than zero", Ui.Messages)
         Assert.Equal(0.0, Stock(a))
+        ' A save that fails once it has begun (no salesman) leaves no transaction open and the
+        ' normal cursor.
+        f.grd.Cell(1, 6).Text = "1"
+        f.cboSalesMan.SelectedIndex = -1
+        Assert.Equal(0, Save(f))
+        Assert.NotEmpty(Ui.Messages)
+        Assert.True(Trans.Connection Is Nothing)
+        Assert.Equal(Cursors.Default, f.Cursor)
         f.Close()
     End Sub
 

@@ -179,6 +179,25 @@ Public Class SalesTests
             acc = Rows("SELECT [AccountID],[DrLID],[DrCr],[CrLID],[AmountD],[AmountC] FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=@p0 ORDER BY [AccountID]", id)
             Assert.Equal({"3 Dr 5 130.5 0", "5 Cr 3 0 130.5", "4 Dr 5 100 0", "5 Cr 4 0 100", "3 Dr 22 11.5 0", "22 Cr 3 0 11.5", "3 Dr 25 10 0", "25 Cr 3 0 10"}, acc.Select(Function(r) r("DrLID").ToString & " " & r("DrCr").ToString & " " & r("CrLID").ToString & " " & Amount(r, "AmountD") & " " & Amount(r, "AmountC")).ToArray())
             Assert.Equal(8, acc.Select(Function(r) r("AccountID").ToString).Distinct().Count())
+
+            ' Edited again, the header's flood cess follows the lines: a figure left from before
+            ' goes back to their 0.
+            Call New clsdbConnect("").ExecuteQuery("UPDATE [tblSales] SET [FloodCessAmt]=5 WHERE [InvId]=@p0", id)
+            s.btnPrev.PerformClick()
+            Assert.Equal("5.00", s.lblFloodCessAmt.Text)
+            Type(s, 1, frmSales.Qty, "2")
+            s.cboMOP.Text = "Cash"
+            Save(s)
+            Assert.Empty(Ui.Messages)
+            Assert.Equal(0.0, Val(Ui.Value("SELECT [FloodCessAmt] FROM [tblSales] WHERE [InvId]=" & id)))
+
+            ' A discount typed as an amount stays, and its percentage follows it.
+            PickItem(s, 1, "SA" & u)
+            Type(s, 1, frmSales.Qty, "2")
+            Type(s, 1, frmSales.DisAmt, "30")
+            Assert.Equal(30.0, Val(s.grd.Cell(1, frmSales.DisAmt).Text))
+            Assert.Equal("15.00", s.grd.Cell(1, frmSales.DisPer).Text)
+            Assert.Equal(30.0, Val(s.lblItemDiscount.Text))
             s.Close()
         End Using
     End Sub

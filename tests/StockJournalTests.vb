@@ -189,6 +189,14 @@ Public Class StockJournalTests
         Assert.Equal(0, Save(f, "PurchaseReturn"))
         Assert.Contains("Qty should be greater than zero", Ui.Messages)
         Assert.Equal(0.0, PurchaseTests.Stock(a))
+        ' A save that fails once it has begun (no salesman) leaves no transaction open and the
+        ' normal cursor.
+        Type(f, 1, 7, "1")
+        f.cboSalesMan.SelectedIndex = -1
+        Assert.Equal(0, Save(f, "PurchaseReturn"))
+        Assert.NotEmpty(Ui.Messages)
+        Assert.True(Trans.Connection Is Nothing)
+        Assert.Equal(Cursors.Default, f.Cursor)
         f.Close()
     End Sub
 End Class
