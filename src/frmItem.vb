@@ -256,7 +256,7 @@ Public Class frmItem
             ' current rates.
             If Val(txtOpStock.Text) > 0 Then
                 Dim StockHisId As Integer = obj.GetMaxID("[StockHisId]", "[tblStockHistory]")
-                Query = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[QtyIN],[PRate],[SRate],[CRate],[MRP]) VALUES (" & StockHisId & ",'Opening','" & FyStartDate.Date.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & "'," & iId & "," & iId & "," & Val(txtOpStock.Text) & "," & Val(txtPRate.Text) & "," & Val(txtSRate.Text) & "," & Val(txtPRate.Text) & "," & Val(txtMRP.Text) & ")"
+                Query = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[QtyIN],[PRate],[SRate],[CRate],[MRP]) VALUES (" & StockHisId & ",'Opening','" & SqlDate(FyStartDate.Date) & "'," & iId & "," & iId & "," & Val(txtOpStock.Text) & "," & Val(txtPRate.Text) & "," & Val(txtSRate.Text) & "," & Val(txtPRate.Text) & "," & Val(txtMRP.Text) & ")"
                 obj.ExecuteQuery(Query)
             End If
 

@@ -662,7 +662,7 @@ Public Class frmKOTPOS
                 Trans.Rollback()
             End If
         Catch ex As Exception
-            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then Trans.Rollback()
+            RollbackOpenTrans()
             MsgBox(ex.Message, MsgBoxStyle.Information)
         Finally
             Cursor = Cursors.Default

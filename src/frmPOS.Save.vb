@@ -252,10 +252,7 @@ Partial Public Class frmPOS
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then
-                Trans.Rollback()
-                Trans.Dispose()
-            End If
+            RollbackOpenTrans()
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try

@@ -184,10 +184,7 @@ Partial Public Class frmPurchase
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then
-                Trans.Rollback()
-                Trans.Dispose()
-            End If
+            RollbackOpenTrans()
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Information)
             Exit Sub

@@ -231,7 +231,7 @@ Partial Public Class frmPurchase
             SQLQuery = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType]," & _
                             "[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD]," & _
                             "[SalesManID],[Narration],[Set]) VALUES(" & intMaxID & "," & ID & ",'" & SqlText(txtInvNo.Text) & "','" & _
-                                    VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & AccountName & ",'Dr'," & _
+                                    VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & AccountName & ",'Dr'," & _
                                      "" & AccountID & ",'" & AddInNarration & "','" & AccountHead & "'," & _
                                     Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) - Val(txtFreightCharge.Text) - Val(txtCustomsDuty.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & _
                                     ",'" & SqlText(txtNarration.Text) & "',1)"
@@ -244,7 +244,7 @@ Partial Public Class frmPurchase
             SQLQuery = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType]," & _
                                 "[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC]," & _
                                 "[SalesManID],[Narration],[Set]) VALUES(" & intMaxID & "," & _
-                                    ID & ",'" & SqlText(txtInvNo.Text) & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                                    ID & ",'" & SqlText(txtInvNo.Text) & "','" & VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                                     AccountID & ",'Cr'," & AccountName & ",'" & AddInNarration & "','" & SqlText(AccountNameC) & "'," & _
                                     Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) - Val(txtFreightCharge.Text) - Val(txtCustomsDuty.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & _
                                     ",'" & SqlText(txtNarration.Text) & "'," & _
@@ -271,7 +271,7 @@ Partial Public Class frmPurchase
                                      "[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD]," & _
                                      "[SalesManID],[Narration],[Set]) VALUES(" & intMaxID & "," & _
                                      ID & ",'" & SqlText(txtInvNo.Text) & "','" & _
-                                     VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & AccountName & ",'Dr'," & _
+                                     VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & AccountName & ",'Dr'," & _
                                      "" & AccountID & ",'" & AddInNarration & "','" & _
                                      AccountHead & "'," & Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & SqlText(txtNarration.Text) & "',1)"
                 If obj.ExecuteQuery(SQLQuery) = 0 Then Err = True
@@ -282,7 +282,7 @@ Partial Public Class frmPurchase
                                      "[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC]," & _
                                      "[SalesManID],[Narration],[Set]) VALUES(" & intMaxID & "," & _
                                      ID & ",'" & SqlText(txtInvNo.Text) & "','" & _
-                                     VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                                     VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                                      "" & AccountID & ",'Cr'," & AccountName & ",'" & AddInNarration & "','" & SqlText(AccountNameC) & "'," & _
                                      "" & Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & SqlText(txtNarration.Text) & "'," & _
                                      "" & NArr & ")"
@@ -303,7 +303,7 @@ Partial Public Class frmPurchase
                             "[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD]," & _
                             "[SalesManID],[Narration],[Set]) VALUES (" & intMaxID & "," & _
                             ID & ",'" & SqlText(txtInvNo.Text) & "','" & _
-                            VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                            VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                             AccountName & ",'Dr'," & AccountID & ",'" & _
                             AddInNarration & "','" & AccountHead & "'," & _
                              Val(txtFreightCharge.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & SqlText(txtNarration.Text) & "',1)"
@@ -315,7 +315,7 @@ Partial Public Class frmPurchase
                                     "[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC]," & _
                                     "[SalesManID],[Narration],[Set]) VALUES (" & intMaxID & "," & _
                                     ID & ",'" & SqlText(txtInvNo.Text) & "','" & _
-                                    VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                                    VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                                     AccountID & ",'Cr'," & AccountName & ",'" & _
                                     AddInNarration & "','" & SqlText(AccountNameC) & "'," & _
                                     Val(txtFreightCharge.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & SqlText(txtNarration.Text) & "'," & _
@@ -337,7 +337,7 @@ Partial Public Class frmPurchase
                             "[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD]," & _
                             "[SalesManID],[Narration],[Set]) VALUES (" & intMaxID & "," & _
                             ID & ",'" & SqlText(txtInvNo.Text) & "','" & _
-                            VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                            VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                             AccountName & ",'Dr'," & AccountID & ",'" & _
                             AddInNarration & "','" & AccountHead & "'," & _
                              Val(txtCustomsDuty.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & SqlText(txtNarration.Text) & "',1)"
@@ -349,7 +349,7 @@ Partial Public Class frmPurchase
                                     "[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC]," & _
                                     "[SalesManID],[Narration],[Set]) VALUES (" & intMaxID & "," & _
                                     ID & ",'" & SqlText(txtInvNo.Text) & "','" & _
-                                    VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                                    VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                                     AccountID & ",'Cr'," & AccountName & ",'" & _
                                     AddInNarration & "','" & SqlText(AccountNameC) & "'," & _
                                     Val(txtCustomsDuty.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & SqlText(txtNarration.Text) & "'," & _

@@ -105,8 +105,8 @@ Partial Public Class frmStockJournal
                 lngMID = RefID
                 c = "UPDATE [tblStockJournal] SET " _
                     & "[VchNo] ='" & SqlText(txtVchNo.Text) & "'," _
-                    & "[VchDate] ='" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," _
-                    & "[StockDate]='" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," _
+                    & "[VchDate] ='" & SqlDate(dtpDate.Value.Date) & "'," _
+                    & "[StockDate]='" & SqlDate(dtpDate.Value.Date) & "'," _
                     & "[LedgerID] =" & PartyID & "," _
                     & "[Party] ='" & SqlText(PartyName) & "'," _
                     & "[State]='" & SqlText(cboState.Text) & "'," _
@@ -147,7 +147,7 @@ Partial Public Class frmStockJournal
                     & "[StockDate],[LedgerID],[Party],[State],[BillType],[QtyIN],[QtyOut],[FreeIN],[FreeOut],[GrossAmt],[OtherExp],[Amount],[MOP],[CGSTAmt],[SGSTAmt],[IGSTAmt]," _
                     & "[CessAmt],[FloodCessAmt],[TaxAmt],[TaxType],[TaxMode],[Narration],[SalesManID],[SalesMan],[DiscountPer],[Discount],[TaxableAmt],[NonTaxableAmt],[ItemDiscount],[NetAmt],[RoundOff],[BillAmount]" _
                     & ",[Cancelled],[UserId],[Date],[Processed]) " _
-                    & " VALUES (" & lngMID & ",'" & SqlText(txtVchNo.Text) & "'," & AN & ",'" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & PartyID & ",'" & SqlText(PartyName) & "','" & SqlText(cboState.Text) & "','" & SqlText(cboBillType.Text) & "'," & _
+                    & " VALUES (" & lngMID & ",'" & SqlText(txtVchNo.Text) & "'," & AN & ",'" & VchType & "','" & SqlDate(dtpDate.Value.Date) & "','" & SqlDate(dtpDate.Value.Date) & "'," & PartyID & ",'" & SqlText(PartyName) & "','" & SqlText(cboState.Text) & "','" & SqlText(cboBillType.Text) & "'," & _
                               Val(lblQtyIn.Text) & "," & Val(lblQtyOut.Text) & "," & Val(lblFreeIn.Text) & "," & Val(lblFreeOut.Text) & "," & Val(lblGrossAmt.Text) & "," & Val(txtOtherExpense.Text) & "," & _
                               Val(lblAmount.Text) & ",'" & SqlText(cboMOP.Text) & "'," & Val(lblCGSTAmt.Text) & "," & Val(lblSGSTAmt.Text) & "," & Val(lblIGSTAmt.Text) & "," & Val(lblCessAmt.Text) & "," & Val(lblFloodCessAmt.Text) & "," & Val(lblTaxAmt.Text) & ",'" & SqlText(cboTaxType.Text) & "','<NA>'," & _
                               "'" & SqlText(txtNarration.Text) & "'," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & "" & ",'" & SqlText(cboSalesMan.Text) & "'," & Val(txtDiscountPer.Text) & "," & Val(txtDiscount.Text) & "," & Val(lblTaxableAmt.Text) & "," & _
@@ -196,7 +196,7 @@ Partial Public Class frmStockJournal
                 ' inserted.
                 Dim StockHisID As Integer = obj.GetMaxID("[StockHisId]", "[tblStockHistory]")
                 c = "INSERT INTO [tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[ExpDate],[QtyIN],[QtyOut],[FreeQtyIn],[FreeQtyOut],[PRate],[SRate],[CRate],[MRP]) " _
-                    & " VALUES (" & StockHisID & ",'" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & lngMID & "," & Val(grd.Cell(i, 3).Text) & "," & Val(grd.Cell(i, 1).Text) & _
+                    & " VALUES (" & StockHisID & ",'" & VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & lngMID & "," & Val(grd.Cell(i, 3).Text) & "," & Val(grd.Cell(i, 1).Text) & _
                                 ",'" & SqlText(grd.Cell(i, BCT).Text) & "','" & SqlText(grd.Cell(i, 2).Text) & "','" & SqlText(grd.Cell(i, EXD).Text) & "'," & Val(grd.Cell(i, 6).Text) & "," & Val(grd.Cell(i, QtyOut).Text) & _
                                 "," & Val(grd.Cell(i, FreeIn).Text) & "," & Val(grd.Cell(i, FreeOut).Text) & "," & Val(grd.Cell(i, PRate).Text) & "," & Val(grd.Cell(i, SRate).Text) & _
                                 "," & Val(grd.Cell(i, CRat).Text) & "," & Val(grd.Cell(i, MRP).Text) & ")"
@@ -229,10 +229,7 @@ Partial Public Class frmStockJournal
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then
-                Trans.Rollback()
-                Trans.Dispose()
-            End If
+            RollbackOpenTrans()
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try

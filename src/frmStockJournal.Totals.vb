@@ -187,12 +187,12 @@ Partial Public Class frmStockJournal
 
             Dim AccountID As Integer = obj.GetMaxID("[AccountID]", "[tblAccounts]")
             insertStr = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) " & _
-                        "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                        "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                         "" & DrLID & ",'Dr'," & CrLID & ",'" & Str & "','" & Particulars & "'," & Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Narration & "',1)"
             If obj.ExecuteQuery(insertStr) = 0 Then ErrFlag = True
             AccountID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
             insertStr = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) " & _
-                        "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                        "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                         "" & CrLID & ",'Cr'," & DrLID & ",'" & Str & "','" & Particulars1.Replace("'", "''") & "'," & Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Narration & "'," & CashType & ")"
             If obj.ExecuteQuery(insertStr) = 0 Then ErrFlag = True
             If cboTaxType.Text = "GST" Then
@@ -230,12 +230,12 @@ Partial Public Class frmStockJournal
 
                 AccountID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 insertStr = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) " & _
-                            "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                            "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                             "" & DrLID & ",'Dr'," & CrLID & ",'" & Str & "','" & Particulars & "'," & Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Narration & "',1)"
                 If obj.ExecuteQuery(insertStr) = 0 Then ErrFlag = True
                 AccountID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 insertStr = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) " & _
-                            "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                            "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                             "" & CrLID & ",'Cr'," & DrLID & ",'" & Str & "','" & Particulars1.Replace("'", "''") & "'," & Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Narration & "'," & CashType & ")"
                 If obj.ExecuteQuery(insertStr) = 0 Then ErrFlag = True
             End If
@@ -270,12 +270,12 @@ Partial Public Class frmStockJournal
 
                 AccountID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 insertStr = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) " & _
-                            "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                            "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                             "" & DrLID & ",'Dr'," & CrLID & ",'" & Str & "','" & Particulars & "'," & Val(txtOtherExpense.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Narration & "',1)"
                 If obj.ExecuteQuery(insertStr) = 0 Then ErrFlag = True
                 AccountID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 insertStr = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) " & _
-                            "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
+                            "VALUES(" & AccountID & "," & ID & ",'" & VchNo & "','" & VchType & "','" & SqlDate(dtpDate.Value.Date) & "'," & _
                             "" & CrLID & ",'Cr'," & DrLID & ",'" & Str & "','" & Particulars1.Replace("'", "''") & "'," & Val(txtOtherExpense.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Narration & "'," & CashType & ")"
                 If obj.ExecuteQuery(insertStr) = 0 Then ErrFlag = True
             End If

@@ -123,6 +123,19 @@ Module mdlMain
             If OldImage IsNot Nothing Then OldImage.Dispose()
         Next
     End Sub
+    ''' <summary>
+    ''' The date as yyyyMMdd text, which SQL Server reads the same way whatever its date format.
+    ''' </summary>
+    Public Function SqlDate(ByVal Value As Date) As String
+        Return Value.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
+    End Function
+    ''' <summary>Rolls back and releases the shared transaction while it is still open.</summary>
+    Public Sub RollbackOpenTrans()
+        If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then
+            Trans.Rollback()
+            Trans.Dispose()
+        End If
+    End Sub
     Public Function GetSystemName() As String
         Return My.Computer.Name
 
